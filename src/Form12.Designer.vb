@@ -1,0 +1,1873 @@
+Partial Class Form12
+    Inherits System.Windows.Forms.Form
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
+    'Windows フォーム デザイナーを使用して変更できます。  
+    'コード エディターを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form12))
+        Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
+        Me.Label22 = New System.Windows.Forms.Label()
+        Me.ComboBox29 = New System.Windows.Forms.ComboBox()
+        Me.TreeView15 = New System.Windows.Forms.TreeView()
+        Me.TreeView14 = New System.Windows.Forms.TreeView()
+        Me.TreeView13 = New System.Windows.Forms.TreeView()
+        Me.TreeView12 = New System.Windows.Forms.TreeView()
+        Me.TreeView11 = New System.Windows.Forms.TreeView()
+        Me.TreeView10 = New System.Windows.Forms.TreeView()
+        Me.TreeView9 = New System.Windows.Forms.TreeView()
+        Me.TreeView8 = New System.Windows.Forms.TreeView()
+        Me.TreeView7 = New System.Windows.Forms.TreeView()
+        Me.TreeView6 = New System.Windows.Forms.TreeView()
+        Me.TreeView5 = New System.Windows.Forms.TreeView()
+        Me.TreeView4 = New System.Windows.Forms.TreeView()
+        Me.TreeView3 = New System.Windows.Forms.TreeView()
+        Me.TreeView2 = New System.Windows.Forms.TreeView()
+        Me.TreeView1 = New System.Windows.Forms.TreeView()
+        Me.Button20 = New System.Windows.Forms.Button()
+        Me.Button19 = New System.Windows.Forms.Button()
+        Me.Button18 = New System.Windows.Forms.Button()
+        Me.Button17 = New System.Windows.Forms.Button()
+        Me.Button16 = New System.Windows.Forms.Button()
+        Me.Button15 = New System.Windows.Forms.Button()
+        Me.Button14 = New System.Windows.Forms.Button()
+        Me.Button13 = New System.Windows.Forms.Button()
+        Me.Button12 = New System.Windows.Forms.Button()
+        Me.Button11 = New System.Windows.Forms.Button()
+        Me.Button10 = New System.Windows.Forms.Button()
+        Me.Button9 = New System.Windows.Forms.Button()
+        Me.Button8 = New System.Windows.Forms.Button()
+        Me.Button7 = New System.Windows.Forms.Button()
+        Me.Button6 = New System.Windows.Forms.Button()
+        Me.RadioButton2 = New System.Windows.Forms.RadioButton()
+        Me.RadioButton1 = New System.Windows.Forms.RadioButton()
+        Me.ListBox1 = New System.Windows.Forms.ListBox()
+        Me.Button5 = New System.Windows.Forms.Button()
+        Me.Label23 = New System.Windows.Forms.Label()
+        Me.HaigoKind15 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind14 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind13 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind12 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind11 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind10 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind9 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind8 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind7 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind6 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind5 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind4 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind3 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind2 = New System.Windows.Forms.TextBox()
+        Me.HaigoKind1 = New System.Windows.Forms.TextBox()
+        Me.Button4 = New System.Windows.Forms.Button()
+        Me.Button3 = New System.Windows.Forms.Button()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.TextBox24 = New System.Windows.Forms.TextBox()
+        Me.TextBox23 = New System.Windows.Forms.TextBox()
+        Me.TextBox22 = New System.Windows.Forms.TextBox()
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.TextBox21 = New System.Windows.Forms.TextBox()
+        Me.Button2 = New System.Windows.Forms.Button()
+        Me.TextBox19 = New System.Windows.Forms.TextBox()
+        Me.TextBox18 = New System.Windows.Forms.TextBox()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.TextBox11 = New System.Windows.Forms.TextBox()
+        Me.TextBox10 = New System.Windows.Forms.TextBox()
+        Me.TextBox9 = New System.Windows.Forms.TextBox()
+        Me.TextBox8 = New System.Windows.Forms.TextBox()
+        Me.TextBox7 = New System.Windows.Forms.TextBox()
+        Me.TextBox6 = New System.Windows.Forms.TextBox()
+        Me.TextBox12 = New System.Windows.Forms.TextBox()
+        Me.TextBox17 = New System.Windows.Forms.TextBox()
+        Me.TextBox16 = New System.Windows.Forms.TextBox()
+        Me.TextBox15 = New System.Windows.Forms.TextBox()
+        Me.TextBox14 = New System.Windows.Forms.TextBox()
+        Me.TextBox13 = New System.Windows.Forms.TextBox()
+        Me.TextBox5 = New System.Windows.Forms.TextBox()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.TextBox2 = New System.Windows.Forms.TextBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.ComboBox15 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox14 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox13 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox12 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox11 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox10 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox9 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox8 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox7 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox6 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox5 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox4 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox3 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox2 = New System.Windows.Forms.ComboBox()
+        Me.ComboBox1 = New System.Windows.Forms.ComboBox()
+        Me.TextBox1 = New System.Windows.Forms.TextBox()
+        Me.Label31 = New System.Windows.Forms.Label()
+        Me.Label30 = New System.Windows.Forms.Label()
+        Me.TextBox50 = New System.Windows.Forms.TextBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.TextBox4 = New System.Windows.Forms.TextBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.TextBox3 = New System.Windows.Forms.TextBox()
+        Me.TextBox51 = New System.Windows.Forms.TextBox()
+        Me.ListBox2 = New System.Windows.Forms.ListBox()
+        Me.ListBox3 = New System.Windows.Forms.ListBox()
+        Me.Button52 = New System.Windows.Forms.Button()
+        Me.Button51 = New System.Windows.Forms.Button()
+        Me.Button50 = New System.Windows.Forms.Button()
+        Me.Button49 = New System.Windows.Forms.Button()
+        Me.Button48 = New System.Windows.Forms.Button()
+        Me.Button47 = New System.Windows.Forms.Button()
+        Me.Button46 = New System.Windows.Forms.Button()
+        Me.Button45 = New System.Windows.Forms.Button()
+        Me.Button44 = New System.Windows.Forms.Button()
+        Me.Button43 = New System.Windows.Forms.Button()
+        Me.Button42 = New System.Windows.Forms.Button()
+        Me.Button41 = New System.Windows.Forms.Button()
+        Me.Button40 = New System.Windows.Forms.Button()
+        Me.Button39 = New System.Windows.Forms.Button()
+        Me.Button38 = New System.Windows.Forms.Button()
+        Me.TextBox20 = New System.Windows.Forms.TextBox()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.Button21 = New System.Windows.Forms.Button()
+        Me.HaigoKind16 = New System.Windows.Forms.TextBox()
+        Me.TextBox26 = New System.Windows.Forms.TextBox()
+        Me.ComboBox16 = New System.Windows.Forms.ComboBox()
+        Me.Button22 = New System.Windows.Forms.Button()
+        Me.Button23 = New System.Windows.Forms.Button()
+        Me.HaigoKind17 = New System.Windows.Forms.TextBox()
+        Me.TextBox28 = New System.Windows.Forms.TextBox()
+        Me.ComboBox17 = New System.Windows.Forms.ComboBox()
+        Me.Button24 = New System.Windows.Forms.Button()
+        Me.Button25 = New System.Windows.Forms.Button()
+        Me.HaigoKind18 = New System.Windows.Forms.TextBox()
+        Me.TextBox30 = New System.Windows.Forms.TextBox()
+        Me.ComboBox18 = New System.Windows.Forms.ComboBox()
+        Me.Button26 = New System.Windows.Forms.Button()
+        Me.Button27 = New System.Windows.Forms.Button()
+        Me.HaigoKind19 = New System.Windows.Forms.TextBox()
+        Me.TextBox32 = New System.Windows.Forms.TextBox()
+        Me.ComboBox19 = New System.Windows.Forms.ComboBox()
+        Me.Button28 = New System.Windows.Forms.Button()
+        Me.Button29 = New System.Windows.Forms.Button()
+        Me.HaigoKind20 = New System.Windows.Forms.TextBox()
+        Me.TextBox34 = New System.Windows.Forms.TextBox()
+        Me.ComboBox20 = New System.Windows.Forms.ComboBox()
+        Me.Button30 = New System.Windows.Forms.Button()
+        Me.TreeView16 = New System.Windows.Forms.TreeView()
+        Me.TreeView17 = New System.Windows.Forms.TreeView()
+        Me.TreeView18 = New System.Windows.Forms.TreeView()
+        Me.TreeView19 = New System.Windows.Forms.TreeView()
+        Me.TreeView20 = New System.Windows.Forms.TreeView()
+        Me.Label9 = New System.Windows.Forms.Label()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'OpenFileDialog1
+        '
+        Me.OpenFileDialog1.Filter = "すべてのファイル|*|jpg|*.jpg|gif|*.gif|bmp|*.bmp"
+        Me.OpenFileDialog1.RestoreDirectory = True
+        Me.OpenFileDialog1.Title = "画像ファイルの選択"
+        '
+        'Label22
+        '
+        Me.Label22.AutoSize = True
+        Me.Label22.Location = New System.Drawing.Point(703, 17)
+        Me.Label22.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label22.Name = "Label22"
+        Me.Label22.Size = New System.Drawing.Size(37, 15)
+        Me.Label22.TabIndex = 1605
+        Me.Label22.Text = "分類"
+        '
+        'ComboBox29
+        '
+        Me.ComboBox29.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox29.FormattingEnabled = True
+        Me.ComboBox29.Location = New System.Drawing.Point(750, 14)
+        Me.ComboBox29.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox29.Name = "ComboBox29"
+        Me.ComboBox29.Size = New System.Drawing.Size(150, 23)
+        Me.ComboBox29.TabIndex = 2
+        '
+        'TreeView15
+        '
+        Me.TreeView15.Location = New System.Drawing.Point(598, 268)
+        Me.TreeView15.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView15.Name = "TreeView15"
+        Me.TreeView15.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView15.TabIndex = 1550
+        Me.TreeView15.Visible = False
+        '
+        'TreeView14
+        '
+        Me.TreeView14.Location = New System.Drawing.Point(598, 235)
+        Me.TreeView14.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView14.Name = "TreeView14"
+        Me.TreeView14.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView14.TabIndex = 1549
+        Me.TreeView14.Visible = False
+        '
+        'TreeView13
+        '
+        Me.TreeView13.Location = New System.Drawing.Point(598, 203)
+        Me.TreeView13.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView13.Name = "TreeView13"
+        Me.TreeView13.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView13.TabIndex = 1548
+        Me.TreeView13.Visible = False
+        '
+        'TreeView12
+        '
+        Me.TreeView12.Location = New System.Drawing.Point(598, 170)
+        Me.TreeView12.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView12.Name = "TreeView12"
+        Me.TreeView12.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView12.TabIndex = 1547
+        Me.TreeView12.Visible = False
+        '
+        'TreeView11
+        '
+        Me.TreeView11.Location = New System.Drawing.Point(598, 138)
+        Me.TreeView11.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView11.Name = "TreeView11"
+        Me.TreeView11.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView11.TabIndex = 1546
+        Me.TreeView11.Visible = False
+        '
+        'TreeView10
+        '
+        Me.TreeView10.Location = New System.Drawing.Point(598, 105)
+        Me.TreeView10.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView10.Name = "TreeView10"
+        Me.TreeView10.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView10.TabIndex = 1545
+        Me.TreeView10.Visible = False
+        '
+        'TreeView9
+        '
+        Me.TreeView9.Location = New System.Drawing.Point(598, 72)
+        Me.TreeView9.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView9.Name = "TreeView9"
+        Me.TreeView9.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView9.TabIndex = 1544
+        Me.TreeView9.Visible = False
+        '
+        'TreeView8
+        '
+        Me.TreeView8.Location = New System.Drawing.Point(640, 264)
+        Me.TreeView8.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView8.Name = "TreeView8"
+        Me.TreeView8.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView8.TabIndex = 1543
+        Me.TreeView8.Visible = False
+        '
+        'TreeView7
+        '
+        Me.TreeView7.Location = New System.Drawing.Point(639, 233)
+        Me.TreeView7.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView7.Name = "TreeView7"
+        Me.TreeView7.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView7.TabIndex = 1542
+        Me.TreeView7.Visible = False
+        '
+        'TreeView6
+        '
+        Me.TreeView6.Location = New System.Drawing.Point(639, 199)
+        Me.TreeView6.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView6.Name = "TreeView6"
+        Me.TreeView6.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView6.TabIndex = 1541
+        Me.TreeView6.Visible = False
+        '
+        'TreeView5
+        '
+        Me.TreeView5.Location = New System.Drawing.Point(639, 168)
+        Me.TreeView5.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView5.Name = "TreeView5"
+        Me.TreeView5.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView5.TabIndex = 1540
+        Me.TreeView5.Visible = False
+        '
+        'TreeView4
+        '
+        Me.TreeView4.Location = New System.Drawing.Point(639, 134)
+        Me.TreeView4.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView4.Name = "TreeView4"
+        Me.TreeView4.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView4.TabIndex = 1539
+        Me.TreeView4.Visible = False
+        '
+        'TreeView3
+        '
+        Me.TreeView3.Location = New System.Drawing.Point(639, 99)
+        Me.TreeView3.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView3.Name = "TreeView3"
+        Me.TreeView3.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView3.TabIndex = 1538
+        Me.TreeView3.Visible = False
+        '
+        'TreeView2
+        '
+        Me.TreeView2.Location = New System.Drawing.Point(639, 68)
+        Me.TreeView2.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView2.Name = "TreeView2"
+        Me.TreeView2.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView2.TabIndex = 1537
+        Me.TreeView2.Visible = False
+        '
+        'TreeView1
+        '
+        Me.TreeView1.Location = New System.Drawing.Point(639, 34)
+        Me.TreeView1.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView1.Name = "TreeView1"
+        Me.TreeView1.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView1.TabIndex = 4
+        Me.TreeView1.Visible = False
+        '
+        'Button20
+        '
+        Me.Button20.Location = New System.Drawing.Point(345, 537)
+        Me.Button20.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button20.Name = "Button20"
+        Me.Button20.Size = New System.Drawing.Size(24, 25)
+        Me.Button20.TabIndex = 76
+        Me.Button20.Text = "T"
+        Me.Button20.UseVisualStyleBackColor = True
+        '
+        'Button19
+        '
+        Me.Button19.Location = New System.Drawing.Point(345, 504)
+        Me.Button19.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button19.Name = "Button19"
+        Me.Button19.Size = New System.Drawing.Size(24, 25)
+        Me.Button19.TabIndex = 71
+        Me.Button19.Text = "T"
+        Me.Button19.UseVisualStyleBackColor = True
+        '
+        'Button18
+        '
+        Me.Button18.Location = New System.Drawing.Point(345, 471)
+        Me.Button18.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button18.Name = "Button18"
+        Me.Button18.Size = New System.Drawing.Size(24, 25)
+        Me.Button18.TabIndex = 66
+        Me.Button18.Text = "T"
+        Me.Button18.UseVisualStyleBackColor = True
+        '
+        'Button17
+        '
+        Me.Button17.Location = New System.Drawing.Point(345, 438)
+        Me.Button17.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button17.Name = "Button17"
+        Me.Button17.Size = New System.Drawing.Size(24, 25)
+        Me.Button17.TabIndex = 61
+        Me.Button17.Text = "T"
+        Me.Button17.UseVisualStyleBackColor = True
+        '
+        'Button16
+        '
+        Me.Button16.Location = New System.Drawing.Point(345, 405)
+        Me.Button16.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button16.Name = "Button16"
+        Me.Button16.Size = New System.Drawing.Size(24, 25)
+        Me.Button16.TabIndex = 56
+        Me.Button16.Text = "T"
+        Me.Button16.UseVisualStyleBackColor = True
+        '
+        'Button15
+        '
+        Me.Button15.Location = New System.Drawing.Point(345, 372)
+        Me.Button15.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button15.Name = "Button15"
+        Me.Button15.Size = New System.Drawing.Size(24, 25)
+        Me.Button15.TabIndex = 51
+        Me.Button15.Text = "T"
+        Me.Button15.UseVisualStyleBackColor = True
+        '
+        'Button14
+        '
+        Me.Button14.Location = New System.Drawing.Point(345, 339)
+        Me.Button14.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button14.Name = "Button14"
+        Me.Button14.Size = New System.Drawing.Size(24, 25)
+        Me.Button14.TabIndex = 46
+        Me.Button14.Text = "T"
+        Me.Button14.UseVisualStyleBackColor = True
+        '
+        'Button13
+        '
+        Me.Button13.Location = New System.Drawing.Point(345, 306)
+        Me.Button13.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button13.Name = "Button13"
+        Me.Button13.Size = New System.Drawing.Size(24, 25)
+        Me.Button13.TabIndex = 41
+        Me.Button13.Text = "T"
+        Me.Button13.UseVisualStyleBackColor = True
+        '
+        'Button12
+        '
+        Me.Button12.Location = New System.Drawing.Point(345, 273)
+        Me.Button12.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button12.Name = "Button12"
+        Me.Button12.Size = New System.Drawing.Size(24, 25)
+        Me.Button12.TabIndex = 36
+        Me.Button12.Text = "T"
+        Me.Button12.UseVisualStyleBackColor = True
+        '
+        'Button11
+        '
+        Me.Button11.Location = New System.Drawing.Point(345, 240)
+        Me.Button11.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button11.Name = "Button11"
+        Me.Button11.Size = New System.Drawing.Size(24, 25)
+        Me.Button11.TabIndex = 31
+        Me.Button11.Text = "T"
+        Me.Button11.UseVisualStyleBackColor = True
+        '
+        'Button10
+        '
+        Me.Button10.Location = New System.Drawing.Point(345, 207)
+        Me.Button10.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button10.Name = "Button10"
+        Me.Button10.Size = New System.Drawing.Size(24, 25)
+        Me.Button10.TabIndex = 26
+        Me.Button10.Text = "T"
+        Me.Button10.UseVisualStyleBackColor = True
+        '
+        'Button9
+        '
+        Me.Button9.Location = New System.Drawing.Point(345, 174)
+        Me.Button9.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button9.Name = "Button9"
+        Me.Button9.Size = New System.Drawing.Size(24, 25)
+        Me.Button9.TabIndex = 21
+        Me.Button9.Text = "T"
+        Me.Button9.UseVisualStyleBackColor = True
+        '
+        'Button8
+        '
+        Me.Button8.Location = New System.Drawing.Point(345, 141)
+        Me.Button8.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button8.Name = "Button8"
+        Me.Button8.Size = New System.Drawing.Size(24, 25)
+        Me.Button8.TabIndex = 16
+        Me.Button8.Text = "T"
+        Me.Button8.UseVisualStyleBackColor = True
+        '
+        'Button7
+        '
+        Me.Button7.Location = New System.Drawing.Point(345, 108)
+        Me.Button7.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button7.Name = "Button7"
+        Me.Button7.Size = New System.Drawing.Size(24, 25)
+        Me.Button7.TabIndex = 11
+        Me.Button7.Text = "T"
+        Me.Button7.UseVisualStyleBackColor = True
+        '
+        'Button6
+        '
+        Me.Button6.Location = New System.Drawing.Point(345, 75)
+        Me.Button6.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button6.Name = "Button6"
+        Me.Button6.Size = New System.Drawing.Size(24, 25)
+        Me.Button6.TabIndex = 6
+        Me.Button6.Text = "T"
+        Me.Button6.UseVisualStyleBackColor = True
+        '
+        'RadioButton2
+        '
+        Me.RadioButton2.AutoSize = True
+        Me.RadioButton2.Checked = True
+        Me.RadioButton2.Location = New System.Drawing.Point(419, 50)
+        Me.RadioButton2.Margin = New System.Windows.Forms.Padding(4)
+        Me.RadioButton2.Name = "RadioButton2"
+        Me.RadioButton2.Size = New System.Drawing.Size(35, 19)
+        Me.RadioButton2.TabIndex = 114
+        Me.RadioButton2.TabStop = True
+        Me.RadioButton2.Text = "g"
+        Me.RadioButton2.UseVisualStyleBackColor = True
+        '
+        'RadioButton1
+        '
+        Me.RadioButton1.AutoSize = True
+        Me.RadioButton1.Location = New System.Drawing.Point(384, 49)
+        Me.RadioButton1.Margin = New System.Windows.Forms.Padding(4)
+        Me.RadioButton1.Name = "RadioButton1"
+        Me.RadioButton1.Size = New System.Drawing.Size(36, 19)
+        Me.RadioButton1.TabIndex = 113
+        Me.RadioButton1.Text = "%"
+        Me.RadioButton1.UseVisualStyleBackColor = True
+        '
+        'ListBox1
+        '
+        Me.ListBox1.FormattingEnabled = True
+        Me.ListBox1.ItemHeight = 15
+        Me.ListBox1.Location = New System.Drawing.Point(419, 87)
+        Me.ListBox1.Margin = New System.Windows.Forms.Padding(4)
+        Me.ListBox1.Name = "ListBox1"
+        Me.ListBox1.Size = New System.Drawing.Size(89, 64)
+        Me.ListBox1.Sorted = True
+        Me.ListBox1.TabIndex = 1485
+        Me.ListBox1.TabStop = False
+        Me.ListBox1.Visible = False
+        '
+        'Button5
+        '
+        Me.Button5.Location = New System.Drawing.Point(609, 689)
+        Me.Button5.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button5.Name = "Button5"
+        Me.Button5.Size = New System.Drawing.Size(127, 29)
+        Me.Button5.TabIndex = 111
+        Me.Button5.Text = "リセット(&R)"
+        Me.Button5.UseVisualStyleBackColor = True
+        '
+        'Label23
+        '
+        Me.Label23.AutoSize = True
+        Me.Label23.Location = New System.Drawing.Point(35, 50)
+        Me.Label23.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label23.Name = "Label23"
+        Me.Label23.Size = New System.Drawing.Size(67, 15)
+        Me.Label23.TabIndex = 1483
+        Me.Label23.Text = "材料種別"
+        '
+        'HaigoKind15
+        '
+        Me.HaigoKind15.Location = New System.Drawing.Point(42, 537)
+        Me.HaigoKind15.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind15.Name = "HaigoKind15"
+        Me.HaigoKind15.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind15.TabIndex = 73
+        '
+        'HaigoKind14
+        '
+        Me.HaigoKind14.Location = New System.Drawing.Point(42, 504)
+        Me.HaigoKind14.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind14.Name = "HaigoKind14"
+        Me.HaigoKind14.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind14.TabIndex = 68
+        '
+        'HaigoKind13
+        '
+        Me.HaigoKind13.Location = New System.Drawing.Point(42, 471)
+        Me.HaigoKind13.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind13.Name = "HaigoKind13"
+        Me.HaigoKind13.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind13.TabIndex = 63
+        '
+        'HaigoKind12
+        '
+        Me.HaigoKind12.Location = New System.Drawing.Point(42, 438)
+        Me.HaigoKind12.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind12.Name = "HaigoKind12"
+        Me.HaigoKind12.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind12.TabIndex = 58
+        '
+        'HaigoKind11
+        '
+        Me.HaigoKind11.Location = New System.Drawing.Point(42, 405)
+        Me.HaigoKind11.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind11.Name = "HaigoKind11"
+        Me.HaigoKind11.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind11.TabIndex = 53
+        '
+        'HaigoKind10
+        '
+        Me.HaigoKind10.Location = New System.Drawing.Point(42, 372)
+        Me.HaigoKind10.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind10.Name = "HaigoKind10"
+        Me.HaigoKind10.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind10.TabIndex = 48
+        '
+        'HaigoKind9
+        '
+        Me.HaigoKind9.Location = New System.Drawing.Point(42, 339)
+        Me.HaigoKind9.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind9.Name = "HaigoKind9"
+        Me.HaigoKind9.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind9.TabIndex = 43
+        '
+        'HaigoKind8
+        '
+        Me.HaigoKind8.Location = New System.Drawing.Point(42, 306)
+        Me.HaigoKind8.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind8.Name = "HaigoKind8"
+        Me.HaigoKind8.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind8.TabIndex = 38
+        '
+        'HaigoKind7
+        '
+        Me.HaigoKind7.Location = New System.Drawing.Point(42, 273)
+        Me.HaigoKind7.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind7.Name = "HaigoKind7"
+        Me.HaigoKind7.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind7.TabIndex = 33
+        '
+        'HaigoKind6
+        '
+        Me.HaigoKind6.Location = New System.Drawing.Point(42, 240)
+        Me.HaigoKind6.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind6.Name = "HaigoKind6"
+        Me.HaigoKind6.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind6.TabIndex = 28
+        '
+        'HaigoKind5
+        '
+        Me.HaigoKind5.Location = New System.Drawing.Point(42, 207)
+        Me.HaigoKind5.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind5.Name = "HaigoKind5"
+        Me.HaigoKind5.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind5.TabIndex = 23
+        '
+        'HaigoKind4
+        '
+        Me.HaigoKind4.Location = New System.Drawing.Point(42, 174)
+        Me.HaigoKind4.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind4.Name = "HaigoKind4"
+        Me.HaigoKind4.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind4.TabIndex = 18
+        '
+        'HaigoKind3
+        '
+        Me.HaigoKind3.Location = New System.Drawing.Point(42, 141)
+        Me.HaigoKind3.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind3.Name = "HaigoKind3"
+        Me.HaigoKind3.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind3.TabIndex = 13
+        '
+        'HaigoKind2
+        '
+        Me.HaigoKind2.Location = New System.Drawing.Point(42, 108)
+        Me.HaigoKind2.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind2.Name = "HaigoKind2"
+        Me.HaigoKind2.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind2.TabIndex = 8
+        '
+        'HaigoKind1
+        '
+        Me.HaigoKind1.Location = New System.Drawing.Point(42, 75)
+        Me.HaigoKind1.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind1.Name = "HaigoKind1"
+        Me.HaigoKind1.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind1.TabIndex = 3
+        '
+        'Button4
+        '
+        Me.Button4.Location = New System.Drawing.Point(714, 621)
+        Me.Button4.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button4.Name = "Button4"
+        Me.Button4.Size = New System.Drawing.Size(163, 29)
+        Me.Button4.TabIndex = 109
+        Me.Button4.Text = "画像ファイルの削除(&N)"
+        Me.Button4.UseVisualStyleBackColor = True
+        '
+        'Button3
+        '
+        Me.Button3.Location = New System.Drawing.Point(750, 688)
+        Me.Button3.Margin = New System.Windows.Forms.Padding(4, 4, 30, 30)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(127, 29)
+        Me.Button3.TabIndex = 112
+        Me.Button3.Text = "閉じる(&C)"
+        Me.Button3.UseVisualStyleBackColor = True
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Location = New System.Drawing.Point(487, 498)
+        Me.Label7.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(37, 15)
+        Me.Label7.TabIndex = 1435
+        Me.Label7.Text = "画像"
+        '
+        'TextBox24
+        '
+        Me.TextBox24.Location = New System.Drawing.Point(429, 531)
+        Me.TextBox24.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox24.Name = "TextBox24"
+        Me.TextBox24.Size = New System.Drawing.Size(80, 22)
+        Me.TextBox24.TabIndex = 1434
+        Me.TextBox24.TabStop = False
+        Me.TextBox24.Visible = False
+        '
+        'TextBox23
+        '
+        Me.TextBox23.Location = New System.Drawing.Point(429, 508)
+        Me.TextBox23.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox23.Name = "TextBox23"
+        Me.TextBox23.Size = New System.Drawing.Size(80, 22)
+        Me.TextBox23.TabIndex = 1433
+        Me.TextBox23.TabStop = False
+        Me.TextBox23.Visible = False
+        '
+        'TextBox22
+        '
+        Me.TextBox22.Location = New System.Drawing.Point(429, 481)
+        Me.TextBox22.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox22.Name = "TextBox22"
+        Me.TextBox22.Size = New System.Drawing.Size(80, 22)
+        Me.TextBox22.TabIndex = 1432
+        Me.TextBox22.TabStop = False
+        Me.TextBox22.Visible = False
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.PictureBox1.Location = New System.Drawing.Point(534, 538)
+        Me.PictureBox1.Margin = New System.Windows.Forms.Padding(4)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(119, 112)
+        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.Zoom
+        Me.PictureBox1.TabIndex = 1431
+        Me.PictureBox1.TabStop = False
+        '
+        'TextBox21
+        '
+        Me.TextBox21.Location = New System.Drawing.Point(419, 596)
+        Me.TextBox21.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox21.Name = "TextBox21"
+        Me.TextBox21.Size = New System.Drawing.Size(137, 22)
+        Me.TextBox21.TabIndex = 78
+        Me.TextBox21.TabStop = False
+        Me.TextBox21.Visible = False
+        '
+        'Button2
+        '
+        Me.Button2.Location = New System.Drawing.Point(714, 584)
+        Me.Button2.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(163, 29)
+        Me.Button2.TabIndex = 108
+        Me.Button2.Text = "画像ファイルの選択(&G)"
+        Me.Button2.UseVisualStyleBackColor = True
+        '
+        'TextBox19
+        '
+        Me.TextBox19.Location = New System.Drawing.Point(372, 538)
+        Me.TextBox19.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox19.Name = "TextBox19"
+        Me.TextBox19.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox19.TabIndex = 77
+        '
+        'TextBox18
+        '
+        Me.TextBox18.Location = New System.Drawing.Point(372, 505)
+        Me.TextBox18.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox18.Name = "TextBox18"
+        Me.TextBox18.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox18.TabIndex = 72
+        '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(468, 688)
+        Me.Button1.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(127, 29)
+        Me.Button1.TabIndex = 110
+        Me.Button1.Text = "登録(&S)"
+        Me.Button1.UseVisualStyleBackColor = True
+        '
+        'TextBox11
+        '
+        Me.TextBox11.Location = New System.Drawing.Point(372, 274)
+        Me.TextBox11.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox11.Name = "TextBox11"
+        Me.TextBox11.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox11.TabIndex = 37
+        '
+        'TextBox10
+        '
+        Me.TextBox10.Location = New System.Drawing.Point(372, 241)
+        Me.TextBox10.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox10.Name = "TextBox10"
+        Me.TextBox10.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox10.TabIndex = 32
+        '
+        'TextBox9
+        '
+        Me.TextBox9.Location = New System.Drawing.Point(372, 208)
+        Me.TextBox9.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox9.Name = "TextBox9"
+        Me.TextBox9.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox9.TabIndex = 27
+        '
+        'TextBox8
+        '
+        Me.TextBox8.Location = New System.Drawing.Point(372, 175)
+        Me.TextBox8.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox8.Name = "TextBox8"
+        Me.TextBox8.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox8.TabIndex = 22
+        '
+        'TextBox7
+        '
+        Me.TextBox7.Location = New System.Drawing.Point(372, 142)
+        Me.TextBox7.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox7.Name = "TextBox7"
+        Me.TextBox7.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox7.TabIndex = 17
+        '
+        'TextBox6
+        '
+        Me.TextBox6.Location = New System.Drawing.Point(372, 109)
+        Me.TextBox6.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox6.Name = "TextBox6"
+        Me.TextBox6.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox6.TabIndex = 12
+        '
+        'TextBox12
+        '
+        Me.TextBox12.Location = New System.Drawing.Point(372, 307)
+        Me.TextBox12.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox12.Name = "TextBox12"
+        Me.TextBox12.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox12.TabIndex = 42
+        '
+        'TextBox17
+        '
+        Me.TextBox17.Location = New System.Drawing.Point(372, 472)
+        Me.TextBox17.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox17.Name = "TextBox17"
+        Me.TextBox17.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox17.TabIndex = 67
+        '
+        'TextBox16
+        '
+        Me.TextBox16.Location = New System.Drawing.Point(372, 439)
+        Me.TextBox16.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox16.Name = "TextBox16"
+        Me.TextBox16.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox16.TabIndex = 62
+        '
+        'TextBox15
+        '
+        Me.TextBox15.Location = New System.Drawing.Point(372, 406)
+        Me.TextBox15.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox15.Name = "TextBox15"
+        Me.TextBox15.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox15.TabIndex = 57
+        '
+        'TextBox14
+        '
+        Me.TextBox14.Location = New System.Drawing.Point(372, 373)
+        Me.TextBox14.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox14.Name = "TextBox14"
+        Me.TextBox14.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox14.TabIndex = 52
+        '
+        'TextBox13
+        '
+        Me.TextBox13.Location = New System.Drawing.Point(372, 340)
+        Me.TextBox13.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox13.Name = "TextBox13"
+        Me.TextBox13.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox13.TabIndex = 47
+        '
+        'TextBox5
+        '
+        Me.TextBox5.Location = New System.Drawing.Point(372, 77)
+        Me.TextBox5.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox5.Name = "TextBox5"
+        Me.TextBox5.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox5.TabIndex = 7
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(110, 51)
+        Me.Label5.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(37, 15)
+        Me.Label5.TabIndex = 1428
+        Me.Label5.Text = "材料"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(339, 16)
+        Me.Label2.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(148, 15)
+        Me.Label2.TabIndex = 1425
+        Me.Label2.Text = "ジカセイゲンザイリョウメイ"
+        '
+        'TextBox2
+        '
+        Me.TextBox2.Location = New System.Drawing.Point(495, 13)
+        Me.TextBox2.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox2.Name = "TextBox2"
+        Me.TextBox2.Size = New System.Drawing.Size(200, 22)
+        Me.TextBox2.TabIndex = 1
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(13, 17)
+        Me.Label1.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(112, 15)
+        Me.Label1.TabIndex = 1424
+        Me.Label1.Text = "自家製原材料名"
+        '
+        'ComboBox15
+        '
+        Me.ComboBox15.DropDownHeight = 400
+        Me.ComboBox15.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox15.DropDownWidth = 200
+        Me.ComboBox15.FormattingEnabled = True
+        Me.ComboBox15.IntegralHeight = False
+        Me.ComboBox15.Location = New System.Drawing.Point(106, 537)
+        Me.ComboBox15.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox15.Name = "ComboBox15"
+        Me.ComboBox15.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox15.TabIndex = 74
+        '
+        'ComboBox14
+        '
+        Me.ComboBox14.DropDownHeight = 400
+        Me.ComboBox14.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox14.DropDownWidth = 200
+        Me.ComboBox14.FormattingEnabled = True
+        Me.ComboBox14.IntegralHeight = False
+        Me.ComboBox14.Location = New System.Drawing.Point(106, 504)
+        Me.ComboBox14.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox14.Name = "ComboBox14"
+        Me.ComboBox14.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox14.TabIndex = 69
+        '
+        'ComboBox13
+        '
+        Me.ComboBox13.DropDownHeight = 400
+        Me.ComboBox13.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox13.DropDownWidth = 200
+        Me.ComboBox13.FormattingEnabled = True
+        Me.ComboBox13.IntegralHeight = False
+        Me.ComboBox13.Location = New System.Drawing.Point(106, 471)
+        Me.ComboBox13.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox13.Name = "ComboBox13"
+        Me.ComboBox13.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox13.TabIndex = 64
+        '
+        'ComboBox12
+        '
+        Me.ComboBox12.DropDownHeight = 400
+        Me.ComboBox12.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox12.DropDownWidth = 200
+        Me.ComboBox12.FormattingEnabled = True
+        Me.ComboBox12.IntegralHeight = False
+        Me.ComboBox12.Location = New System.Drawing.Point(106, 438)
+        Me.ComboBox12.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox12.Name = "ComboBox12"
+        Me.ComboBox12.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox12.TabIndex = 59
+        '
+        'ComboBox11
+        '
+        Me.ComboBox11.DropDownHeight = 400
+        Me.ComboBox11.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox11.DropDownWidth = 200
+        Me.ComboBox11.FormattingEnabled = True
+        Me.ComboBox11.IntegralHeight = False
+        Me.ComboBox11.Location = New System.Drawing.Point(106, 405)
+        Me.ComboBox11.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox11.Name = "ComboBox11"
+        Me.ComboBox11.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox11.TabIndex = 54
+        '
+        'ComboBox10
+        '
+        Me.ComboBox10.DropDownHeight = 400
+        Me.ComboBox10.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox10.DropDownWidth = 200
+        Me.ComboBox10.FormattingEnabled = True
+        Me.ComboBox10.IntegralHeight = False
+        Me.ComboBox10.Location = New System.Drawing.Point(106, 372)
+        Me.ComboBox10.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox10.Name = "ComboBox10"
+        Me.ComboBox10.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox10.TabIndex = 49
+        '
+        'ComboBox9
+        '
+        Me.ComboBox9.DropDownHeight = 400
+        Me.ComboBox9.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox9.DropDownWidth = 200
+        Me.ComboBox9.FormattingEnabled = True
+        Me.ComboBox9.IntegralHeight = False
+        Me.ComboBox9.Location = New System.Drawing.Point(106, 339)
+        Me.ComboBox9.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox9.Name = "ComboBox9"
+        Me.ComboBox9.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox9.TabIndex = 44
+        '
+        'ComboBox8
+        '
+        Me.ComboBox8.DropDownHeight = 400
+        Me.ComboBox8.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox8.DropDownWidth = 200
+        Me.ComboBox8.FormattingEnabled = True
+        Me.ComboBox8.IntegralHeight = False
+        Me.ComboBox8.Location = New System.Drawing.Point(106, 306)
+        Me.ComboBox8.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox8.Name = "ComboBox8"
+        Me.ComboBox8.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox8.TabIndex = 39
+        '
+        'ComboBox7
+        '
+        Me.ComboBox7.DropDownHeight = 400
+        Me.ComboBox7.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox7.DropDownWidth = 200
+        Me.ComboBox7.FormattingEnabled = True
+        Me.ComboBox7.IntegralHeight = False
+        Me.ComboBox7.Location = New System.Drawing.Point(106, 273)
+        Me.ComboBox7.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox7.Name = "ComboBox7"
+        Me.ComboBox7.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox7.TabIndex = 34
+        '
+        'ComboBox6
+        '
+        Me.ComboBox6.DropDownHeight = 400
+        Me.ComboBox6.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox6.DropDownWidth = 200
+        Me.ComboBox6.FormattingEnabled = True
+        Me.ComboBox6.IntegralHeight = False
+        Me.ComboBox6.Location = New System.Drawing.Point(106, 240)
+        Me.ComboBox6.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox6.Name = "ComboBox6"
+        Me.ComboBox6.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox6.TabIndex = 29
+        '
+        'ComboBox5
+        '
+        Me.ComboBox5.DropDownHeight = 400
+        Me.ComboBox5.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox5.DropDownWidth = 200
+        Me.ComboBox5.FormattingEnabled = True
+        Me.ComboBox5.IntegralHeight = False
+        Me.ComboBox5.Location = New System.Drawing.Point(106, 207)
+        Me.ComboBox5.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox5.Name = "ComboBox5"
+        Me.ComboBox5.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox5.TabIndex = 24
+        '
+        'ComboBox4
+        '
+        Me.ComboBox4.DropDownHeight = 400
+        Me.ComboBox4.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox4.DropDownWidth = 200
+        Me.ComboBox4.FormattingEnabled = True
+        Me.ComboBox4.IntegralHeight = False
+        Me.ComboBox4.Location = New System.Drawing.Point(106, 174)
+        Me.ComboBox4.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox4.Name = "ComboBox4"
+        Me.ComboBox4.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox4.TabIndex = 19
+        '
+        'ComboBox3
+        '
+        Me.ComboBox3.DropDownHeight = 400
+        Me.ComboBox3.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox3.DropDownWidth = 200
+        Me.ComboBox3.FormattingEnabled = True
+        Me.ComboBox3.IntegralHeight = False
+        Me.ComboBox3.Location = New System.Drawing.Point(106, 141)
+        Me.ComboBox3.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox3.Name = "ComboBox3"
+        Me.ComboBox3.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox3.TabIndex = 14
+        '
+        'ComboBox2
+        '
+        Me.ComboBox2.DropDownHeight = 400
+        Me.ComboBox2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox2.DropDownWidth = 200
+        Me.ComboBox2.FormattingEnabled = True
+        Me.ComboBox2.IntegralHeight = False
+        Me.ComboBox2.Location = New System.Drawing.Point(106, 108)
+        Me.ComboBox2.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox2.Name = "ComboBox2"
+        Me.ComboBox2.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox2.TabIndex = 9
+        '
+        'ComboBox1
+        '
+        Me.ComboBox1.DropDownHeight = 400
+        Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox1.DropDownWidth = 200
+        Me.ComboBox1.FormattingEnabled = True
+        Me.ComboBox1.IntegralHeight = False
+        Me.ComboBox1.Location = New System.Drawing.Point(106, 75)
+        Me.ComboBox1.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox1.Name = "ComboBox1"
+        Me.ComboBox1.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox1.TabIndex = 4
+        '
+        'TextBox1
+        '
+        Me.TextBox1.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.Suggest
+        Me.TextBox1.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.RecentlyUsedList
+        Me.TextBox1.Location = New System.Drawing.Point(133, 14)
+        Me.TextBox1.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.Size = New System.Drawing.Size(200, 22)
+        Me.TextBox1.TabIndex = 0
+        '
+        'Label31
+        '
+        Me.Label31.AutoSize = True
+        Me.Label31.Location = New System.Drawing.Point(488, 363)
+        Me.Label31.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label31.Name = "Label31"
+        Me.Label31.Size = New System.Drawing.Size(37, 15)
+        Me.Label31.TabIndex = 1609
+        Me.Label31.Text = "備考"
+        '
+        'Label30
+        '
+        Me.Label30.AutoSize = True
+        Me.Label30.Location = New System.Drawing.Point(446, 268)
+        Me.Label30.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label30.Name = "Label30"
+        Me.Label30.Size = New System.Drawing.Size(79, 15)
+        Me.Label30.TabIndex = 1607
+        Me.Label30.Text = "製法の要点"
+        '
+        'TextBox50
+        '
+        Me.TextBox50.Location = New System.Drawing.Point(533, 264)
+        Me.TextBox50.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox50.Multiline = True
+        Me.TextBox50.Name = "TextBox50"
+        Me.TextBox50.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.TextBox50.Size = New System.Drawing.Size(345, 88)
+        Me.TextBox50.TabIndex = 105
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(488, 168)
+        Me.Label4.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(37, 15)
+        Me.Label4.TabIndex = 1427
+        Me.Label4.Text = "工程"
+        '
+        'TextBox4
+        '
+        Me.TextBox4.Location = New System.Drawing.Point(534, 168)
+        Me.TextBox4.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox4.Multiline = True
+        Me.TextBox4.Name = "TextBox4"
+        Me.TextBox4.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.TextBox4.Size = New System.Drawing.Size(345, 88)
+        Me.TextBox4.TabIndex = 104
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(472, 72)
+        Me.Label3.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(52, 15)
+        Me.Label3.TabIndex = 1426
+        Me.Label3.Text = "説明文"
+        '
+        'TextBox3
+        '
+        Me.TextBox3.Location = New System.Drawing.Point(534, 72)
+        Me.TextBox3.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox3.Multiline = True
+        Me.TextBox3.Name = "TextBox3"
+        Me.TextBox3.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.TextBox3.Size = New System.Drawing.Size(345, 88)
+        Me.TextBox3.TabIndex = 103
+        '
+        'TextBox51
+        '
+        Me.TextBox51.Location = New System.Drawing.Point(533, 360)
+        Me.TextBox51.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox51.Multiline = True
+        Me.TextBox51.Name = "TextBox51"
+        Me.TextBox51.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.TextBox51.Size = New System.Drawing.Size(345, 88)
+        Me.TextBox51.TabIndex = 106
+        '
+        'ListBox2
+        '
+        Me.ListBox2.FormattingEnabled = True
+        Me.ListBox2.ItemHeight = 15
+        Me.ListBox2.Location = New System.Drawing.Point(419, 160)
+        Me.ListBox2.Margin = New System.Windows.Forms.Padding(4)
+        Me.ListBox2.Name = "ListBox2"
+        Me.ListBox2.Size = New System.Drawing.Size(89, 64)
+        Me.ListBox2.TabIndex = 1602
+        Me.ListBox2.TabStop = False
+        Me.ListBox2.Visible = False
+        '
+        'ListBox3
+        '
+        Me.ListBox3.FormattingEnabled = True
+        Me.ListBox3.ItemHeight = 15
+        Me.ListBox3.Location = New System.Drawing.Point(419, 234)
+        Me.ListBox3.Margin = New System.Windows.Forms.Padding(4)
+        Me.ListBox3.Name = "ListBox3"
+        Me.ListBox3.Size = New System.Drawing.Size(88, 64)
+        Me.ListBox3.TabIndex = 1603
+        Me.ListBox3.TabStop = False
+        Me.ListBox3.Visible = False
+        '
+        'Button52
+        '
+        Me.Button52.Location = New System.Drawing.Point(319, 537)
+        Me.Button52.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button52.Name = "Button52"
+        Me.Button52.Size = New System.Drawing.Size(24, 25)
+        Me.Button52.TabIndex = 75
+        Me.Button52.Text = "S"
+        Me.Button52.UseVisualStyleBackColor = True
+        '
+        'Button51
+        '
+        Me.Button51.Location = New System.Drawing.Point(319, 504)
+        Me.Button51.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button51.Name = "Button51"
+        Me.Button51.Size = New System.Drawing.Size(24, 25)
+        Me.Button51.TabIndex = 70
+        Me.Button51.Text = "S"
+        Me.Button51.UseVisualStyleBackColor = True
+        '
+        'Button50
+        '
+        Me.Button50.Location = New System.Drawing.Point(319, 471)
+        Me.Button50.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button50.Name = "Button50"
+        Me.Button50.Size = New System.Drawing.Size(24, 25)
+        Me.Button50.TabIndex = 65
+        Me.Button50.Text = "S"
+        Me.Button50.UseVisualStyleBackColor = True
+        '
+        'Button49
+        '
+        Me.Button49.Location = New System.Drawing.Point(319, 438)
+        Me.Button49.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button49.Name = "Button49"
+        Me.Button49.Size = New System.Drawing.Size(24, 25)
+        Me.Button49.TabIndex = 60
+        Me.Button49.Text = "S"
+        Me.Button49.UseVisualStyleBackColor = True
+        '
+        'Button48
+        '
+        Me.Button48.Location = New System.Drawing.Point(319, 405)
+        Me.Button48.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button48.Name = "Button48"
+        Me.Button48.Size = New System.Drawing.Size(24, 25)
+        Me.Button48.TabIndex = 55
+        Me.Button48.Text = "S"
+        Me.Button48.UseVisualStyleBackColor = True
+        '
+        'Button47
+        '
+        Me.Button47.Location = New System.Drawing.Point(319, 372)
+        Me.Button47.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button47.Name = "Button47"
+        Me.Button47.Size = New System.Drawing.Size(24, 25)
+        Me.Button47.TabIndex = 50
+        Me.Button47.Text = "S"
+        Me.Button47.UseVisualStyleBackColor = True
+        '
+        'Button46
+        '
+        Me.Button46.Location = New System.Drawing.Point(319, 339)
+        Me.Button46.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button46.Name = "Button46"
+        Me.Button46.Size = New System.Drawing.Size(24, 25)
+        Me.Button46.TabIndex = 45
+        Me.Button46.Text = "S"
+        Me.Button46.UseVisualStyleBackColor = True
+        '
+        'Button45
+        '
+        Me.Button45.Location = New System.Drawing.Point(319, 306)
+        Me.Button45.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button45.Name = "Button45"
+        Me.Button45.Size = New System.Drawing.Size(24, 25)
+        Me.Button45.TabIndex = 40
+        Me.Button45.Text = "S"
+        Me.Button45.UseVisualStyleBackColor = True
+        '
+        'Button44
+        '
+        Me.Button44.Location = New System.Drawing.Point(319, 273)
+        Me.Button44.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button44.Name = "Button44"
+        Me.Button44.Size = New System.Drawing.Size(24, 25)
+        Me.Button44.TabIndex = 35
+        Me.Button44.Text = "S"
+        Me.Button44.UseVisualStyleBackColor = True
+        '
+        'Button43
+        '
+        Me.Button43.Location = New System.Drawing.Point(319, 240)
+        Me.Button43.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button43.Name = "Button43"
+        Me.Button43.Size = New System.Drawing.Size(24, 25)
+        Me.Button43.TabIndex = 30
+        Me.Button43.Text = "S"
+        Me.Button43.UseVisualStyleBackColor = True
+        '
+        'Button42
+        '
+        Me.Button42.Location = New System.Drawing.Point(319, 207)
+        Me.Button42.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button42.Name = "Button42"
+        Me.Button42.Size = New System.Drawing.Size(24, 25)
+        Me.Button42.TabIndex = 25
+        Me.Button42.Text = "S"
+        Me.Button42.UseVisualStyleBackColor = True
+        '
+        'Button41
+        '
+        Me.Button41.Location = New System.Drawing.Point(319, 174)
+        Me.Button41.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button41.Name = "Button41"
+        Me.Button41.Size = New System.Drawing.Size(24, 25)
+        Me.Button41.TabIndex = 20
+        Me.Button41.Text = "S"
+        Me.Button41.UseVisualStyleBackColor = True
+        '
+        'Button40
+        '
+        Me.Button40.Location = New System.Drawing.Point(319, 141)
+        Me.Button40.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button40.Name = "Button40"
+        Me.Button40.Size = New System.Drawing.Size(24, 25)
+        Me.Button40.TabIndex = 15
+        Me.Button40.Text = "S"
+        Me.Button40.UseVisualStyleBackColor = True
+        '
+        'Button39
+        '
+        Me.Button39.Location = New System.Drawing.Point(319, 108)
+        Me.Button39.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button39.Name = "Button39"
+        Me.Button39.Size = New System.Drawing.Size(24, 25)
+        Me.Button39.TabIndex = 10
+        Me.Button39.Text = "S"
+        Me.Button39.UseVisualStyleBackColor = True
+        '
+        'Button38
+        '
+        Me.Button38.Location = New System.Drawing.Point(319, 75)
+        Me.Button38.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button38.Name = "Button38"
+        Me.Button38.Size = New System.Drawing.Size(24, 25)
+        Me.Button38.TabIndex = 5
+        Me.Button38.Text = "S"
+        Me.Button38.UseVisualStyleBackColor = True
+        '
+        'TextBox20
+        '
+        Me.TextBox20.Location = New System.Drawing.Point(534, 455)
+        Me.TextBox20.Name = "TextBox20"
+        Me.TextBox20.Size = New System.Drawing.Size(78, 22)
+        Me.TextBox20.TabIndex = 107
+        Me.TextBox20.Text = "100"
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Location = New System.Drawing.Point(433, 458)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(91, 15)
+        Me.Label6.TabIndex = 1611
+        Me.Label6.Text = "仕上り重量比"
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.Location = New System.Drawing.Point(618, 462)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(15, 15)
+        Me.Label8.TabIndex = 1612
+        Me.Label8.Text = "%"
+        '
+        'Button21
+        '
+        Me.Button21.Location = New System.Drawing.Point(345, 568)
+        Me.Button21.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button21.Name = "Button21"
+        Me.Button21.Size = New System.Drawing.Size(24, 25)
+        Me.Button21.TabIndex = 81
+        Me.Button21.Text = "T"
+        Me.Button21.UseVisualStyleBackColor = True
+        '
+        'HaigoKind16
+        '
+        Me.HaigoKind16.Location = New System.Drawing.Point(42, 568)
+        Me.HaigoKind16.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind16.Name = "HaigoKind16"
+        Me.HaigoKind16.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind16.TabIndex = 78
+        '
+        'TextBox26
+        '
+        Me.TextBox26.Location = New System.Drawing.Point(372, 569)
+        Me.TextBox26.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox26.Name = "TextBox26"
+        Me.TextBox26.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox26.TabIndex = 82
+        '
+        'ComboBox16
+        '
+        Me.ComboBox16.DropDownHeight = 400
+        Me.ComboBox16.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox16.DropDownWidth = 200
+        Me.ComboBox16.FormattingEnabled = True
+        Me.ComboBox16.IntegralHeight = False
+        Me.ComboBox16.Location = New System.Drawing.Point(106, 568)
+        Me.ComboBox16.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox16.Name = "ComboBox16"
+        Me.ComboBox16.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox16.TabIndex = 79
+        '
+        'Button22
+        '
+        Me.Button22.Location = New System.Drawing.Point(319, 568)
+        Me.Button22.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button22.Name = "Button22"
+        Me.Button22.Size = New System.Drawing.Size(24, 25)
+        Me.Button22.TabIndex = 80
+        Me.Button22.Text = "S"
+        Me.Button22.UseVisualStyleBackColor = True
+        '
+        'Button23
+        '
+        Me.Button23.Location = New System.Drawing.Point(345, 599)
+        Me.Button23.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button23.Name = "Button23"
+        Me.Button23.Size = New System.Drawing.Size(24, 25)
+        Me.Button23.TabIndex = 86
+        Me.Button23.Text = "T"
+        Me.Button23.UseVisualStyleBackColor = True
+        '
+        'HaigoKind17
+        '
+        Me.HaigoKind17.Location = New System.Drawing.Point(42, 599)
+        Me.HaigoKind17.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind17.Name = "HaigoKind17"
+        Me.HaigoKind17.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind17.TabIndex = 83
+        '
+        'TextBox28
+        '
+        Me.TextBox28.Location = New System.Drawing.Point(372, 600)
+        Me.TextBox28.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox28.Name = "TextBox28"
+        Me.TextBox28.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox28.TabIndex = 87
+        '
+        'ComboBox17
+        '
+        Me.ComboBox17.DropDownHeight = 400
+        Me.ComboBox17.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox17.DropDownWidth = 200
+        Me.ComboBox17.FormattingEnabled = True
+        Me.ComboBox17.IntegralHeight = False
+        Me.ComboBox17.Location = New System.Drawing.Point(106, 599)
+        Me.ComboBox17.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox17.Name = "ComboBox17"
+        Me.ComboBox17.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox17.TabIndex = 84
+        '
+        'Button24
+        '
+        Me.Button24.Location = New System.Drawing.Point(319, 599)
+        Me.Button24.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button24.Name = "Button24"
+        Me.Button24.Size = New System.Drawing.Size(24, 25)
+        Me.Button24.TabIndex = 85
+        Me.Button24.Text = "S"
+        Me.Button24.UseVisualStyleBackColor = True
+        '
+        'Button25
+        '
+        Me.Button25.Location = New System.Drawing.Point(345, 630)
+        Me.Button25.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button25.Name = "Button25"
+        Me.Button25.Size = New System.Drawing.Size(24, 25)
+        Me.Button25.TabIndex = 91
+        Me.Button25.Text = "T"
+        Me.Button25.UseVisualStyleBackColor = True
+        '
+        'HaigoKind18
+        '
+        Me.HaigoKind18.Location = New System.Drawing.Point(42, 630)
+        Me.HaigoKind18.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind18.Name = "HaigoKind18"
+        Me.HaigoKind18.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind18.TabIndex = 88
+        '
+        'TextBox30
+        '
+        Me.TextBox30.Location = New System.Drawing.Point(372, 631)
+        Me.TextBox30.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox30.Name = "TextBox30"
+        Me.TextBox30.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox30.TabIndex = 92
+        '
+        'ComboBox18
+        '
+        Me.ComboBox18.DropDownHeight = 400
+        Me.ComboBox18.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox18.DropDownWidth = 200
+        Me.ComboBox18.FormattingEnabled = True
+        Me.ComboBox18.IntegralHeight = False
+        Me.ComboBox18.Location = New System.Drawing.Point(106, 630)
+        Me.ComboBox18.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox18.Name = "ComboBox18"
+        Me.ComboBox18.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox18.TabIndex = 89
+        '
+        'Button26
+        '
+        Me.Button26.Location = New System.Drawing.Point(319, 630)
+        Me.Button26.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button26.Name = "Button26"
+        Me.Button26.Size = New System.Drawing.Size(24, 25)
+        Me.Button26.TabIndex = 90
+        Me.Button26.Text = "S"
+        Me.Button26.UseVisualStyleBackColor = True
+        '
+        'Button27
+        '
+        Me.Button27.Location = New System.Drawing.Point(345, 661)
+        Me.Button27.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button27.Name = "Button27"
+        Me.Button27.Size = New System.Drawing.Size(24, 25)
+        Me.Button27.TabIndex = 96
+        Me.Button27.Text = "T"
+        Me.Button27.UseVisualStyleBackColor = True
+        '
+        'HaigoKind19
+        '
+        Me.HaigoKind19.Location = New System.Drawing.Point(42, 661)
+        Me.HaigoKind19.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind19.Name = "HaigoKind19"
+        Me.HaigoKind19.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind19.TabIndex = 93
+        '
+        'TextBox32
+        '
+        Me.TextBox32.Location = New System.Drawing.Point(372, 662)
+        Me.TextBox32.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox32.Name = "TextBox32"
+        Me.TextBox32.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox32.TabIndex = 97
+        '
+        'ComboBox19
+        '
+        Me.ComboBox19.DropDownHeight = 400
+        Me.ComboBox19.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox19.DropDownWidth = 200
+        Me.ComboBox19.FormattingEnabled = True
+        Me.ComboBox19.IntegralHeight = False
+        Me.ComboBox19.Location = New System.Drawing.Point(106, 661)
+        Me.ComboBox19.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox19.Name = "ComboBox19"
+        Me.ComboBox19.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox19.TabIndex = 94
+        '
+        'Button28
+        '
+        Me.Button28.Location = New System.Drawing.Point(319, 661)
+        Me.Button28.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button28.Name = "Button28"
+        Me.Button28.Size = New System.Drawing.Size(24, 25)
+        Me.Button28.TabIndex = 95
+        Me.Button28.Text = "S"
+        Me.Button28.UseVisualStyleBackColor = True
+        '
+        'Button29
+        '
+        Me.Button29.Location = New System.Drawing.Point(345, 692)
+        Me.Button29.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button29.Name = "Button29"
+        Me.Button29.Size = New System.Drawing.Size(24, 25)
+        Me.Button29.TabIndex = 101
+        Me.Button29.Text = "T"
+        Me.Button29.UseVisualStyleBackColor = True
+        '
+        'HaigoKind20
+        '
+        Me.HaigoKind20.Location = New System.Drawing.Point(42, 692)
+        Me.HaigoKind20.Margin = New System.Windows.Forms.Padding(4)
+        Me.HaigoKind20.Name = "HaigoKind20"
+        Me.HaigoKind20.Size = New System.Drawing.Size(60, 22)
+        Me.HaigoKind20.TabIndex = 98
+        '
+        'TextBox34
+        '
+        Me.TextBox34.Location = New System.Drawing.Point(372, 693)
+        Me.TextBox34.Margin = New System.Windows.Forms.Padding(4)
+        Me.TextBox34.Name = "TextBox34"
+        Me.TextBox34.Size = New System.Drawing.Size(44, 22)
+        Me.TextBox34.TabIndex = 102
+        '
+        'ComboBox20
+        '
+        Me.ComboBox20.DropDownHeight = 400
+        Me.ComboBox20.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox20.DropDownWidth = 200
+        Me.ComboBox20.FormattingEnabled = True
+        Me.ComboBox20.IntegralHeight = False
+        Me.ComboBox20.Location = New System.Drawing.Point(106, 692)
+        Me.ComboBox20.Margin = New System.Windows.Forms.Padding(4)
+        Me.ComboBox20.Name = "ComboBox20"
+        Me.ComboBox20.Size = New System.Drawing.Size(210, 23)
+        Me.ComboBox20.TabIndex = 99
+        '
+        'Button30
+        '
+        Me.Button30.Location = New System.Drawing.Point(319, 692)
+        Me.Button30.Margin = New System.Windows.Forms.Padding(4)
+        Me.Button30.Name = "Button30"
+        Me.Button30.Size = New System.Drawing.Size(24, 25)
+        Me.Button30.TabIndex = 100
+        Me.Button30.Text = "S"
+        Me.Button30.UseVisualStyleBackColor = True
+        '
+        'TreeView16
+        '
+        Me.TreeView16.Location = New System.Drawing.Point(468, 165)
+        Me.TreeView16.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView16.Name = "TreeView16"
+        Me.TreeView16.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView16.TabIndex = 1638
+        Me.TreeView16.Visible = False
+        '
+        'TreeView17
+        '
+        Me.TreeView17.Location = New System.Drawing.Point(468, 191)
+        Me.TreeView17.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView17.Name = "TreeView17"
+        Me.TreeView17.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView17.TabIndex = 1639
+        Me.TreeView17.Visible = False
+        '
+        'TreeView18
+        '
+        Me.TreeView18.Location = New System.Drawing.Point(468, 218)
+        Me.TreeView18.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView18.Name = "TreeView18"
+        Me.TreeView18.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView18.TabIndex = 1640
+        Me.TreeView18.Visible = False
+        '
+        'TreeView19
+        '
+        Me.TreeView19.Location = New System.Drawing.Point(468, 246)
+        Me.TreeView19.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView19.Name = "TreeView19"
+        Me.TreeView19.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView19.TabIndex = 1641
+        Me.TreeView19.Visible = False
+        '
+        'TreeView20
+        '
+        Me.TreeView20.Location = New System.Drawing.Point(468, 272)
+        Me.TreeView20.Margin = New System.Windows.Forms.Padding(4)
+        Me.TreeView20.Name = "TreeView20"
+        Me.TreeView20.Size = New System.Drawing.Size(217, 312)
+        Me.TreeView20.TabIndex = 1642
+        Me.TreeView20.Visible = False
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.Location = New System.Drawing.Point(345, 52)
+        Me.Label9.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(37, 15)
+        Me.Label9.TabIndex = 1643
+        Me.Label9.Text = "分量"
+        '
+        'Form12
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(120.0!, 120.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
+        Me.AutoScroll = True
+        Me.AutoSize = True
+        Me.ClientSize = New System.Drawing.Size(922, 741)
+        Me.Controls.Add(Me.Label9)
+        Me.Controls.Add(Me.TreeView20)
+        Me.Controls.Add(Me.TreeView19)
+        Me.Controls.Add(Me.TreeView18)
+        Me.Controls.Add(Me.TreeView17)
+        Me.Controls.Add(Me.TreeView16)
+        Me.Controls.Add(Me.Label31)
+        Me.Controls.Add(Me.Label8)
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.TextBox20)
+        Me.Controls.Add(Me.TreeView9)
+        Me.Controls.Add(Me.TreeView10)
+        Me.Controls.Add(Me.TreeView11)
+        Me.Controls.Add(Me.TreeView12)
+        Me.Controls.Add(Me.TreeView13)
+        Me.Controls.Add(Me.TreeView14)
+        Me.Controls.Add(Me.Label23)
+        Me.Controls.Add(Me.Label22)
+        Me.Controls.Add(Me.ComboBox29)
+        Me.Controls.Add(Me.TreeView15)
+        Me.Controls.Add(Me.TreeView8)
+        Me.Controls.Add(Me.TreeView7)
+        Me.Controls.Add(Me.TreeView6)
+        Me.Controls.Add(Me.TreeView5)
+        Me.Controls.Add(Me.TreeView4)
+        Me.Controls.Add(Me.TreeView3)
+        Me.Controls.Add(Me.TreeView2)
+        Me.Controls.Add(Me.TreeView1)
+        Me.Controls.Add(Me.Button20)
+        Me.Controls.Add(Me.Button19)
+        Me.Controls.Add(Me.Button18)
+        Me.Controls.Add(Me.Button17)
+        Me.Controls.Add(Me.Button16)
+        Me.Controls.Add(Me.Button15)
+        Me.Controls.Add(Me.Button14)
+        Me.Controls.Add(Me.Button13)
+        Me.Controls.Add(Me.Button12)
+        Me.Controls.Add(Me.Button11)
+        Me.Controls.Add(Me.Button10)
+        Me.Controls.Add(Me.Button9)
+        Me.Controls.Add(Me.Button8)
+        Me.Controls.Add(Me.Button7)
+        Me.Controls.Add(Me.Button6)
+        Me.Controls.Add(Me.RadioButton2)
+        Me.Controls.Add(Me.RadioButton1)
+        Me.Controls.Add(Me.ListBox1)
+        Me.Controls.Add(Me.Button5)
+        Me.Controls.Add(Me.HaigoKind15)
+        Me.Controls.Add(Me.HaigoKind14)
+        Me.Controls.Add(Me.HaigoKind13)
+        Me.Controls.Add(Me.HaigoKind12)
+        Me.Controls.Add(Me.HaigoKind11)
+        Me.Controls.Add(Me.HaigoKind10)
+        Me.Controls.Add(Me.HaigoKind9)
+        Me.Controls.Add(Me.HaigoKind8)
+        Me.Controls.Add(Me.HaigoKind7)
+        Me.Controls.Add(Me.HaigoKind6)
+        Me.Controls.Add(Me.HaigoKind5)
+        Me.Controls.Add(Me.HaigoKind4)
+        Me.Controls.Add(Me.HaigoKind3)
+        Me.Controls.Add(Me.HaigoKind2)
+        Me.Controls.Add(Me.HaigoKind1)
+        Me.Controls.Add(Me.Button4)
+        Me.Controls.Add(Me.Button3)
+        Me.Controls.Add(Me.Label7)
+        Me.Controls.Add(Me.TextBox24)
+        Me.Controls.Add(Me.TextBox23)
+        Me.Controls.Add(Me.TextBox22)
+        Me.Controls.Add(Me.PictureBox1)
+        Me.Controls.Add(Me.TextBox21)
+        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.TextBox19)
+        Me.Controls.Add(Me.TextBox18)
+        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.TextBox11)
+        Me.Controls.Add(Me.TextBox10)
+        Me.Controls.Add(Me.TextBox9)
+        Me.Controls.Add(Me.TextBox8)
+        Me.Controls.Add(Me.TextBox7)
+        Me.Controls.Add(Me.TextBox6)
+        Me.Controls.Add(Me.TextBox12)
+        Me.Controls.Add(Me.TextBox17)
+        Me.Controls.Add(Me.TextBox16)
+        Me.Controls.Add(Me.TextBox15)
+        Me.Controls.Add(Me.TextBox14)
+        Me.Controls.Add(Me.TextBox13)
+        Me.Controls.Add(Me.TextBox5)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.TextBox2)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.ComboBox15)
+        Me.Controls.Add(Me.ComboBox14)
+        Me.Controls.Add(Me.ComboBox13)
+        Me.Controls.Add(Me.ComboBox12)
+        Me.Controls.Add(Me.ComboBox11)
+        Me.Controls.Add(Me.ComboBox10)
+        Me.Controls.Add(Me.ComboBox9)
+        Me.Controls.Add(Me.ComboBox8)
+        Me.Controls.Add(Me.ComboBox7)
+        Me.Controls.Add(Me.ComboBox6)
+        Me.Controls.Add(Me.ComboBox5)
+        Me.Controls.Add(Me.ComboBox4)
+        Me.Controls.Add(Me.ComboBox3)
+        Me.Controls.Add(Me.ComboBox2)
+        Me.Controls.Add(Me.ComboBox1)
+        Me.Controls.Add(Me.TextBox1)
+        Me.Controls.Add(Me.Label30)
+        Me.Controls.Add(Me.TextBox50)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.TextBox4)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.TextBox3)
+        Me.Controls.Add(Me.TextBox51)
+        Me.Controls.Add(Me.ListBox2)
+        Me.Controls.Add(Me.ListBox3)
+        Me.Controls.Add(Me.Button52)
+        Me.Controls.Add(Me.Button51)
+        Me.Controls.Add(Me.Button50)
+        Me.Controls.Add(Me.Button49)
+        Me.Controls.Add(Me.Button48)
+        Me.Controls.Add(Me.Button47)
+        Me.Controls.Add(Me.Button46)
+        Me.Controls.Add(Me.Button45)
+        Me.Controls.Add(Me.Button44)
+        Me.Controls.Add(Me.Button43)
+        Me.Controls.Add(Me.Button42)
+        Me.Controls.Add(Me.Button41)
+        Me.Controls.Add(Me.Button40)
+        Me.Controls.Add(Me.Button39)
+        Me.Controls.Add(Me.Button38)
+        Me.Controls.Add(Me.Button29)
+        Me.Controls.Add(Me.HaigoKind20)
+        Me.Controls.Add(Me.TextBox34)
+        Me.Controls.Add(Me.ComboBox20)
+        Me.Controls.Add(Me.Button30)
+        Me.Controls.Add(Me.Button27)
+        Me.Controls.Add(Me.HaigoKind19)
+        Me.Controls.Add(Me.TextBox32)
+        Me.Controls.Add(Me.ComboBox19)
+        Me.Controls.Add(Me.Button28)
+        Me.Controls.Add(Me.Button25)
+        Me.Controls.Add(Me.HaigoKind18)
+        Me.Controls.Add(Me.TextBox30)
+        Me.Controls.Add(Me.ComboBox18)
+        Me.Controls.Add(Me.Button26)
+        Me.Controls.Add(Me.Button23)
+        Me.Controls.Add(Me.HaigoKind17)
+        Me.Controls.Add(Me.TextBox28)
+        Me.Controls.Add(Me.ComboBox17)
+        Me.Controls.Add(Me.Button24)
+        Me.Controls.Add(Me.Button21)
+        Me.Controls.Add(Me.HaigoKind16)
+        Me.Controls.Add(Me.TextBox26)
+        Me.Controls.Add(Me.ComboBox16)
+        Me.Controls.Add(Me.Button22)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "Form12"
+        Me.Text = "自家製原材料の登録"
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+End Class
