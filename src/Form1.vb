@@ -10,6 +10,10 @@ Partial Public Class Form1
     Dim StrBuff As String
     Dim StrBuff2 As String
     Dim IngStrBuff As String
+    Dim HaigoShow As String = ""
+    Dim IngCheck As Integer = 0
+    Dim PreIngCheck As Integer = 0
+    Dim List3 As New List(Of String)
 
     ''' <summary>
     ''' Holds the form's non-visual components, so they are disposed together with it. Each form

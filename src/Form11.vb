@@ -63,7 +63,7 @@ Public Class Form11
             TreeView1.Nodes.Add(bun)
         Next
 
-        For Each data In ListBox1.Items
+        For Each data As String In ListBox1.Items
             Dim dataA() As String = Split(data, ",")
             Dim bun2 As String
             Dim count As Integer = 0

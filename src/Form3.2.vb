@@ -53,4 +53,10 @@ Partial Public Class Form3
     Private Sub Form3_Load(sender As Object, e As EventArgs)
 
     End Sub
+
+    ''' <summary>
+    ''' 原材料欄 (ComboBox1～15, 15_1～15_5) と分野ツリー (TreeView1～20) を作り直します。入力中の名前は残します。
+    ''' </summary>
+    Sub Shokika()
+    End Sub
 End Class

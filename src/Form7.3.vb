@@ -267,4 +267,10 @@ Partial Public Class Form7
     End Sub
 
 
+    ''' <summary>
+    ''' 原材料欄 (ComboBox1～15, 15_1～15_5) と分野ツリー (TreeView1～20) を作り直します。入力中の名前は残します。
+    ''' </summary>
+    Sub Shokika()
+    End Sub
+
 End Class

@@ -1,6 +1,22 @@
 Partial Class Form7
     Inherits System.Windows.Forms.Form
 
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
     'Windows フォーム デザイナーを使用して変更できます。  
     'コード エディターを使って変更しないでください。
@@ -2313,4 +2329,132 @@ Partial Class Form7
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents OpenFileDialog1 As OpenFileDialog
+    Friend WithEvents Label7 As Label
+    Friend WithEvents TextBox24 As TextBox
+    Friend WithEvents TextBox23 As TextBox
+    Friend WithEvents TextBox22 As TextBox
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents TextBox25 As TextBox
+    Friend WithEvents Button3 As Button
+    Friend WithEvents Button2 As Button
+    Friend WithEvents TextBox21 As TextBox
+    Friend WithEvents TextBox19 As TextBox
+    Friend WithEvents TextBox18 As TextBox
+    Friend WithEvents Button1 As Button
+    Friend WithEvents TextBox17 As TextBox
+    Friend WithEvents TextBox16 As TextBox
+    Friend WithEvents TextBox15 As TextBox
+    Friend WithEvents TextBox14 As TextBox
+    Friend WithEvents TextBox13 As TextBox
+    Friend WithEvents TextBox12 As TextBox
+    Friend WithEvents TextBox11 As TextBox
+    Friend WithEvents TextBox10 As TextBox
+    Friend WithEvents TextBox9 As TextBox
+    Friend WithEvents TextBox8 As TextBox
+    Friend WithEvents TextBox7 As TextBox
+    Friend WithEvents TextBox6 As TextBox
+    Friend WithEvents TextBox5 As TextBox
+    Friend WithEvents TextBox4 As TextBox
+    Friend WithEvents TextBox3 As TextBox
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents ComboBox15 As ComboBox
+    Friend WithEvents ComboBox14 As ComboBox
+    Friend WithEvents ComboBox13 As ComboBox
+    Friend WithEvents ComboBox12 As ComboBox
+    Friend WithEvents ComboBox11 As ComboBox
+    Friend WithEvents ComboBox10 As ComboBox
+    Friend WithEvents ComboBox9 As ComboBox
+    Friend WithEvents ComboBox8 As ComboBox
+    Friend WithEvents ComboBox7 As ComboBox
+    Friend WithEvents ComboBox6 As ComboBox
+    Friend WithEvents ComboBox5 As ComboBox
+    Friend WithEvents ComboBox4 As ComboBox
+    Friend WithEvents ComboBox3 As ComboBox
+    Friend WithEvents ComboBox2 As ComboBox
+    Friend WithEvents ComboBox1 As ComboBox
+    Friend WithEvents TextBox1 As TextBox
+    Friend WithEvents Button4 As Button
+    Friend WithEvents TextBox26 As TextBox
+    Friend WithEvents Label8 As Label
+    Friend WithEvents Button5 As Button
+    Friend WithEvents HaigoKind1 As TextBox
+    Friend WithEvents HaigoKind2 As TextBox
+    Friend WithEvents HaigoKind4 As TextBox
+    Friend WithEvents HaigoKind3 As TextBox
+    Friend WithEvents HaigoKind8 As TextBox
+    Friend WithEvents HaigoKind7 As TextBox
+    Friend WithEvents HaigoKind6 As TextBox
+    Friend WithEvents HaigoKind5 As TextBox
+    Friend WithEvents HaigoKind15 As TextBox
+    Friend WithEvents HaigoKind14 As TextBox
+    Friend WithEvents HaigoKind13 As TextBox
+    Friend WithEvents HaigoKind12 As TextBox
+    Friend WithEvents HaigoKind11 As TextBox
+    Friend WithEvents HaigoKind10 As TextBox
+    Friend WithEvents HaigoKind9 As TextBox
+    Friend WithEvents Label23 As Label
+    Friend WithEvents ListBox1 As ListBox
+    Friend WithEvents HaigoKind20 As TextBox
+    Friend WithEvents Button38 As Button
+    Friend WithEvents TextBox51 As TextBox
+    Friend WithEvents TextBox52 As TextBox
+    Friend WithEvents TextBox53 As TextBox
+    Friend WithEvents TextBox54 As TextBox
+    Friend WithEvents Button39 As Button
+    Friend WithEvents Button40 As Button
+    Friend WithEvents Button41 As Button
+    Friend WithEvents Button42 As Button
+    Friend WithEvents Button43 As Button
+    Friend WithEvents Button44 As Button
+    Friend WithEvents Button45 As Button
+    Friend WithEvents Button46 As Button
+    Friend WithEvents Button47 As Button
+    Friend WithEvents Button48 As Button
+    Friend WithEvents Button49 As Button
+    Friend WithEvents Button50 As Button
+    Friend WithEvents Button51 As Button
+    Friend WithEvents Button52 As Button
+    Friend WithEvents Button53 As Button
+    Friend WithEvents Button54 As Button
+    Friend WithEvents Button55 As Button
+    Friend WithEvents Button56 As Button
+    Friend WithEvents Button57 As Button
+    Friend WithEvents Button58 As Button
+    Friend WithEvents ListBox2 As ListBox
+    Friend WithEvents ListBox3 As ListBox
+    Friend WithEvents Label29 As Label
+    Friend WithEvents ComboBox29 As ComboBox
+    Friend WithEvents TextBox55 As TextBox
+    Friend WithEvents Label30 As Label
+    Friend WithEvents TextBox56 As TextBox
+    Friend WithEvents Label31 As Label
+    Friend WithEvents Label10 As Label
+    Friend WithEvents Label9 As Label
+    Friend WithEvents TextBox20 As TextBox
+    Friend WithEvents Label17 As Label
+    Friend WithEvents Label18 As Label
+    Friend WithEvents TextBox27 As TextBox
+    Friend WithEvents ComboBox16 As ComboBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label11 As Label
+    Friend WithEvents Label42 As Label
+    Friend WithEvents Label41 As Label
+    Friend WithEvents Label40 As Label
+    Friend WithEvents Label39 As Label
+
+    Private StrBuff As String
+    Private StrBuff2 As String
+    Private PreStrBuff As String
+    Private GGG As String
+    Private Atta As String
+    Private ID2 As String
+    Private Haigo As String
+    Private PERORG As String
+    Private HaigoGoukei As Decimal
+    Private HaigoGoukeiPerItem As Decimal
 End Class

@@ -1,5 +1,12 @@
 Public Class Form8
 
+    ''' <summary>
+    ''' 検索する主画面の一覧。Form22 (単品料理) と Form4 (メニュー) はこれを差し替えます。
+    ''' </summary>
+    Protected Overridable Function Mokuhyo() As ListBox
+        Return Form1.ListBox2
+    End Function
+
     '【関数】
     '機能    : JIS半角カタカナから全角カタカナへの変換
     '入力    : myString     半角カタカナを含む文字列
@@ -80,8 +87,8 @@ Public Class Form8
                                                        System.Globalization.CompareOptions.IgnoreSymbols Or
                                                        System.Globalization.CompareOptions.IgnoreWidth) <> -1 Then
                     TF = "yes"
-                    Form1.ListBox2.SetSelected(Count - 1, False)
-                    Form1.ListBox2.SelectedItem = ListBoxItem
+                    Mokuhyo().SetSelected(Count - 1, False)
+                    Mokuhyo().SelectedItem = ListBoxItem
                     If MsgBox("[" & ListBoxItem & "]が見つかりました。次を検索しますか？", vbYesNo, "検索結果") = vbYes Then
                         ' Yes on the last item ends the search here, so the message after the loop
                         ' is not shown twice.
@@ -111,7 +118,7 @@ Public Class Form8
     Private Sub Form8_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Try
             Dim ListBoxItem As String = ""
-            For Each ListBoxItem In Form1.ListBox2.Items
+            For Each ListBoxItem In Mokuhyo().Items
                 Me.ListBox1.Items.Add(ListBoxItem)
             Next
         Catch ex As Exception

@@ -16,14 +16,14 @@ Public Class LicenceSend
                 My.Computer.FileSystem.CreateDirectory(AppDataDir)
             End If
             '無料体験版を再び登録(シンプル)
-            If File.Exists(licenceFile) AndAlso (Regex.IsMatch(TextBox1.Text, "^(\d+)m-") Or Regex.IsMatch(TextBox1.Text, "^(\d+)y-")) Then
+            If IO.File.Exists(licenceFile) AndAlso (Regex.IsMatch(TextBox1.Text, "^(\d+)m-") Or Regex.IsMatch(TextBox1.Text, "^(\d+)y-")) Then
                 MsgBox("無料体験ライセンスは、初めてのライセンス認証にしか使えません。", , "お知らせ")
                 Exit Sub
             End If
 
             Dim fileReader As String
             fileReader = ""
-            If File.Exists(licenceFile) Then
+            If IO.File.Exists(licenceFile) Then
                 FileOpen(1, licenceFile, OpenMode.Input)
                 Do Until EOF(1)
                     fileReader = LineInput(1)
@@ -118,7 +118,7 @@ Public Class LicenceSend
                 End If
             End If
 
-            If Not File.Exists(licenceFile) Then
+            If Not IO.File.Exists(licenceFile) Then
                 If kigenStr <> "" Then
                     If CDate(kigenStr) >= todayDate Then
                         If MsgBox("入力したライセンスキーはすでに別のパソコンに登録されていて、期限は、" & kigenStr & "です。この期限が適応されます。別のパソコンからライセンスを移動した場合は、別のパソコンでは使用できなくなります。" & vbCrLf & vbCrLf & "このライセンスキーを登録しますか？", MsgBoxStyle.YesNo, "お知らせ") = vbNo Then

@@ -1,0 +1,4 @@
+Public Class Form18
+    Public Sub Shokika()
+    End Sub
+End Class

@@ -1,0 +1,2 @@
+Public Class Form25
+End Class

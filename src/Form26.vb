@@ -1,0 +1,2 @@
+Public Class Form26
+End Class

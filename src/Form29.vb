@@ -1,0 +1,2 @@
+Public Class Form29
+End Class

@@ -1,0 +1,2 @@
+Public Class Form30
+End Class

@@ -1,0 +1,2 @@
+Public Class Form31
+End Class
