@@ -88,19 +88,85 @@ Public Module Module1
     Public StShowTanpaku1_Nportion As String = "", StShowTansui1_Nportion As String = "", StShowYobi11_Nportion As String = "", StShowYobi21_Nportion As String = "", StShowYobi31_Nportion As String = ""
     '----- 一覧の読み込み -----
 
+    ''' <summary>
+    ''' 主画面の原材料一覧 (ListBox2) を File と File6 から作り直します。読み仮名のある行を読み仮名順に先に、
+    ''' ない行を後に並べます。自家製原材料の名前には JikaAddWord を付けます。
+    ''' </summary>
     Public Sub Genzairyo_Load()
+        Form1.ListBox4.Items.Clear()
+        Form1.ListBox6.Items.Clear()
+        Ichiran_Yomikomi(File, 6, Form1.ListBox4, Form1.ListBox6)
+        Ichiran_Yomikomi(File6, 2, Form1.ListBox4, Form1.ListBox6)
+        Ichiran_Tsukuru(Form1.ListBox2, Form1.ListBox4, Form1.ListBox6)
+    End Sub
+
+    ''' <summary>
+    ''' データファイルの各行を「読み仮名,ID,名前」にして、読み仮名のある行は並べ替える一覧 (Sorted)、
+    ''' ない行はもう一方の一覧に入れます。ファイルがなければ何もしません。
+    ''' </summary>
+    Private Sub Ichiran_Yomikomi(ByVal DataFile As String, ByVal YomiCol As Integer, ByVal Sorted As ListBox, ByVal Others As ListBox)
+        If Not My.Computer.FileSystem.FileExists(DataFile) Then Exit Sub
+        Dim n As Integer = FreeFile()
+        FileOpen(n, DataFile, OpenMode.Input)
+        Try
+            Do Until EOF(n)
+                Dim csvS() As String = Split(LineInput(n), ",")
+                If csvS.Length > YomiCol Then
+                    If csvS(YomiCol) <> "" Then
+                        Sorted.Items.Add(csvS(YomiCol) & "," & csvS(0) & "," & csvS(1))
+                    Else
+                        Others.Items.Add(csvS(YomiCol) & "," & csvS(0) & "," & csvS(1))
+                    End If
+                End If
+            Loop
+        Finally
+            FileClose(n)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 読み仮名を落として「ID,名前」を一覧に入れます (自家製原材料は JikaAddWord、単品料理は HalfItemAddWord 付き)。
+    ''' </summary>
+    Private Sub Ichiran_Tsukuru(ByVal Ichiran As ListBox, ByVal Sorted As ListBox, ByVal Others As ListBox)
+        Ichiran.Items.Clear()
+        For Each Buff As ListBox In {Sorted, Others}
+            For Each ItmStr As String In Buff.Items
+                Dim ItmStrA() As String = Split(ItmStr, ",")
+                If ItmStrA(1).Contains(JikaGenNameIni) Then
+                    Ichiran.Items.Add(ItmStrA(1) & "," & ItmStrA(2) & JikaAddWord)
+                ElseIf ItmStrA(1).Contains(HalfItemNameIni) Then
+                    Ichiran.Items.Add(ItmStrA(1) & "," & ItmStrA(2) & HalfItemAddWord)
+                Else
+                    Ichiran.Items.Add(ItmStrA(1) & "," & ItmStrA(2))
+                End If
+            Next
+        Next
     End Sub
 
     Public Sub Genzairyo_Load_Include_Deled_Check()
     End Sub
 
+    ''' <summary>
+    ''' 主画面の単品料理一覧 (ListBox7) を File7 から作り直します (名前に HalfItemAddWord を付けます)。
+    ''' </summary>
     Public Sub Tanpin_Load()
+        Form1.ListBox8.Items.Clear()
+        Form1.ListBox9.Items.Clear()
+        Ichiran_Yomikomi(File7, 2, Form1.ListBox8, Form1.ListBox9)
+        Ichiran_Tsukuru(Form1.ListBox7, Form1.ListBox8, Form1.ListBox9)
     End Sub
 
     Public Sub Tanpin_Load_Include_Deled_Check()
     End Sub
 
+    ''' <summary>
+    ''' 主画面のメニュー一覧 (ListBox1) を File2 から「ID,名前」で作り直します。
+    ''' </summary>
     Public Sub Item_Load()
+        Form1.ListBox3.Items.Clear()
+        Form1.ListBox5.Items.Clear()
+        Ichiran_Yomikomi(File2, 2, Form1.ListBox3, Form1.ListBox5)
+        Ichiran_Tsukuru(Form1.ListBox1, Form1.ListBox3, Form1.ListBox5)
     End Sub
 
     Public Sub Item_Load_Include_Deled_Check()
@@ -136,10 +202,48 @@ Public Module Module1
 
     '----- 設定・起動 -----
 
+    ''' <summary>
+    ''' 設定ファイル (1行目 Config1 … 4行目 Config4) を読みます。ないときは Config1 が "" のまま
+    ''' (初回の税設定がまだ)。製造者情報が空なら "<><><>" にします。
+    ''' </summary>
     Public Sub ConfigData_Read()
+        Dim Conf() As String = {"", "", "", ""}
+        If My.Computer.FileSystem.FileExists(ConfigFile) Then
+            Dim n As Integer = FreeFile()
+            FileOpen(n, ConfigFile, OpenMode.Input)
+            Try
+                For i As Integer = 0 To 3
+                    If EOF(n) Then Exit For
+                    Conf(i) = LineInput(n)
+                Next
+            Finally
+                FileClose(n)
+            End Try
+        End If
+        Config1 = Conf(0)
+        Config2 = Conf(1)
+        Config3 = Conf(2)
+        Config4 = Conf(3)
+        If Config4 = "" Then Config4 = "<><><>"
     End Sub
 
+    ''' <summary>
+    ''' Config1～Config4 を設定ファイルに書きます。データフォルダがなければ作ります。
+    ''' </summary>
     Public Sub ConfigData_Write()
+        If Not My.Computer.FileSystem.DirectoryExists(Dir) Then
+            My.Computer.FileSystem.CreateDirectory(Dir)
+        End If
+        Dim n As Integer = FreeFile()
+        FileOpen(n, ConfigFile, OpenMode.Output)
+        Try
+            PrintLine(n, Config1)
+            PrintLine(n, Config2)
+            PrintLine(n, Config3)
+            PrintLine(n, Config4)
+        Finally
+            FileClose(n)
+        End Try
     End Sub
 
     Public Sub Kyodaku_Kakunin()
