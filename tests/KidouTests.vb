@@ -3,7 +3,7 @@ Public Class KidouTests
     <Fact>
     Public Sub MainWindowHasItsTitleAndDataIsUnderTestHome()
         Kotae.Junbi()
-        Assert.StartsWith("/tmp/for-tests-home", Module1.Dir.Replace("\", "/"))
+        Assert.StartsWith(Environment.GetEnvironmentVariable("HOME"), Module1.Dir.Replace("\", "/"))
         Assert.EndsWith("1.03", Gamen.Form1.Text)
     End Sub
 
