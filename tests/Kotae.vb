@@ -46,6 +46,18 @@ Public Module Kotae
         Return IO.File.ReadAllText(path)
     End Function
 
+    ''' <summary>
+    ''' ボタンやメニューを押します。Handles で結ばれた手続きが動きます (フォームが表示されていなくても)。
+    ''' </summary>
+    Public Sub Osu(c As Object)
+        Hassei(c, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>コントロールやフォームのイベントを起こします (例: Hassei(f, "OnShown", EventArgs.Empty))。</summary>
+    Public Sub Hassei(c As Object, onName As String, e As EventArgs)
+        c.GetType().GetMethod(onName, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
     Public Function Saigo() As String
         Return If(Messages.Count = 0, "", Messages(Messages.Count - 1))
     End Function
