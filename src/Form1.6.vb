@@ -439,4 +439,69 @@ Partial Public Class Form1
         End Try
     End Sub
 
+#Region "データ・印刷・ヘルプ"
+    Private Sub 登録データをバックアップToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 登録データをバックアップToolStripMenuItem.Click
+        Try
+            If MsgBox("現在の登録データをバックアップしますか？" + vbNewLine + vbNewLine + "このコマンドを実行すると、前回のバックアップデータは現在のデータで置き換えられます。", vbYesNo, "登録データのバックアップ") = vbYes Then
+                ' Without this check the old backup would be removed before the copy fails.
+                If Not My.Computer.FileSystem.DirectoryExists(Dir) Then
+                    MsgBox("登録データがまだありません", vbOKOnly, "お知らせ")
+                    Return
+                End If
+                If My.Computer.FileSystem.DirectoryExists(BackUpDir) Then
+                    My.Computer.FileSystem.DeleteDirectory(BackUpDir, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
+                End If
+                My.Computer.FileSystem.CopyDirectory(Dir, BackUpDir, True)
+                MsgBox("登録データのバックアップを完了しました", vbInformation, "お知らせ")
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub すべての登録データを削除ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles すべての登録データを削除ToolStripMenuItem.Click
+        Try
+            If MsgBox("すべての登録データを削除しますか？" + vbNewLine + vbNewLine + "このコマンドを実行すると、登録したすべてのデータが削除され、元に戻すことはできません。", vbYesNo, "すべての登録データの削除") = vbYes Then
+                If My.Computer.FileSystem.DirectoryExists(Dir) Then
+                    My.Computer.FileSystem.DeleteDirectory(Dir, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
+                End If
+                Call ShikiGamen()
+                MsgBox("すべての登録データを削除しました", vbInformation, "お知らせ")
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Prints, previews or sets up the page shown in WebBrowser1. A list's context item first shows
+    ''' the page of that list's selection.
+    ''' </summary>
+    Private Sub 印刷ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles 印刷ToolStripMenuItem3.Click, 印刷ToolStripMenuItem.Click, 印刷ToolStripMenuItem1.Click, 印刷ToolStripMenuItem4.Click, プレヴューToolStripMenuItem.Click, ページ設定ToolStripMenuItem.Click
+        Try
+            If sender Is 印刷ToolStripMenuItem Then ListBox2_SelectedIndexChanged(sender, e)
+            If sender Is 印刷ToolStripMenuItem1 Then ListBox1_SelectedIndexChanged(sender, e)
+            If sender Is 印刷ToolStripMenuItem4 Then ListBox7_SelectedIndexChanged(sender, e)
+            If sender Is プレヴューToolStripMenuItem Then
+                WebBrowser1.ShowPrintPreviewDialog()
+            ElseIf sender Is ページ設定ToolStripMenuItem Then
+                WebBrowser1.ShowPageSetupDialog()
+            Else
+                WebBrowser1.ShowPrintDialog()
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub バージョン情報ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles バージョン情報ToolStripMenuItem.Click
+        MsgBox(ProName + vbNewLine + "バージョン " + NewProVersion, vbInformation, "バージョン情報")
+    End Sub
+
+    Private Sub オンラインヘルプToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles オンラインヘルプToolStripMenuItem.Click
+        ToolStripStatusLabel1.Text = ""
+        Process.Start(Site_Url)
+    End Sub
+#End Region
+
 End Class

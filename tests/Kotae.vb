@@ -71,4 +71,21 @@ Public Module Kotae
             End If
         Next
     End Sub
+
+    ''' <summary>
+    ''' 次に開くファイルダイアログ (開く・保存) に順に入れるパス。入れて「開く」「保存」を押します。空のときはキャンセルします。
+    ''' </summary>
+    Public FileDialogAnswers As New Queue(Of String)
+
+    Private Sub T_Tick_FileDialog(sender As Object, e As EventArgs) Handles T.Tick
+        Dim NP = BindingFlags.NonPublic Or BindingFlags.Instance
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            Dim d = If(f.GetType().Name = "DialogForm", f.GetType().GetField("owner", NP).GetValue(f), Nothing)
+            If TypeOf d Is FileDialog Then
+                If FileDialogAnswers.Count = 0 Then f.DialogResult = DialogResult.Cancel : Continue For
+                CType(GetType(FileDialog).GetField("fileNameComboBox", NP).GetValue(d), ComboBox).Text = FileDialogAnswers.Dequeue()
+                CType(GetType(FileDialog).GetField("openSaveButton", NP).GetValue(d), Button).PerformClick()
+            End If
+        Next
+    End Sub
 End Module
