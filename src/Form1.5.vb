@@ -478,4 +478,22 @@ Partial Public Class Form1
     Private Sub 削除原材料自家製原材料使用単品料理ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 削除原材料自家製原材料使用単品料理ToolStripMenuItem.Click
         Tanpin_Load_Include_Deled_Check()
     End Sub
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click, 自家製原材料の登録ToolStripMenuItem.Click
+        Form12.Show()
+        Form12.Activate()
+    End Sub
+    Private Sub 自家製原材料の修正削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自家製原材料の修正削除ToolStripMenuItem.Click, 自家製原材料の修正削除ToolStripMenuItem1.Click
+        If ListBox2.SelectedItem = "" Then
+            MsgBox(JikaGenName + "が選択されていません", vbInformation, "お知らせ")
+            Return
+        End If
+        If Split(ListBox2.SelectedItem, ",")(0).Contains(JikaGenNameIni) = False Then
+            MsgBox("原材料は「原材料の修正・削除」から修正してください。", vbInformation, "お知らせ")
+            Return
+        End If
+        ' Form13_Shown reads the selection once per instance, so a fresh form is built.
+        Form13.Close()
+        Form13.Show()
+        Form13.Activate()
+    End Sub
 End Class

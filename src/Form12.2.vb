@@ -2,12 +2,12 @@ Partial Public Class Form12
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Hides every tree picker, so one click on the form closes any picker that is open. There is
-    ''' no Handles clause, so this runs only when attached with AddHandler. The form's Click fires
-    ''' only for clicks on the form's own surface, not on its child controls. All twenty TreeView
-    ''' fields must already be set, or the first Nothing one throws NullReferenceException.
+    ''' Hides every tree picker, so one click on the form closes any picker that is open. The
+    ''' form's Click fires only for clicks on the form's own surface, not on its child controls. All
+    ''' twenty TreeView fields must already be set, or the first Nothing one throws
+    ''' NullReferenceException.
     ''' </summary>
-    Private Sub Form12_Click(sender As Object, e As EventArgs)
+    Private Sub Form12_Click(sender As Object, e As EventArgs) Handles Me.Click
         ' Collapsing before hiding resets the picker, so when it is shown again only its top-level
         ' nodes appear. Both calls are repeated for each picker, and the order of pickers does not
         ' matter.

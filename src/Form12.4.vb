@@ -71,6 +71,23 @@ Partial Public Class Form12
         TextBox24.Text = ""
     End Sub
 
+    ''' <summary>
+    ''' Empties the entry boxes and the picture, then rebuilds the category list, the twenty pickers
+    ''' and the trees through Form12_Shown, as Form3's reset does. The ratio in TextBox20 is kept.
+    ''' </summary>
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        For Each c As Control In New Control() {TextBox1, TextBox2, TextBox3, TextBox4, TextBox5, TextBox6, TextBox7, TextBox8, TextBox9, TextBox10, TextBox11, TextBox12, TextBox13, TextBox14, TextBox15, TextBox16, TextBox17, TextBox18, TextBox19,
+                TextBox21, TextBox22, TextBox23, TextBox24, TextBox26, TextBox28, TextBox30, TextBox32, TextBox34, TextBox50, TextBox51,
+                HaigoKind1, HaigoKind2, HaigoKind3, HaigoKind4, HaigoKind5, HaigoKind6, HaigoKind7, HaigoKind8, HaigoKind9, HaigoKind10, HaigoKind11, HaigoKind12, HaigoKind13, HaigoKind14, HaigoKind15, HaigoKind16, HaigoKind17, HaigoKind18, HaigoKind19, HaigoKind20}
+            c.Text = ""
+        Next
+        PictureBox1.Image = Nothing
+        RadioButton2.Checked = True
+        ' Form12_Shown adds the categories without clearing them first.
+        ComboBox29.Items.Clear()
+        Form12_Shown(sender, e)
+    End Sub
+
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
         ' This toggles the list. Opening it puts the tree 20 pixels below the top of ComboBox1, at
         ' its left edge, then focuses it. The focus is what makes TreeView1_LostFocus hide the

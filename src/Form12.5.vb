@@ -6,7 +6,7 @@ Partial Public Class Form12
     ''' showing the form again does not add duplicates. The exception is ComboBox29, which is only
     ''' added to.
     ''' </summary>
-    Private Sub Form12_Shown(sender As Object, e As EventArgs)
+    Private Sub Form12_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Dim str As String
         Dim x As Integer
         Try

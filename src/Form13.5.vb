@@ -354,4 +354,80 @@ Partial Public Class Form13
         TreeView20.Visible = False
     End Sub
 
+    ''' <summary>
+    ''' The "T" buttons of rows 1 to 15: Button(k+5) toggles TreeView k under ComboBox k, as
+    ''' Button22_Click does for row 16. Rows 11 to 15 open upward.
+    ''' </summary>
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click, Button7.Click, Button8.Click, Button9.Click, Button10.Click, Button11.Click, Button12.Click, Button13.Click, Button14.Click, Button15.Click, Button16.Click, Button17.Click, Button18.Click, Button19.Click, Button20.Click
+        Dim k As Integer = CInt(Mid(sender.Name, 7)) - 5
+        Dim Tree As TreeView = Controls("TreeView" & k)
+        If Tree.Visible = False Then
+            Tree.Left = Controls("ComboBox" & k).Location.X
+            Tree.Top = Controls("ComboBox" & k).Location.Y + If(k <= 10, 20, -250)
+            Tree.Width = 172
+            Tree.Visible = True
+            Tree.Focus()
+        Else
+            Tree.Visible = False
+        End If
+    End Sub
+
+    Private Sub TreeView1_LostFocus(sender As Object, e As EventArgs) Handles TreeView1.LostFocus, TreeView2.LostFocus, TreeView3.LostFocus, TreeView4.LostFocus, TreeView5.LostFocus, TreeView6.LostFocus, TreeView7.LostFocus, TreeView8.LostFocus, TreeView9.LostFocus, TreeView10.LostFocus, TreeView11.LostFocus, TreeView12.LostFocus, TreeView13.LostFocus, TreeView14.LostFocus, TreeView15.LostFocus
+        If Controls("Button" & (CInt(Mid(sender.Name, 9)) + 5)).Focused = False Then
+            sender.CollapseAll()
+            sender.Visible = False
+        End If
+    End Sub
+
+    Private Sub TreeView1_NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseDoubleClick, TreeView2.NodeMouseDoubleClick, TreeView3.NodeMouseDoubleClick, TreeView4.NodeMouseDoubleClick, TreeView5.NodeMouseDoubleClick, TreeView6.NodeMouseDoubleClick, TreeView7.NodeMouseDoubleClick, TreeView8.NodeMouseDoubleClick, TreeView9.NodeMouseDoubleClick, TreeView10.NodeMouseDoubleClick, TreeView11.NodeMouseDoubleClick, TreeView12.NodeMouseDoubleClick, TreeView13.NodeMouseDoubleClick, TreeView14.NodeMouseDoubleClick, TreeView15.NodeMouseDoubleClick
+        Dim Combo As Control = Controls("ComboBox" & Mid(sender.Name, 9))
+        Combo.Text = sender.SelectedNode.Text
+        Combo.Focus()
+        sender.CollapseAll()
+        sender.Visible = False
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Call JikaGenSakujo(TextBox21.Text)
+    End Sub
+
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        OpenFileDialog1.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the chosen picture and keeps its path, size and extension (TextBox25, TextBox22 to 24)
+    ''' for 修正 and 新たに登録, as Form19 does.
+    ''' </summary>
+    Private Sub OpenFileDialog1_FileOk(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog1.FileOk
+        Try
+            Dim MyFile As New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+            Try
+                PictureBox1.Image = Image.FromStream(MyFile)
+            Catch ex As Exception
+                MsgBox(ex.Message)
+                Exit Sub
+            Finally
+                MyFile.Close()
+            End Try
+            TextBox25.Text = OpenFileDialog1.FileName
+            TextBox22.Text = PictureBox1.Image.Width
+            TextBox23.Text = PictureBox1.Image.Height
+            TextBox24.Text = IO.Path.GetExtension(OpenFileDialog1.FileName)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        Me.Close()
+    End Sub
+
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        PictureBox1.Image = Nothing
+        For Each c As Control In New Control() {TextBox22, TextBox23, TextBox24, TextBox25, TextBox51, TextBox52, TextBox53, TextBox54}
+            c.Text = ""
+        Next
+    End Sub
+
 End Class

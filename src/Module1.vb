@@ -191,7 +191,43 @@ Public Module Module1
     Public Sub GenzairyoSakujo(ByVal ID As String)
     End Sub
 
+    ''' <summary>
+    ''' 確認のあと、自家製原材料 ID の行を File6 から消し、その画像 (Dir\IngImage\ID拡張子) をごみ箱に
+    ''' 移します。主画面の一覧と、開いている登録・修正画面を作り直し、その自家製原材料を表示中の
+    ''' Form13 は閉じます。使っていた単品料理・メニューの配合はそのままです (削除済として表示)。
+    ''' </summary>
     Public Sub JikaGenSakujo(ByVal ID As String)
+        Try
+            If MsgBox(JikaGenName & "「" & ID & "」を削除します。よろしいですか？", vbYesNo, JikaGenName & "の削除") <> vbYes Then Exit Sub
+            Dim Nokori As String = ""
+            Dim n As Integer = FreeFile()
+            FileOpen(n, File6, OpenMode.Input)
+            Try
+                Do Until EOF(n)
+                    Dim Gyo As String = LineInput(n)
+                    Dim Ran() As String = Split(Gyo, ",")
+                    If Ran(0) <> ID Then
+                        Nokori &= Gyo & vbNewLine
+                    ElseIf My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & ID & Ran(9)) Then
+                        My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & ID & Ran(9), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
+                    End If
+                Loop
+            Finally
+                FileClose(n)
+            End Try
+            FileOpen(n, File6, OpenMode.Output)
+            Print(n, Nokori)
+            FileClose(n)
+            Genzairyo_Load()
+            If Form18.Visible Then Form18.Shokika()
+            If Form19.Visible Then Form19.Shokika()
+            If Form3.Visible Then Form3.Shokika()
+            If Form7.Visible Then Form7.Shokika()
+            If Form13.Visible And Form13.TextBox21.Text = ID Then Form13.Close()
+            MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Public Sub TanpinSakujo(ByVal ID As String)
