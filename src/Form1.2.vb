@@ -43,14 +43,19 @@ Partial Public Class Form1
             Dim Arg As String = ""
             Dim syuturyoku As String()
 
+            ' 単品料理のページも下の自家製原材料の分岐で作ります (ListBox7_SelectedIndexChanged、
+            ' Form1.8.vb が sender に ListBox7 を渡します)。File7 の 0～34 列は File6 と同じ並びです。
+            Dim Tanpin As Boolean = sender Is ListBox7
+            Dim Ichiran As ListBox = If(Tanpin, ListBox7, ListBox2)
+
             ' Field 0 of the list entry is the record ID. It is used both to choose the branch and
             ' to find the row in the data file.
-            syuturyoku = Split(ListBox2.SelectedItem, ",")
+            syuturyoku = Split(Ichiran.SelectedItem, ",")
 
             ' An ID that contains JikaGenNameIni anywhere, ignoring case, is a homemade ingredient
             ' read from File6. Any other ID is a raw ingredient read from File. The two files use
             ' different column layouts.
-            If syuturyoku(0).IndexOf(JikaGenNameIni, StringComparison.OrdinalIgnoreCase) < 0 Then
+            If Not Tanpin And syuturyoku(0).IndexOf(JikaGenNameIni, StringComparison.OrdinalIgnoreCase) < 0 Then
 
                 ToolStripStatusLabel1.Text = ""
 
@@ -408,12 +413,22 @@ Partial Public Class Form1
                 End Try
 
 
-            Else ' 自家製原材料の場合
+            Else ' 自家製原材料・単品料理の場合
+
+                ' 自家製原材料と単品料理で違うもの
+                Dim DataFile As String = If(Tanpin, File7, File6)
+                Dim PageFile As String = If(Tanpin, File9, File8)
+                Dim Namae As String = If(Tanpin, HalfItemName, JikaGenName)
+                Dim AddWord As String = If(Tanpin, HalfItemAddWord, JikaAddWord)
+                Dim Uchiwake As ListBox = If(Tanpin, ListBox10, ListBox11)
+                Dim DataView As ToolStripMenuItem = If(Tanpin, 単品料理データToolStripMenuItem, 自家製原材料データToolStripMenuItem)
+                Dim GenkaView As ToolStripMenuItem = If(Tanpin, 原価の内訳ToolStripMenuItem1, 原価の内訳ToolStripMenuItem)
+                Dim EiyouView As ToolStripMenuItem = If(Tanpin, 栄養の内訳ToolStripMenuItem2, 栄養の内訳ToolStripMenuItem1)
 
                 ' Same empty-selection guard as in the raw branch. It is repeated because the
                 ' routing test above runs first.
                 ToolStripStatusLabel1.Text = ""
-                If ListBox2.SelectedItem = "" Then Exit Sub
+                If Ichiran.SelectedItem = "" Then Exit Sub
 
                 ToolStripProgressBar1.Visible = True
                 ToolStripProgressBar1.Minimum = 1
@@ -426,11 +441,11 @@ Partial Public Class Form1
 
                 ' Homemade records are in File6. Their recipe items are looked up in the raw file,
                 ' File, further down.
-                If My.Computer.FileSystem.FileExists(File6) Then
+                If My.Computer.FileSystem.FileExists(DataFile) Then
                     'OK
                 Else
                     Try
-                        MsgBox("自家製原材料がありません", MsgBoxStyle.OkOnly, "お知らせ")
+                        MsgBox(Namae & "がありません", MsgBoxStyle.OkOnly, "お知らせ")
                         Exit Sub
                     Catch ex As Exception
                         MsgBox(ex.Message)
@@ -444,11 +459,11 @@ Partial Public Class Form1
                 Try
                     ' File6 is held on number 1 during the scan, so the nested raw-file lookup
                     ' below uses a different number.
-                    FileOpen(1, File6, OpenMode.Input)
+                    FileOpen(1, DataFile, OpenMode.Input)
 
                     If EOF(1) Then
                         Try
-                            MsgBox("自家製原材料がひとつも登録されてません", MsgBoxStyle.Information, "お知らせ")
+                            MsgBox(Namae & "がひとつも登録されてません", MsgBoxStyle.Information, "お知らせ")
                             Exit Sub
                         Catch ex As Exception
                             MsgBox(ex.Message)
@@ -664,14 +679,16 @@ Partial Public Class Form1
 
                                 Dim genSyosai As String()
                                 genSyosai = Split(genryouP, "#")
+                                ' 単品料理の自家製原材料は File6 で探します (税率はありません)。
+                                Dim Moto As String = If(genSyosai(0).Contains(JikaGenNameIni), File6, File)
 
                                 ' If File is missing, no item can match, so every item counts as
                                 ' deleted and gets a yellow row.
-                                If My.Computer.FileSystem.FileExists(File) Then
+                                If My.Computer.FileSystem.FileExists(Moto) Then
                                     ' File number 32 is reopened and read from the first line for
                                     ' each recipe item. The work therefore grows with the number
                                     ' of items times the number of raw rows.
-                                    FileOpen(32, File, OpenMode.Input)
+                                    FileOpen(32, Moto, OpenMode.Input)
 
                                     Do Until EOF(32)
                                         IngStrBuff = LineInput(32)
@@ -696,7 +713,7 @@ Partial Public Class Form1
                                             ' therefore labelled with the previous item's rate, or
                                             ' with 0 if no earlier item matched. Stored rates are
                                             ' fractions; for example, 0.1 is shown as 10.
-                                            zei_r1 = CDbl(syuturyoku33(30)) * 100
+                                            If Moto = File Then zei_r1 = CDbl(syuturyoku33(30)) * 100
 
                                         End If
 
@@ -732,13 +749,13 @@ Partial Public Class Form1
                                     If result = genSyosai(0) Then
                                         ' The row shows the name, the rate from zei_r1 and the
                                         ' amount followed by field 12.
-                                        HaigoShow = HaigoShow & "<TR bgcolor=yellow><TD width=50%>" & genSyosai(1) & " <small>(税率" & zei_r1 & "%)</small></TD><TD>" & genSyosai(2) & syuturyoku2(12) & "</TD></TR>"
+                                        HaigoShow = HaigoShow & "<TR bgcolor=yellow><TD width=50%>" & genSyosai(1) & If(Moto = File, " <small>(税率" & zei_r1 & "%)</small>", JikaAddWord) & "</TD><TD>" & genSyosai(2) & syuturyoku2(12) & "</TD></TR>"
                                         kuukaH = "yes"
                                     End If
                                 Next
 
                                 If kuukaH = "no" Then
-                                    HaigoShow = HaigoShow & "<TR><TD width=70%>" & genSyosai(1) & " <small>(税率" & zei_r1 & "%)</small></TD><TD>" & genSyosai(2) & syuturyoku2(12) & "</TD></TR>"
+                                    HaigoShow = HaigoShow & "<TR><TD width=70%>" & genSyosai(1) & If(Moto = File, " <small>(税率" & zei_r1 & "%)</small>", JikaAddWord) & "</TD><TD>" & genSyosai(2) & syuturyoku2(12) & "</TD></TR>"
                                 End If
 
 
@@ -772,7 +789,7 @@ Partial Public Class Form1
                             ' Must run before the breakdown tables below, which read their rows
                             ' from ListBox11. It receives the same recipe field and ratio that
                             ' produced the totals above.
-                            JikaGenKeisan(syuturyoku2(5), syuturyoku2(33))
+                            If Tanpin Then TanpinKeisan(syuturyoku2(5), syuturyoku2(33), syuturyoku2(35)) Else JikaGenKeisan(syuturyoku2(5), syuturyoku2(33))
 
                             Dim sho_1 As String = ""
                             Dim sho_2 As String = ""
@@ -781,7 +798,7 @@ Partial Public Class Form1
                             ' Built only when the cost-breakdown item is checked. Column headers
                             ' follow Config1, with the stored basis first and the other basis
                             ' second.
-                            If 原価の内訳ToolStripMenuItem.Checked = True Then
+                            If GenkaView.Checked = True Then
 
                                 Dim en_s As String = ""
                                 If Config1 = "税抜き" Then
@@ -839,7 +856,7 @@ Partial Public Class Form1
                                 ' Field 3 is printed under the stored-basis yen-per-gram header
                                 ' and field 4 under the other basis. Field 14 holds two amounts
                                 ' joined by "<>". Field 15 holds the remarks.
-                                For Each s1 In ListBox11.Items
+                                For Each s1 In Uchiwake.Items
 
                                     Dim genSyosai1 As String()
                                     ' Every value printed in a row is assigned on every path
@@ -1032,7 +1049,7 @@ Partial Public Class Form1
 
                             ' sho_1 holds the 1000 g table and sho_2 the 100 g table. Both are
                             ' rebuilt from scratch here.
-                            If 栄養の内訳ToolStripMenuItem1.Checked = True Then
+                            If EiyouView.Checked = True Then
                                 sho_1 = ""
                                 sho_2 = ""
                                 sho_1 = "<tr><th>材料名</th>" _
@@ -1185,7 +1202,7 @@ Partial Public Class Form1
                                 ' Fields per entry are 5 energy, 9 protein, 6 fat, 10 carbohydrate
                                 ' and 8 salt, all per gram. g0 to g4 follow the header order, not
                                 ' the field order.
-                                For Each s1 In ListBox11.Items
+                                For Each s1 In Uchiwake.Items
 
                                     Dim genSyosai1 As String()
                                     genSyosai1 = Split(s1, ",")
@@ -1732,18 +1749,18 @@ Partial Public Class Form1
                             ' Output mode truncates File8 on every selection. If none of the three
                             ' view items is checked, the file is left empty and the browser shows
                             ' a blank page.
-                            FileOpen(22, File8, OpenMode.Output)
+                            FileOpen(22, PageFile, OpenMode.Output)
 
                             ' Only one page is written. The order of choice is the data view
                             ' first, then the cost breakdown, then the nutrition breakdown.
-                            If 自家製原材料データToolStripMenuItem.Checked = True Then
+                            If DataView.Checked = True Then
 
                                 PrintLine(22, "<HTML>")
                                 PrintLine(22, "<HEAD>")
                                 PrintLine(22, "<META http-equiv=""Content-Type"" content=""text/html; charset=Shift_JIS"">")
                                 PrintLine(22, "<META http-equiv=""Content-Style-Type"" content=""text/css"">")
                                 PrintLine(22, "<meta http-equiv=""X-UA-Compatible"" content=""IE=edge"">")
-                                PrintLine(22, "<TITLE>" & JikaGenName & "</TITLE>")
+                                PrintLine(22, "<TITLE>" & Namae & "</TITLE>")
                                 PrintLine(22, "</HEAD>")
                                 PrintLine(22, "<BODY>")
 
@@ -1753,13 +1770,13 @@ Partial Public Class Form1
                                 If IngCheck <> 0 Then
                                     PrintLine(22, "<TABLE width=100% cellpadding=3 cellspacing=0 Bgcolor=yellow><TBODY>")
 
-                                    PrintLine(22, "<TR><TD>" & "この自家製原材料に使用されている原材料のうち、" & IngCheck & OneUnit & "が削除されているので、価格、熱量などが正確に計算できません。この自家製原材料の修正画面で、削除されている原材料を削除するか、別の原材料に入れ替えてください。</TD></TR>")
+                                    PrintLine(22, "<TR><TD>" & "この" & Namae & "に使用されている原材料のうち、" & IngCheck & OneUnit & "が削除されているので、価格、熱量などが正確に計算できません。この" & Namae & "の修正画面で、削除されている原材料を削除するか、別の原材料に入れ替えてください。</TD></TR>")
 
                                     PrintLine(22, "</TBODY></TABLE>")
                                 End If
 
                                 PrintLine(22, "<TABLE width=100% cellpadding=3 cellspacing=0><TBODY>")
-                                PrintLine(22, "<TR><TD align=center><font size=+3>" & syuturyoku2(1) & JikaAddWord & "</font></TD></TR>")
+                                PrintLine(22, "<TR><TD align=center><font size=+3>" & syuturyoku2(1) & AddWord & "</font></TD></TR>")
                                 PrintLine(22, "</TBODY></TABLE>")
                                 PrintLine(22, "<TABLE width=100% cellpadding=3 cellspacing=0><TBODY>")
                                 PrintLine(22, "<TR><TD align=center>" & syuturyoku2(3) & "</TD></TR>")
@@ -1769,14 +1786,14 @@ Partial Public Class Form1
                                     PrintLine(22, "<TABLE width=100% cellpadding=3 cellspacing=0 style=""border-width : 1px 1px 1px 1px;border-style : solid solid solid solid;border-color : black black black black;""><TBODY>")
                                     ' WaritigaiMax1 and WaritigaiMax2 come from the 280-pixel
                                     ' scaling at the top of this record.
-                                    PrintLine(22, "<TR><TD align=center>" & "<IMG src=""file://" & Dir & "\" & "IngImage" & "\" & syuturyoku2(0) & syuturyoku2(9) & """ width=" & WaritigaiMax1 & " height=" & WaritigaiMax2 & " border=0></TD></TR>")
+                                    PrintLine(22, "<TR><TD align=center>" & "<IMG src=""file://" & Dir & "\" & If(Tanpin, "TanpinImage", "IngImage") & "\" & syuturyoku2(0) & syuturyoku2(9) & """ width=" & WaritigaiMax1 & " height=" & WaritigaiMax2 & " border=0></TD></TR>")
                                     PrintLine(22, "</TBODY></TABLE><BR>")
                                 End If
 
                                 PrintLine(22, "<TABLE width=100% cellpadding=6 cellspacing=0><TBODY>")
                                 ' The header shows the finished weight ratio from field 33, in
                                 ' place of the tax rate and yield shown on raw pages.
-                                PrintLine(22, "<TR bgcolor=""#cccccc""><TD><B>アイテム：</B>" & JikaGenName & "／" & "<B>ID：</B>" & syuturyoku2(0) & "／" & "<B>分類：</B>" & syuturyoku2(13) & "</TD><TD align=right><B>仕上り重量比：</B>" & syuturyoku2(33) & "%</TD></TR>")
+                                PrintLine(22, "<TR bgcolor=""#cccccc""><TD><B>アイテム：</B>" & Namae & "／" & "<B>ID：</B>" & syuturyoku2(0) & "／" & "<B>分類：</B>" & syuturyoku2(13) & "</TD><TD align=right><B>仕上り重量比：</B>" & syuturyoku2(33) & "%</TD></TR>")
                                 PrintLine(22, "</TBODY></TABLE>")
 
                                 PrintLine(22, "<TABLE width=100% cellpadding=3 cellspacing=0><TBODY>")
@@ -1799,20 +1816,21 @@ Partial Public Class Form1
                                 PrintLine(22, "<br><br><B>予備項目1 ： </B><BR>" & yobikoumoku1 & "/" & syuturyoku2(28))
                                 PrintLine(22, "<br><br><B>予備項目2 ： </B><BR>" & yobikoumoku2 & "/" & syuturyoku2(30))
                                 PrintLine(22, "<br><br><B>予備項目3 ： </B><BR>" & yobikoumoku3 & "/" & syuturyoku2(32))
+                                If Tanpin Then PrintLine(22, "<br><br>" & Ichishokubun(syuturyoku2, zei1, zei2, 0, 10))
                                 PrintLine(22, "</TD></TR>")
                                 PrintLine(22, "</TBODY></TABLE>")
 
                                 PrintLine(22, "<HR>")
                                 PrintLine(22, "</BODY></HTML>")
 
-                            ElseIf 原価の内訳ToolStripMenuItem.Checked = True Then
+                            ElseIf GenkaView.Checked = True Then
 
                                 PrintLine(22, "<html>")
                                 PrintLine(22, "<head")
                                 PrintLine(22, "<meta http-equiv=""Content-Type"" content=""text/html; charset=Shift_JIS"">")
                                 PrintLine(22, "<meta http-equiv=""Content-Style-Type"" content=""text/css"">")
                                 PrintLine(22, "<meta http-equiv=""X-UA-Compatible"" content=""IE=edge"">")
-                                PrintLine(22, "<title>自家製原材料(原価の内訳)</title>")
+                                PrintLine(22, "<title>" & Namae & "(原価の内訳)</title>")
                                 ' Styles only the tables inside the tbl-bdr div, giving them
                                 ' collapsed one-pixel borders.
                                 PrintLine(22, "" _
@@ -1839,14 +1857,14 @@ Partial Public Class Form1
                                 If IngCheck <> 0 Then
                                     PrintLine(22, "<table width=100% cellpadding=3 cellspacing=0 Bgcolor=yellow><tbody>")
 
-                                    PrintLine(22, "<tr><td>" & "この自家製原材料に使用されている原材料のうち、" & IngCheck & OneUnit & "の原材料が、削除されているので、価格が正確に計算できません。この自家製原材料の修正画面で、削除されている原材料を削除するか、別の原材料に入れ替えてください。</td></tr>")
+                                    PrintLine(22, "<tr><td>" & "この" & Namae & "に使用されている原材料のうち、" & IngCheck & OneUnit & "の原材料が、削除されているので、価格が正確に計算できません。この" & Namae & "の修正画面で、削除されている原材料を削除するか、別の原材料に入れ替えてください。</td></tr>")
 
                                     PrintLine(22, "</tbody></table>")
                                 End If
 
-                                PrintLine(22, "<center><font size=+3>" & syuturyoku2(1) & JikaAddWord & "</font><br>(原価の内訳)</center><br>")
+                                PrintLine(22, "<center><font size=+3>" & syuturyoku2(1) & AddWord & "</font><br>(原価の内訳)</center><br>")
                                 PrintLine(22, "<TABLE width=100% cellpadding=6 cellspacing=0><TBODY>")
-                                PrintLine(22, "<TR bgcolor=""#cccccc""><TD><B>アイテム：</B>" & JikaGenName & "／" & "<B>ID：</B>" & syuturyoku2(0) & "／" & "<B>分類：</B>" & syuturyoku2(13) & "</TD><TD align=right><B>仕上り重量比：</B>" & syuturyoku2(33) & "%</TD></TR>")
+                                PrintLine(22, "<TR bgcolor=""#cccccc""><TD><B>アイテム：</B>" & Namae & "／" & "<B>ID：</B>" & syuturyoku2(0) & "／" & "<B>分類：</B>" & syuturyoku2(13) & "</TD><TD align=right><B>仕上り重量比：</B>" & syuturyoku2(33) & "%</TD></TR>")
                                 PrintLine(22, "</TBODY></TABLE><br>")
 
                                 ' The cost page has only the 1000 g table; sho_2 is not written
@@ -1871,16 +1889,17 @@ Partial Public Class Form1
                                 & vbNewLine _
                                 & vbNewLine)
 
+                                If Tanpin Then PrintLine(22, "<br><center>" & Ichishokubun(syuturyoku2, zei1, zei2, 0, 1) & "</center>")
                                 PrintLine(22, "</body></html>")
 
-                            ElseIf 栄養の内訳ToolStripMenuItem1.Checked = True Then
+                            ElseIf EiyouView.Checked = True Then
 
                                 PrintLine(22, "<html>")
                                 PrintLine(22, "<head")
                                 PrintLine(22, "<meta http-equiv=""Content-Type"" content=""text/html; charset=Shift_JIS"">")
                                 PrintLine(22, "<meta http-equiv=""Content-Style-Type"" content=""text/css"">")
                                 PrintLine(22, "<meta http-equiv=""X-UA-Compatible"" content=""IE=edge"">")
-                                PrintLine(22, "<title>" & JikaGenName & "(栄養の内訳)</title>")
+                                PrintLine(22, "<title>" & Namae & "(栄養の内訳)</title>")
                                 PrintLine(22, "" _
                         & vbNewLine _
                         & vbNewLine _
@@ -1904,14 +1923,14 @@ Partial Public Class Form1
                                 If IngCheck <> 0 Then
                                     PrintLine(22, "<table width=100% cellpadding=3 cellspacing=0 Bgcolor=yellow><tbody>")
 
-                                    PrintLine(22, "<tr><td>" & "この自家製原材料に使用されている原材料のうち、" & IngCheck & OneUnit & "の原材料が、削除されているので、熱量、たんぱく質などが正確に計算できません。この自家製原材料の修正画面で、削除されている原材料を削除するか、別の原材料に入れ替えてください。</td></tr>")
+                                    PrintLine(22, "<tr><td>" & "この" & Namae & "に使用されている原材料のうち、" & IngCheck & OneUnit & "の原材料が、削除されているので、熱量、たんぱく質などが正確に計算できません。この" & Namae & "の修正画面で、削除されている原材料を削除するか、別の原材料に入れ替えてください。</td></tr>")
 
                                     PrintLine(22, "</tbody></table>")
                                 End If
 
-                                PrintLine(22, "<center><font size=+3>" & syuturyoku2(1) & JikaAddWord & "</font><br>(栄養の内訳)</center><br>")
+                                PrintLine(22, "<center><font size=+3>" & syuturyoku2(1) & AddWord & "</font><br>(栄養の内訳)</center><br>")
                                 PrintLine(22, "<TABLE width=100% cellpadding=3 cellspacing=0><TBODY>")
-                                PrintLine(22, "<TR bgcolor=""#cccccc""><TD><B>アイテム：</B>" & JikaGenName & "／" & "<B>ID：</B>" & syuturyoku2(0) & "／" & "<B>分類：</B>" & syuturyoku2(13) & "</TD><TD align=right><B>仕上り重量比：</B>" & syuturyoku2(33) & "%</TD></TR>")
+                                PrintLine(22, "<TR bgcolor=""#cccccc""><TD><B>アイテム：</B>" & Namae & "／" & "<B>ID：</B>" & syuturyoku2(0) & "／" & "<B>分類：</B>" & syuturyoku2(13) & "</TD><TD align=right><B>仕上り重量比：</B>" & syuturyoku2(33) & "%</TD></TR>")
                                 PrintLine(22, "</TBODY></TABLE><br>")
                                 PrintLine(22, "" _
                                 & vbNewLine _
@@ -1955,6 +1974,7 @@ Partial Public Class Form1
                                 & vbNewLine _
                                 & vbNewLine)
 
+                                If Tanpin Then PrintLine(22, "<br><center>" & Ichishokubun(syuturyoku2, zei1, zei2, 2, 10) & "</center>")
                                 PrintLine(22, "</body></html>")
                             End If
 
@@ -1962,7 +1982,7 @@ Partial Public Class Form1
 
                             ' This shows the file just written, whichever of the three views it
                             ' holds.
-                            WebBrowser1.Navigate(File8)
+                            WebBrowser1.Navigate(PageFile)
 
                             ToolStripStatusLabel1.Text = syuturyoku2(1) & "のページが表示されました"
                             ToolStripProgressBar1.Visible = False
@@ -1972,7 +1992,7 @@ Partial Public Class Form1
                     Loop
 
                     If Arg = "" Then
-                        MsgBox("自家製原材料IDが一致するものがありません。", MsgBoxStyle.OkOnly, "お知らせ")
+                        MsgBox(Namae & "IDが一致するものがありません。", MsgBoxStyle.OkOnly, "お知らせ")
                         ToolStripStatusLabel1.Text = ""
                         ToolStripProgressBar1.Visible = False
                     End If

@@ -1,23 +1,15 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class Form18
-    Inherits System.Windows.Forms.Form
-
-    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
-    <System.Diagnostics.DebuggerNonUserCode()> _
-    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        If disposing AndAlso components IsNot Nothing Then
-            components.Dispose()
-        End If
-        MyBase.Dispose(disposing)
-    End Sub
-
-    'Windows フォーム デザイナーで必要です。
-    Private components As System.ComponentModel.IContainer
+    Inherits Form19
 
     'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.SuspendLayout()
+        '
+        'Button38
+        '
+        Me.Button38.Text = "登録(&S)"
         '
         'Form18
         '

@@ -883,12 +883,12 @@ tag2:       If My.Computer.FileSystem.FileExists(Module1.File2) Then
 
         '-----一覧などの更新-----
         Try
-            Dim Senid2 As String = Write_ID2 & "," & TextBox1.Text
+            Dim Senid2 As String = Write_ID2 & "," & TextBox1.Text & HalfItemAddWord
 
             Module1.Tanpin_Load()
 
-            ' The list item is selected by the text "ID,name". It is found only if Tanpin_Load
-            ' builds its items in that form.
+            ' The list item is selected by the text "ID,name" plus HalfItemAddWord, the form in
+            ' which Tanpin_Load builds its items.
             Form1.ListBox7.SelectedItem = Senid2
 
             ' Forms that are not visible are not reset here.

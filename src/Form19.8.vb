@@ -10,8 +10,9 @@ Partial Public Class Form19
         Try
 
             ' Only the existence of File7 is checked here. When it is missing, no list or tree is
-            ' touched and only the message below is shown.
-            If My.Computer.FileSystem.FileExists(File7) = True Then
+            ' touched and only the message below is shown. The register form Form18 (built on
+            ' this form) is used before the first dish exists, so it fills its lists anyway.
+            If My.Computer.FileSystem.FileExists(File7) = True Or TypeOf Me Is Form18 Then
 
                 Try
                     Dim Meisyou1Prev As String = ""

@@ -156,8 +156,52 @@ Public Module Module1
         Ichiran_Tsukuru(Form1.ListBox7, Form1.ListBox8, Form1.ListBox9)
     End Sub
 
+    ''' <summary>
+    ''' 削除された原材料・自家製原材料を配合に使っている単品料理を Form24 に「ID,名前(単品)▼」で並べて
+    ''' 表示します。配合の材料は、ID と名前の両方が合う行があるときだけあるとみなします (Form1.2.vb と同じ)。
+    ''' </summary>
     Public Sub Tanpin_Load_Include_Deled_Check()
+        Try
+            Dim Gen As List(Of String) = Gyou_Yomikomi(File)
+            Dim Jika As List(Of String) = Gyou_Yomikomi(File6)
+            Form24.Close()
+            For Each Gyou As String In Gyou_Yomikomi(File7)
+                Dim s() As String = Split(Gyou, ",")
+                For Each Zairyou As String In Split(s(5), "<>")
+                    Dim z() As String = Split(Zairyou, "#")
+                    If Not If(z(0).Contains(JikaGenNameIni), Jika, Gen).Exists(Function(m) m.StartsWith(z(0) & "," & z(1) & ",")) Then
+                        Form24.ListBox1.Items.Add(s(0) & "," & s(1) & HalfItemAddWord & "▼")
+                        Exit For
+                    End If
+                Next
+            Next
+            If Form24.ListBox1.Items.Count = 0 Then
+                MsgBox("削除された原材料・自家製原材料を使用している" & HalfItemName & "はありません。", vbInformation, "お知らせ")
+            Else
+                Form24.Show()
+                Form24.Activate()
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
+
+    ''' <summary>
+    ''' データファイルの行をすべて読みます。ファイルがなければ空です。
+    ''' </summary>
+    Private Function Gyou_Yomikomi(ByVal DataFile As String) As List(Of String)
+        Gyou_Yomikomi = New List(Of String)
+        If Not My.Computer.FileSystem.FileExists(DataFile) Then Exit Function
+        Dim n As Integer = FreeFile()
+        FileOpen(n, DataFile, OpenMode.Input)
+        Try
+            Do Until EOF(n)
+                Gyou_Yomikomi.Add(LineInput(n))
+            Loop
+        Finally
+            FileClose(n)
+        End Try
+    End Function
 
     ''' <summary>
     ''' 主画面のメニュー一覧 (ListBox1) を File2 から「ID,名前」で作り直します。
@@ -194,7 +238,48 @@ Public Module Module1
     Public Sub JikaGenSakujo(ByVal ID As String)
     End Sub
 
+    ''' <summary>
+    ''' 単品料理を削除します。確かめてから File7 のその行を除き、画像 (Dir\TanpinImage\ID と拡張子) を
+    ''' ごみ箱に送り、一覧を読み直して、単品料理を並べる開いている画面を更新し、その単品料理を表示している
+    ''' 修正画面 (Form19) を閉じます。メニューの配合はそのままです (削除済として表示されます)。
+    ''' </summary>
     Public Sub TanpinSakujo(ByVal ID As String)
+        Try
+            Dim Nokori As String = ""
+            Dim Namae As String = ""
+            Dim Gazou As String = ""
+            For Each Gyou As String In Gyou_Yomikomi(File7)
+                Dim s() As String = Split(Gyou, ",")
+                If s(0) = ID Then
+                    Namae = s(1)
+                    Gazou = Dir & "\TanpinImage\" & ID & s(9)
+                Else
+                    Nokori &= Gyou & vbNewLine
+                End If
+            Next
+            If Namae = "" Then
+                MsgBox("処理しようとしているデータはすでに削除されています。", , "お知らせ")
+                Exit Sub
+            End If
+            If MsgBox(HalfItemName & "「" & Namae & "」を削除しますか。", vbYesNo, "お知らせ") = vbNo Then Exit Sub
+            Dim n As Integer = FreeFile()
+            FileOpen(n, File7, OpenMode.Output)
+            Try
+                Print(n, Nokori)
+            Finally
+                FileClose(n)
+            End Try
+            If My.Computer.FileSystem.FileExists(Gazou) Then
+                My.Computer.FileSystem.DeleteFile(Gazou, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
+            End If
+            Tanpin_Load()
+            If Form3.Visible Then Form3.Shokika()
+            If Form7.Visible Then Form7.Shokika()
+            If Form19.Visible And Form19.TextBox21.Text = ID Then Form19.Close()
+            MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     Public Sub ItemSakujo(ByVal ID As String)
