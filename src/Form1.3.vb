@@ -651,4 +651,51 @@ Partial Public Class Form1
 
 
 
+    '原材料の登録・修正・削除
+    Private Sub 原材料の登録ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Button2.Click, 原材料の登録ToolStripMenuItem.Click, メニューの登録ToolStripMenuItem.Click, 訂正削除ToolStripMenuItem1.Click, 削除ToolStripMenuItem1.Click
+        Try
+            Dim ID As String = ""
+            ' 修正と削除は、一覧で選んだ原材料 (自家製原材料でないもの) が対象です。
+            If Not (sender Is Button2 Or sender Is 原材料の登録ToolStripMenuItem) Then
+                If ListBox2.SelectedItem = "" Then
+                    MsgBox("原材料が選択されていません。", MsgBoxStyle.Information, "お知らせ")
+                    Exit Sub
+                End If
+                ID = Split(ListBox2.SelectedItem, ",")(0)
+                If ID.Contains(JikaGenNameIni) Then
+                    If sender Is 削除ToolStripMenuItem1 Then
+                        MsgBox("自家製原材料は「自家製原材料の削除」から削除してください。", MsgBoxStyle.Information, "お知らせ")
+                    Else
+                        MsgBox("自家製原材料は「自家製原材料の修正・削除」から修正してください。", MsgBoxStyle.Information, "お知らせ")
+                    End If
+                    Exit Sub
+                End If
+                If sender Is 削除ToolStripMenuItem1 Then
+                    Call GenzairyoSakujo(ID)
+                    Exit Sub
+                End If
+            End If
+            ' 閉じてから開くと、新しいフォームに ID の原材料が読み込まれます (空なら登録)。
+            Form2.Close()
+            Form2.ID = ID
+            Form2.Show()
+            Form2.Activate()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    '原材料・自家製原材料の検索 (Form8 は開くときに一覧を写すので、閉じてから開きます)
+    Private Sub 原材料検索RToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 原材料検索RToolStripMenuItem.Click, 検索ToolStripMenuItem1.Click
+        Form8.Close()
+        Form8.Show()
+        Form8.Activate()
+    End Sub
+
+    '原材料・自家製原材料の分野 (Form11 は開くときに分野の木を作るので、閉じてから開きます)
+    Private Sub 原材料の分野FToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 原材料の分野FToolStripMenuItem.Click, 原材料の分野MToolStripMenuItem.Click
+        Form11.Close()
+        Form11.Show()
+        Form11.Activate()
+    End Sub
 End Class

@@ -143,7 +143,39 @@ Public Module Module1
         Next
     End Sub
 
+    ''' <summary>
+    ''' 原材料一覧 (ListBox2) を読み直し、削除された原材料 (File に同じIDと名前の行がないもの) を配合に
+    ''' 使っている自家製原材料に ▼ を付けて、その数を知らせます。
+    ''' </summary>
     Public Sub Genzairyo_Load_Include_Deled_Check()
+        Try
+            Dim Ari As New List(Of String)
+            For Each Gyou As String In Gyou_Yomu(File)
+                Dim s() As String = Split(Gyou, ",")
+                Ari.Add(s(0) & "#" & s(1) & "#")
+            Next
+            Genzairyo_Load()
+            Dim Kazu As Integer = 0
+            For Each Gyou As String In Gyou_Yomu(File6)
+                Dim s() As String = Split(Gyou, ",")
+                For Each Haigo As String In Split(s(5), "<>")
+                    Dim h() As String = Split(Haigo, "#")
+                    If Not Ari.Contains(h(0) & "#" & h(1) & "#") Then
+                        Dim i As Integer = Form1.ListBox2.Items.IndexOf(s(0) & "," & s(1) & JikaAddWord)
+                        Form1.ListBox2.Items(i) = Form1.ListBox2.Items(i) & "▼"
+                        Kazu += 1
+                        Exit For
+                    End If
+                Next
+            Next
+            If Kazu = 0 Then
+                MsgBox("削除された原材料を使用している自家製原材料はありません。", MsgBoxStyle.Information, "お知らせ")
+            Else
+                MsgBox("削除された原材料を使用している自家製原材料が" & Kazu & "件あります。" & vbCrLf & vbCrLf & "一覧に▼を付けて表示しています。", MsgBoxStyle.Information, "お知らせ")
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
@@ -188,7 +220,66 @@ Public Module Module1
 
     '----- 削除 -----
 
+    ''' <summary>
+    ''' 原材料を削除します。確かめてから File のその行と画像 (Dir\IngImage\ID と拡張子) を消し、一覧を読み直します。
+    ''' </summary>
     Public Sub GenzairyoSakujo(ByVal ID As String)
+        Try
+            Dim Gyou As List(Of String) = Gyou_Yomu(File)
+            Dim i As Integer = Gyou.FindIndex(Function(l) Split(l, ",")(0) = ID)
+            Dim s() As String = Split(Gyou(i), ",")
+            If MsgBox("原材料「" & s(1) & "」を削除しますか？" & vbCrLf & vbCrLf & "この原材料を使用している自家製原材料や単品料理では、削除済と表示されます。", MsgBoxStyle.YesNo, "お知らせ") = MsgBoxResult.No Then
+                Exit Sub
+            End If
+            Gyou.RemoveAt(i)
+            Gyou_Kaku(File, Gyou)
+            If My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & ID & s(9)) Then
+                My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & ID & s(9))
+            End If
+            Genzairyo_Saiyomikomi()
+            MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>データファイルの行をすべて読みます (ファイルがなければ空)。</summary>
+    Public Function Gyou_Yomu(ByVal DataFile As String) As List(Of String)
+        Gyou_Yomu = New List(Of String)
+        If Not My.Computer.FileSystem.FileExists(DataFile) Then Exit Function
+        Dim n As Integer = FreeFile()
+        FileOpen(n, DataFile, OpenMode.Input)
+        Try
+            Do Until EOF(n)
+                Gyou_Yomu.Add(LineInput(n))
+            Loop
+        Finally
+            FileClose(n)
+        End Try
+    End Function
+
+    ''' <summary>データファイルを行の一覧で書き直します (データフォルダがなければ作ります)。</summary>
+    Public Sub Gyou_Kaku(ByVal DataFile As String, ByVal Gyou As List(Of String))
+        My.Computer.FileSystem.CreateDirectory(Dir)
+        Dim n As Integer = FreeFile()
+        FileOpen(n, DataFile, OpenMode.Output)
+        Try
+            For Each l As String In Gyou
+                PrintLine(n, l)
+            Next
+        Finally
+            FileClose(n)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 原材料が変わった後に主画面の一覧を読み直し、原材料を選ぶフォームのうち開いているものを作り直します。
+    ''' </summary>
+    Public Sub Genzairyo_Saiyomikomi()
+        Genzairyo_Load()
+        For Each f As Object In New Object() {Form12, Form13, Form18, Form19, Form3, Form7}
+            If f.Visible Then f.Shokika()
+        Next
     End Sub
 
     Public Sub JikaGenSakujo(ByVal ID As String)
