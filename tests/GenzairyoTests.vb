@@ -18,6 +18,8 @@ Public Class GenzairyoTests
         Using b As New Drawing.Bitmap(40, 30)
             b.Save(png, Drawing.Imaging.ImageFormat.Png)
         End Using
+        Gamen.Form12.Show()
+        Application.DoEvents()
         Osu(Gamen.Form1.Button2)
         Dim f = Gamen.Form2
         f.TextBox3.Text = "赤い" & vbCrLf & "実#1"
@@ -29,6 +31,8 @@ Public Class GenzairyoTests
         Assert.True(IO.File.Exists(Module1.Dir & "\IngImage\1.png"))
         Assert.Equal("1,トマト，赤", Gamen.Form1.ListBox2.SelectedItem)
         Assert.Equal("登録しました。", Saigo())
+        Assert.Contains("トマト,1,トマト，赤,野菜類", Gamen.Form12.ListBox3.Items.Cast(Of String))
+        Gamen.Form12.Close()
         Osu(Gamen.Form1.原材料の登録ToolStripMenuItem)
         Ireru("塩", "シオ", "調味料及び香辛料類", "", "100", "8%")
         Assert.StartsWith("2,塩,,1000,,,シオ,,,,,", Yomu(Module1.File).Split({vbCrLf}, StringSplitOptions.None)(1))
@@ -37,16 +41,23 @@ Public Class GenzairyoTests
     <Fact>
     Public Sub EditLoadsTheEntryAndSavesItInPlaceKeepingItsId()
         Kotae.Junbi()
-        Kaku(Module1.File, "1,トマト,200,1000,,,トマト,,,,赤い<br>実,,,,,,,野菜類,,,,,,,,,,,80,220,0.1,250,275" & Kara,
+        Kaku(Module1.File, "1,トマト,200,1000,,,トマト,4,3,.png,赤い<br>実,,,,,,,野菜類,,,,,,,,,,,80,220,0.1,250,275" & Kara,
                            "2,塩,50,1000,,,シオ,,,,,,,,,,,調味料及び香辛料類,,,,,,,,,,,100,54,0.08,50,54" & Kara)
+        IO.Directory.CreateDirectory(Module1.Dir & "\IngImage")
+        Using b As New Drawing.Bitmap(4, 3), s = IO.File.Create(Module1.Dir & "\IngImage\1.png")
+            b.Save(s, Drawing.Imaging.ImageFormat.Png)
+        End Using
         Module1.Genzairyo_Load()
         Gamen.Form1.ListBox2.SelectedItem = "1,トマト"
         Osu(Gamen.Form1.メニューの登録ToolStripMenuItem)
         Dim f = Gamen.Form2
         Assert.Equal({"トマト", "赤い" & vbCrLf & "実", "野菜類", "200", "80", "10%"}, {f.TextBox1.Text, f.TextBox3.Text, f.ComboBox29.Text, f.TextBox5.Text, f.TextBox25.Text, f.ComboBox1.Text})
+        Assert.Equal(4, f.PictureBox1.Image.Width)
+        Osu(f.Button4)
         Ireru("ミニトマト", "ミニトマト", "野菜類", "300", "100", "10%")
         Assert.Equal("1,ミニトマト,300,1000,,,ミニトマト,,,,赤い<br>実,,,,,,,野菜類,,,,,,,,,,,100,330,0.1,300,330,,,,," & vbCrLf &
                      "2,塩,50,1000,,,シオ,,,,,,,,,,,調味料及び香辛料類,,,,,,,,,,,100,54,0.08,50,54" & Kara & vbCrLf, Yomu(Module1.File))
+        Assert.False(IO.File.Exists(Module1.Dir & "\IngImage\1.png"))
         Assert.Equal("1,ミニトマト", Gamen.Form1.ListBox2.SelectedItem)
         Assert.Equal("修正しました。", Saigo())
     End Sub
