@@ -128,6 +128,14 @@ Public Class Form2
             If GazouFile <> "" Then
                 My.Computer.FileSystem.CopyFile(GazouFile, Dir & "\IngImage\" & Write_ID & Gazou(2), True)
             End If
+            ' 名前を変えたときは、配合 (ID#名前#…) の名前も書き換えます (Form13 の自家製原材料と同じ)。
+            If ID <> "" AndAlso Kyu(1) <> f(1) Then
+                For Each DataFile As String In {File6, File7, File2}
+                    If My.Computer.FileSystem.FileExists(DataFile) Then
+                        Gyou_Kaku(DataFile, Gyou_Yomu(DataFile).ConvertAll(Function(l) Replace(Replace(l, "," & ID & "#" & Kyu(1) & "#", "," & ID & "#" & f(1) & "#"), "<>" & ID & "#" & Kyu(1) & "#", "<>" & ID & "#" & f(1) & "#")))
+                    End If
+                Next
+            End If
             If ID <> "" Then Kyu = f
 
             MsgBox(If(ID = "", "登録しました。", "修正しました。"), MsgBoxStyle.Information, "お知らせ")

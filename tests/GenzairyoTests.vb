@@ -47,6 +47,7 @@ Public Class GenzairyoTests
         Using b As New Drawing.Bitmap(4, 3), s = IO.File.Create(Module1.Dir & "\IngImage\1.png")
             b.Save(s, Drawing.Imaging.ImageFormat.Png)
         End Using
+        Kaku(Module1.File6, "JG-1,ソース,,,,1#トマト#100#####<>21#トマト#5#####,")
         Module1.Genzairyo_Load()
         Gamen.Form1.ListBox2.SelectedItem = "1,トマト"
         Osu(Gamen.Form1.メニューの登録ToolStripMenuItem)
@@ -60,6 +61,7 @@ Public Class GenzairyoTests
         Assert.False(IO.File.Exists(Module1.Dir & "\IngImage\1.png"))
         Assert.Equal("1,ミニトマト", Gamen.Form1.ListBox2.SelectedItem)
         Assert.Equal("修正しました。", Saigo())
+        Assert.Equal("JG-1,ソース,,,,1#ミニトマト#100#####<>21#トマト#5#####," & vbCrLf, Yomu(Module1.File6))
     End Sub
 
     <Fact>
