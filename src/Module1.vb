@@ -174,17 +174,187 @@ Public Module Module1
 
     '----- 計算 -----
 
+    ' 11項目の名前 (StShow & 名前 & "1" など)。順番は ListBox10・11 の行の 3～13 番目と同じ。
+    Private ReadOnly Koumoku() As String = {"Genka", "Dai2Genka", "Calory", "Fat", "Seni", "Shio", "Tanpaku", "Tansui", "Yobi1", "Yobi2", "Yobi3"}
+    ''' <summary>
+    ''' 自家製原材料の配合から、仕上り1000gあたりの原価・栄養 (StShowGenka1 … StShowYobi31) を求め、
+    ''' 材料ごとの内訳を Form1.ListBox11 に入れます。仕上り重量比 Ratio が空なら100%。
+    ''' </summary>
     Public Sub JikaGenKeisan(ByVal Haigo As String, ByVal Ratio As String)
+        Sen_Keisan(Haigo, Ratio, Form1.ListBox11)
     End Sub
 
+    ''' <summary>
+    ''' 単品料理の配合から、仕上り1000gあたりの値 (内訳は Form1.ListBox10) と、入力した量どおりの値
+    ''' (_Nportion)、その1食分 (_1portion、何食分 Portions が空か0なら "") を求めます。
+    ''' </summary>
     Public Sub TanpinKeisan(ByVal Haigo As String, ByVal Ratio As String, ByVal Portions As String)
+        Dim Kei(,) As Decimal? = Sen_Keisan(Haigo, Ratio, Form1.ListBox10)
+        For k As Integer = 0 To 10
+            Settei("StShow" & Koumoku(k) & "1_Nportion", Moji(Kei(0, k)))
+            Settei("StShow" & Koumoku(k) & "1_1portion", Moji(Wari(Kei(0, k), Suuchi(Portions))))
+        Next
     End Sub
 
+    ''' <summary>
+    ''' 配合に自家製原材料 JikaGenID (IDが完全に一致するもの) を使う単品料理を計算し直して File7 に書き直します。
+    ''' </summary>
     Public Sub TanpinKeisan_WhenJikaGenChanged(ByVal JikaGenID As String)
+        If Not My.Computer.FileSystem.FileExists(File7) Then Exit Sub
+        Dim GGG As String = ""
+        Dim n As Integer = FreeFile()
+        FileOpen(n, File7, OpenMode.Input)
+        Try
+            Do Until EOF(n)
+                Dim csvS() As String = Split(LineInput(n), ",")
+                If Split(csvS(5), "<>").Any(Function(Z) Split(Z, "#")(0) = JikaGenID) Then
+                    TanpinKeisan(csvS(5), csvS(33), csvS(35))
+                    Dim Retsu() As Integer = {10, 34, 15, 17, 19, 21, 23, 25, 27, 29, 31}
+                    csvS(36) = ""
+                    For k As Integer = 0 To 10
+                        csvS(Retsu(k)) = Atai("StShow" & Koumoku(k) & "1")
+                        csvS(36) &= Atai("StShow" & Koumoku(k) & "1_1portion") & "<>" & Atai("StShow" & Koumoku(k) & "1_Nportion") & "<>"
+                    Next
+                End If
+                GGG &= Join(csvS, ",") & vbNewLine
+            Loop
+        Finally
+            FileClose(n)
+        End Try
+        FileOpen(n, File7, OpenMode.Output)
+        Try
+            Print(n, GGG)
+        Finally
+            FileClose(n)
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' メニュー (File2 の1行) の原価・原価率・栄養を求めます。1 は入力した食数分、2 は1食分 (÷16番目)、
+    ''' 原価率は1食分の原価 ÷ 販売価格 (11番目、もう一方の税は18番目) × 100。Show… は数字 (計算できなければ "")、
+    ''' StShow… は表示用 (計算できなければ 計算不可)。材料ごとの内訳は Form1.ListBox10 に入れます。
+    ''' </summary>
     Public Sub ItemKeisan(ByVal ItemLine As String)
+        Dim csvS() As String = Split(ItemLine, ",")
+        Dim Kei(,) As Decimal? = Haigo_Keisan(csvS(5), Form1.ListBox10, False, Suuchi(csvS(16)))
+        For k As Integer = 0 To 10
+            Item_Settei(Koumoku(k) & "1", Kei(0, k))
+            Item_Settei(Koumoku(k) & "2", Kei(1, k))
+        Next
+        Item_Settei("GenkaRitsu", Wari(Kei(1, 0) * 100, Suuchi(csvS(11))))
+        Item_Settei("Dai2GenkaRitsu", Wari(Kei(1, 1) * 100, Suuchi(csvS(18))))
     End Sub
+
+    Private Sub Item_Settei(ByVal Namae As String, ByVal d As Decimal?)
+        Settei("Show" & Namae, Moji(d))
+        Settei("StShow" & Namae, Moji(d, "#,0.##", "計算不可"))
+    End Sub
+
+    ''' <summary>
+    ''' JikaGenKeisan と TanpinKeisan の共通部分: 仕上り1000gあたりの11項目を StShow…1 に入れます。
+    ''' </summary>
+    Private Function Sen_Keisan(ByVal Haigo As String, ByVal Ratio As String, ByVal Ichiran As ListBox) As Decimal?(,)
+        Dim Kei(,) As Decimal? = Haigo_Keisan(Haigo, Ichiran, True, Suuchi(If(Ratio = "", "100", Ratio)) / 100)
+        For k As Integer = 0 To 10
+            Settei("StShow" & Koumoku(k) & "1", Moji(Kei(1, k)))
+        Next
+        Return Kei
+    End Function
+
+    ''' <summary>
+    ''' 配合 (ID#名前#量#見出し#####&lt;&gt;…) の材料を1行ずつ Ichiran に入れ、11項目の合計を返します。
+    ''' (0, k) = Σ 1gあたり×量、(1, k) = Σ 1gあたり×b。Sen なら a = 量 ÷ 量の合計 × 1000、でなければ a = 量。
+    ''' b = a ÷ Waru。計算できない値は Nothing (量が数字でない材料、1gあたりが求まらない材料を含むとき)。
+    ''' </summary>
+    Private Function Haigo_Keisan(ByVal Haigo As String, ByVal Ichiran As ListBox, ByVal Sen As Boolean, ByVal Waru As Decimal?) As Decimal?(,)
+        Dim Zairyo() As String = Split(Haigo, "<>")
+        Dim Goukei As Decimal = 0
+        For Each Z As String In Zairyo
+            If IsNumeric(Split(Z, "#")(2)) Then Goukei += CDec(Split(Z, "#")(2))
+        Next
+        Dim Kei(1, 10) As Decimal?
+        For k As Integer = 0 To 10
+            Kei(0, k) = 0 : Kei(1, k) = 0
+        Next
+        Ichiran.Items.Clear()
+        For Each Z As String In Zairyo
+            Dim Gyo() As String = Zairyo_Gyo(Z)
+            Dim x As Decimal? = Suuchi(Split(Z, "#")(2))
+            Dim a As Decimal? = If(Sen, Wari(x * 1000, Goukei), x)
+            Dim b As Decimal? = Wari(a, Waru)
+            Gyo(14) = If(a.HasValue, CStr(a), "-") & "<>" & If(b.HasValue, CStr(b), "-")
+            For k As Integer = 0 To 10
+                Kei(0, k) += Suuchi(Gyo(3 + k)) * x
+                Kei(1, k) += Suuchi(Gyo(3 + k)) * b
+            Next
+            Ichiran.Items.Add(Join(Gyo, ","))
+        Next
+        Return Kei
+    End Function
+
+    ''' <summary>
+    ''' 配合の1材料の行 (16項目): 0 ID、1 見出し、2 名前 (見つからなければ (削除済) 付き)、3～13 1gあたりの11項目
+    ''' (求まらなければ "-")、14 は呼ぶ側が入れる量、15 説明文・備考。IDと名前の両方が一致する行を、
+    ''' 単品料理は File7、自家製原材料は File6、ほかは File から探します。
+    ''' </summary>
+    Private Function Zairyo_Gyo(ByVal Entry As String) As String()
+        Dim Ent() As String = Split(Entry, "#")
+        Dim DataFile As String = File
+        Dim AddWord As String = ""
+        Dim Retsu() As Integer = {31, 3, 32, 3, 4, 5, 11, 12, 13, 14, 15, 16, 18, 19, 20, 21, 22, 23, 24, 25, 26, 27, 10}
+        If Ent(0).Contains(HalfItemNameIni) Then
+            DataFile = File7 : AddWord = HalfItemAddWord
+        ElseIf Ent(0).Contains(JikaGenNameIni) Then
+            DataFile = File6 : AddWord = JikaAddWord
+        End If
+        If DataFile <> File Then Retsu = {10, 11, 34, 11, 15, 16, 17, 18, 19, 20, 21, 22, 23, 24, 25, 26, 27, 28, 29, 30, 31, 32, 3}
+        Dim Gyo() As String = {Ent(0), Ent(3), Ent(1) & AddWord & "(削除済)", "-", "-", "-", "-", "-", "-", "-", "-", "-", "-", "-", "", ""}
+        If Not My.Computer.FileSystem.FileExists(DataFile) Then Return Gyo
+        Dim n As Integer = FreeFile()
+        FileOpen(n, DataFile, OpenMode.Input)
+        Try
+            Do Until EOF(n)
+                Dim csvS() As String = Split(LineInput(n), ",")
+                If csvS(0) = Ent(0) AndAlso csvS(1) = Ent(1) Then
+                    Gyo(2) = Ent(1) & AddWord
+                    For k As Integer = 0 To 10
+                        Dim d As Decimal? = Wari(Suuchi(csvS(Retsu(2 * k))), Suuchi(csvS(Retsu(2 * k + 1))))
+                        If d.HasValue Then Gyo(3 + k) = CStr(d)
+                    Next
+                    Gyo(15) = csvS(Retsu(22))
+                End If
+            Loop
+        Finally
+            FileClose(n)
+        End Try
+        Return Gyo
+    End Function
+
+    ' 数字の文字なら Decimal、でなければ Nothing (計算できない)。
+    Private Function Suuchi(ByVal s As String) As Decimal?
+        If IsNumeric(s) Then Return CDec(s)
+        Return Nothing
+    End Function
+
+    ' a ÷ b。b が0か Nothing なら Nothing。
+    Private Function Wari(ByVal a As Decimal?, ByVal b As Decimal?) As Decimal?
+        If b <> 0 Then Return a / b
+        Return Nothing
+    End Function
+
+    ' 小数2桁に丸めた数字 (保存する形)、計算できなければ ""。表示用には Katachi と Nashi を渡します。
+    Private Function Moji(ByVal d As Decimal?, Optional ByVal Katachi As String = "0.##", Optional ByVal Nashi As String = "") As String
+        Return If(d.HasValue, Format(Math.Round(d.Value, 2, MidpointRounding.AwayFromZero), Katachi), Nashi)
+    End Function
+
+    ' Module1 の計算結果の変数 (名前で) に入れる・読む。
+    Private Sub Settei(ByVal Namae As String, ByVal s As String)
+        GetType(Module1).GetField(Namae).SetValue(Nothing, s)
+    End Sub
+
+    Private Function Atai(ByVal Namae As String) As String
+        Return GetType(Module1).GetField(Namae).GetValue(Nothing)
+    End Function
 
     '----- 削除 -----
 
