@@ -202,25 +202,19 @@ Public Module Module1
     Public Sub TanpinKeisan_WhenJikaGenChanged(ByVal JikaGenID As String)
         If Not My.Computer.FileSystem.FileExists(File7) Then Exit Sub
         Dim GGG As String = ""
+        For Each csvS As String() In Zen_Gyou(File7)
+            If Split(csvS(5), "<>").Any(Function(Z) Split(Z, "#")(0) = JikaGenID) Then
+                TanpinKeisan(csvS(5), csvS(33), csvS(35))
+                Dim Retsu() As Integer = {10, 34, 15, 17, 19, 21, 23, 25, 27, 29, 31}
+                csvS(36) = ""
+                For k As Integer = 0 To 10
+                    csvS(Retsu(k)) = Atai("StShow" & Koumoku(k) & "1")
+                    csvS(36) &= Atai("StShow" & Koumoku(k) & "1_1portion") & "<>" & Atai("StShow" & Koumoku(k) & "1_Nportion") & "<>"
+                Next
+            End If
+            GGG &= Join(csvS, ",") & vbNewLine
+        Next
         Dim n As Integer = FreeFile()
-        FileOpen(n, File7, OpenMode.Input)
-        Try
-            Do Until EOF(n)
-                Dim csvS() As String = Split(LineInput(n), ",")
-                If Split(csvS(5), "<>").Any(Function(Z) Split(Z, "#")(0) = JikaGenID) Then
-                    TanpinKeisan(csvS(5), csvS(33), csvS(35))
-                    Dim Retsu() As Integer = {10, 34, 15, 17, 19, 21, 23, 25, 27, 29, 31}
-                    csvS(36) = ""
-                    For k As Integer = 0 To 10
-                        csvS(Retsu(k)) = Atai("StShow" & Koumoku(k) & "1")
-                        csvS(36) &= Atai("StShow" & Koumoku(k) & "1_1portion") & "<>" & Atai("StShow" & Koumoku(k) & "1_Nportion") & "<>"
-                    Next
-                End If
-                GGG &= Join(csvS, ",") & vbNewLine
-            Loop
-        Finally
-            FileClose(n)
-        End Try
         FileOpen(n, File7, OpenMode.Output)
         Try
             Print(n, GGG)
@@ -245,6 +239,7 @@ Public Module Module1
         Item_Settei("Dai2GenkaRitsu", Wari(Kei(1, 1) * 100, Suuchi(csvS(18))))
     End Sub
 
+    ' ItemKeisan の値を Show… (数字か "") と StShow… (桁区切りの表示か 計算不可) に入れます。
     Private Sub Item_Settei(ByVal Namae As String, ByVal d As Decimal?)
         Settei("Show" & Namae, Moji(d))
         Settei("StShow" & Namae, Moji(d, "#,0.##", "計算不可"))
@@ -270,7 +265,7 @@ Public Module Module1
         Dim Zairyo() As String = Split(Haigo, "<>")
         Dim Goukei As Decimal = 0
         For Each Z As String In Zairyo
-            If IsNumeric(Split(Z, "#")(2)) Then Goukei += CDec(Split(Z, "#")(2))
+            Goukei += If(Suuchi(Split(Z, "#")(2)), 0D)
         Next
         Dim Kei(1, 10) As Decimal?
         For k As Integer = 0 To 10
@@ -309,25 +304,32 @@ Public Module Module1
         End If
         If DataFile <> File Then Retsu = {10, 11, 34, 11, 15, 16, 17, 18, 19, 20, 21, 22, 23, 24, 25, 26, 27, 28, 29, 30, 31, 32, 3}
         Dim Gyo() As String = {Ent(0), Ent(3), Ent(1) & AddWord & "(削除済)", "-", "-", "-", "-", "-", "-", "-", "-", "-", "-", "-", "", ""}
-        If Not My.Computer.FileSystem.FileExists(DataFile) Then Return Gyo
+        For Each csvS As String() In Zen_Gyou(DataFile)
+            If csvS(0) = Ent(0) AndAlso csvS(1) = Ent(1) Then
+                Gyo(2) = Ent(1) & AddWord
+                For k As Integer = 0 To 10
+                    Dim d As Decimal? = Wari(Suuchi(csvS(Retsu(2 * k))), Suuchi(csvS(Retsu(2 * k + 1))))
+                    If d.HasValue Then Gyo(3 + k) = CStr(d)
+                Next
+                Gyo(15) = csvS(Retsu(22))
+            End If
+        Next
+        Return Gyo
+    End Function
+
+    ' データファイルの全行をカンマで分けて返します (ファイルがなければ1行もなし)。
+    Private Function Zen_Gyou(ByVal DataFile As String) As List(Of String())
+        Zen_Gyou = New List(Of String())
+        If Not My.Computer.FileSystem.FileExists(DataFile) Then Exit Function
         Dim n As Integer = FreeFile()
         FileOpen(n, DataFile, OpenMode.Input)
         Try
             Do Until EOF(n)
-                Dim csvS() As String = Split(LineInput(n), ",")
-                If csvS(0) = Ent(0) AndAlso csvS(1) = Ent(1) Then
-                    Gyo(2) = Ent(1) & AddWord
-                    For k As Integer = 0 To 10
-                        Dim d As Decimal? = Wari(Suuchi(csvS(Retsu(2 * k))), Suuchi(csvS(Retsu(2 * k + 1))))
-                        If d.HasValue Then Gyo(3 + k) = CStr(d)
-                    Next
-                    Gyo(15) = csvS(Retsu(22))
-                End If
+                Zen_Gyou.Add(Split(LineInput(n), ","))
             Loop
         Finally
             FileClose(n)
         End Try
-        Return Gyo
     End Function
 
     ' 数字の文字なら Decimal、でなければ Nothing (計算できない)。

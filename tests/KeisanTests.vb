@@ -9,10 +9,7 @@ Public Class KeisanTests
         For Each i In {4, 11, 13, 15, 18, 20, 22, 24, 26}
             f(i) = CStr(i) : f(i + 1) = "100"
         Next
-        For i = 0 To Kae.Length - 1 Step 2
-            f(Kae(i)) = Kae(i + 1)
-        Next
-        Return Join(f, ",")
+        Return Tsunagu(f, Kae)
     End Function
 
     ' 自家製原材料・単品料理の行 (44項目): 値は1000gあたり、栄養は (その番号 × Bai)/1000g (熱量 0.015/g …)。
@@ -22,6 +19,11 @@ Public Class KeisanTests
         For i = 15 To 31 Step 2
             f(i) = CStr(i * Bai) : f(i + 1) = "1000"
         Next
+        Return Tsunagu(f, Kae)
+    End Function
+
+    ' f に Kae の (番号, 値) の組を入れてカンマでつなぎます。
+    Private Function Tsunagu(f() As String, Kae() As Object) As String
         For i = 0 To Kae.Length - 1 Step 2
             f(Kae(i)) = Kae(i + 1)
         Next
@@ -42,18 +44,11 @@ Public Class KeisanTests
         Assert.Equal({"500", "540", "50", "137.5", "", "450", "225", "250", "275", "300", "325"}, Kekka("StShow", "1"))
         Assert.Equal({"1,ソース,トマト,0.5,0.54,0.04,0.11,-,0.15,0.18,0.2,0.22,0.24,0.26,750<>937.5,完熟",
                       "2,,塩,0.1,0.108,0.04,0.11,0.13,0.99,0.18,0.2,0.22,0.24,0.26,250<>312.5,"}, Gamen.Form1.ListBox11.Items.Cast(Of String).ToArray())
-    End Sub
-
-    <Fact>
-    Public Sub JikaGenKeisanMissingIngredientOrAmountIsNotComputable()
-        Kotae.Junbi()
-        Kaku(Module1.File, Gen("1", "トマト", "50", "54"))
-        ' IDが同じでも名前が違えば削除済。量が数字でない材料は a・b が "-" で、量の合計に入らない。仕上り重量比が空なら100%。
-        Module1.JikaGenKeisan("1#トマト#100#####<>1#ミニトマト#100#####<>1#トマト#少々######", "")
+        ' IDが同じでも名前が違えば削除済で、どの値も ""。量が数字でない材料は a・b が "-" で、量の合計に入らない。仕上り重量比が空なら100%。
+        Module1.JikaGenKeisan("2#塩#100#####<>2#岩塩#100#####<>2#塩#少々######", "")
         Assert.All(Kekka("StShow", "1"), Sub(s) Assert.Equal("", s))
-        Assert.Equal({"1,,トマト,0.5,0.54,0.04,0.11,0.13,0.15,0.18,0.2,0.22,0.24,0.26,500<>500,",
-                      "1,,ミニトマト(削除済),-,-,-,-,-,-,-,-,-,-,-,500<>500,",
-                      "1,,トマト,0.5,0.54,0.04,0.11,0.13,0.15,0.18,0.2,0.22,0.24,0.26,-<>-,"}, Gamen.Form1.ListBox11.Items.Cast(Of String).ToArray())
+        Assert.Equal({"2,,塩,0.1,0.108,0.04,0.11,0.13,0.99,0.18,0.2,0.22,0.24,0.26,500<>500,", "2,,岩塩(削除済),-,-,-,-,-,-,-,-,-,-,-,500<>500,",
+                      "2,,塩,0.1,0.108,0.04,0.11,0.13,0.99,0.18,0.2,0.22,0.24,0.26,-<>-,"}, Gamen.Form1.ListBox11.Items.Cast(Of String).ToArray())
     End Sub
 
     <Fact>
