@@ -351,17 +351,7 @@ Public Module Module1
 
     ' データファイルの全行をカンマで分けて返します (ファイルがなければ1行もなし)。
     Private Function Zen_Gyou(ByVal DataFile As String) As List(Of String())
-        Zen_Gyou = New List(Of String())
-        If Not My.Computer.FileSystem.FileExists(DataFile) Then Exit Function
-        Dim n As Integer = FreeFile()
-        FileOpen(n, DataFile, OpenMode.Input)
-        Try
-            Do Until EOF(n)
-                Zen_Gyou.Add(Split(LineInput(n), ","))
-            Loop
-        Finally
-            FileClose(n)
-        End Try
+        Return Gyou_Yomu(DataFile).ConvertAll(Function(l) Split(l, ","))
     End Function
 
     ' 数字の文字なら Decimal、でなければ Nothing (計算できない)。
