@@ -490,4 +490,28 @@ Partial Public Class Form1
     Private Sub 削除原材料使用自家原ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 削除原材料使用自家原ToolStripMenuItem.Click
         Call Genzairyo_Load_Include_Deled_Check()
     End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click, 商品の登録ToolStripMenuItem1.Click
+        Form3.Show()
+        Form3.Activate()
+    End Sub
+
+    Private Sub 商品の修正削除ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 商品の修正削除ToolStripMenuItem.Click, 訂正削除ToolStripMenuItem.Click
+        If ListBox1.SelectedItem = "" Then
+            MsgBox("メニューが選択されていません", vbInformation, "お知らせ")
+            Return
+        End If
+        ' 閉じてから開くと、Form7_Shown が今選んでいるメニューを読み込みます。
+        Form7.Close()
+        Form7.Show()
+        Form7.Activate()
+    End Sub
+
+    Private Sub 削除ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 削除ToolStripMenuItem.Click
+        If ListBox1.SelectedItem = "" Then
+            MsgBox("メニューが選択されていません。", vbInformation, "お知らせ")
+            Exit Sub
+        End If
+        Call ItemSakujo(Split(ListBox1.SelectedItem, ",")(0))
+    End Sub
 End Class

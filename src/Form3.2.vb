@@ -5,7 +5,7 @@ Partial Public Class Form3
     ''' A form's Click event fires only for clicks on the form's own surface, not on child controls,
     ''' so clicking a text box or list leaves open trees showing.
     ''' </summary>
-    Private Sub Form3_Click(sender As Object, e As EventArgs)
+    Private Sub Form3_Click(sender As Object, e As EventArgs) Handles Me.Click
         ' Each tree is collapsed before it is hidden, so it opens collapsed the next time it is
         ' shown rather than as the user left it.
         TreeView1.CollapseAll()
@@ -50,13 +50,18 @@ Partial Public Class Form3
         TreeView20.Visible = False
     End Sub
 
-    Private Sub Form3_Load(sender As Object, e As EventArgs)
-
+    ''' <summary>
+    ''' 開いたときはリセット (Button5) の状態にし (分類・原材料欄・製造者)、分野ツリーも作ります。
+    ''' </summary>
+    Private Sub Form3_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Button5_Click(sender, e)
+        Shokika()
     End Sub
 
     ''' <summary>
     ''' 原材料欄 (ComboBox1～15, 15_1～15_5) と分野ツリー (TreeView1～20) を作り直します。入力中の名前は残します。
     ''' </summary>
     Sub Shokika()
+        MenuHaigo_Shokika(Me)
     End Sub
 End Class

@@ -197,7 +197,111 @@ Public Module Module1
     Public Sub TanpinSakujo(ByVal ID As String)
     End Sub
 
+    ''' <summary>
+    ''' 確認のうえメニュー (ID) を File2 から削除し、その写真 (Dir\ItemsImage\ID＋拡張子) も削除して、主画面の
+    ''' メニュー一覧を読み直します。そのメニューを開いている修正・削除画面 (Form7) は閉じます。
+    ''' </summary>
     Public Sub ItemSakujo(ByVal ID As String)
+        Try
+            If MsgBox("このメニューを削除します。よろしいですか？", vbYesNo, "メニューの削除") = vbNo Then Exit Sub
+            Dim Nokori As String = ""
+            Dim n As Integer = FreeFile()
+            FileOpen(n, File2, OpenMode.Input)
+            Try
+                Do Until EOF(n)
+                    Dim Gyo As String = LineInput(n)
+                    Dim s() As String = Split(Gyo, ",")
+                    If s(0) <> ID Then
+                        Nokori &= Gyo & vbNewLine
+                    ElseIf My.Computer.FileSystem.FileExists(Dir & "\ItemsImage\" & ID & s(9)) Then
+                        My.Computer.FileSystem.DeleteFile(Dir & "\ItemsImage\" & ID & s(9), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
+                    End If
+                Loop
+            Finally
+                FileClose(n)
+            End Try
+            FileOpen(n, File2, OpenMode.Output)
+            Try
+                Print(n, Nokori)
+            Finally
+                FileClose(n)
+            End Try
+            Item_Load()
+            If Form7.Visible AndAlso Form7.TextBox21.Text = ID Then Form7.Close()
+            MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' メニューの登録 (Form3)・修正・削除 (Form7) の配合の i 行目 (1～20) の原材料欄: ComboBox1～15, ComboBox15_1～15_5。
+    ''' </summary>
+    Public Function MenuHaigoRan(ByVal f As Form, ByVal i As Integer) As ComboBox
+        Return f.Controls(If(i <= 15, "ComboBox" & i, "ComboBox15_" & (i - 15)))
+    End Function
+
+    ''' <summary>
+    ''' 原材料欄の表示名「ID,名前」(自家製原材料は JikaAddWord、単品料理は HalfItemAddWord 付き)。
+    ''' </summary>
+    Public Function Hyojimei(ByVal ID As String, ByVal Namae As String) As String
+        If ID.Contains(JikaGenNameIni) Then Namae &= JikaAddWord
+        If ID.Contains(HalfItemNameIni) Then Namae &= HalfItemAddWord
+        Return ID & "," & Namae
+    End Function
+
+    ''' <summary>
+    ''' Form3・Form7 の20の原材料欄に "" と File・File6・File7 の全行 (読み仮名のある行を読み仮名順に先に) を入れ直し、
+    ''' 分野ツリー TreeView1～20 を 原材料・自家製原材料 (GenBunrui)・単品料理 (TanpinBunrui) の分野ごとに作り直します。
+    ''' 入力中の名前は残します。行は「読み仮名,ID,名前,分野」でフォームの ListBox1 (並べ替え) と ListBox2 に置きます。
+    ''' </summary>
+    Public Sub MenuHaigo_Shokika(ByVal f As Form)
+        Dim Yomi As ListBox = f.Controls("ListBox1"), Nashi As ListBox = f.Controls("ListBox2")
+        Try
+            Yomi.Items.Clear()
+            Nashi.Items.Clear()
+            For Each Fairu As Object() In {New Object() {File, 6, 17}, New Object() {File6, 2, 13}, New Object() {File7, 2, 13}}
+                If My.Computer.FileSystem.FileExists(Fairu(0)) Then
+                    Dim n As Integer = FreeFile()
+                    FileOpen(n, Fairu(0), OpenMode.Input)
+                    Try
+                        Do Until EOF(n)
+                            Dim s() As String = Split(LineInput(n), ",")
+                            Dim Ichiran As ListBox = If(s(Fairu(1)) <> "", Yomi, Nashi)
+                            Ichiran.Items.Add(s(Fairu(1)) & "," & s(0) & "," & s(1) & "," & s(Fairu(2)))
+                        Loop
+                    Finally
+                        FileClose(n)
+                    End Try
+                End If
+            Next
+            Dim Ne As String() = {GenName, JikaGenName, HalfItemName}
+            Dim Bunrui As String()() = {GenBunrui, GenBunrui, TanpinBunrui}
+            For i As Integer = 1 To 20
+                Dim Ran As ComboBox = MenuHaigoRan(f, i)
+                Dim Mae As String = Ran.Text
+                Ran.Items.Clear()
+                Ran.Items.Add("")
+                Dim Ki As TreeView = f.Controls("TreeView" & i)
+                Ki.Nodes.Clear()
+                For k As Integer = 0 To 2
+                    Ki.Nodes.Add(Ne(k))
+                    For Each b As String In Bunrui(k)
+                        Ki.Nodes(k).Nodes.Add(b)
+                    Next
+                Next
+                For Each Gyo As String In Yomi.Items.Cast(Of String).Concat(Nashi.Items.Cast(Of String))
+                    Dim s() As String = Split(Gyo, ",")
+                    Ran.Items.Add(Hyojimei(s(1), s(2)))
+                    Dim k As Integer = If(s(1).Contains(JikaGenNameIni), 1, If(s(1).Contains(HalfItemNameIni), 2, 0))
+                    Dim j As Integer = Array.IndexOf(Bunrui(k), s(3))
+                    If j >= 0 Then Ki.Nodes(k).Nodes(j).Nodes.Add(Hyojimei(s(1), s(2)))
+                Next
+                Ran.Text = Mae
+            Next
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     '----- 設定・起動 -----
