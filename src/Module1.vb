@@ -197,11 +197,9 @@ Public Module Module1
     Public Sub TanpinSakujo(ByVal ID As String)
     End Sub
 
-    ''' <summary>
-    ''' 確認のうえメニュー (ID) を File2 から削除し、その写真 (Dir\ItemsImage\ID＋拡張子) も削除して、主画面の
-    ''' メニュー一覧を読み直します。そのメニューを開いている修正・削除画面 (Form7) は閉じます。
-    ''' </summary>
     Public Sub ItemSakujo(ByVal ID As String)
+        ' 確認のうえメニュー (ID) を File2 から削除し、その写真 (Dir\ItemsImage\ID＋拡張子) も削除して、主画面の
+        ' メニュー一覧を読み直します。そのメニューを開いている修正・削除画面 (Form7) は閉じます。
         Try
             If MsgBox("このメニューを削除します。よろしいですか？", vbYesNo, "メニューの削除") = vbNo Then Exit Sub
             Dim Nokori As String = ""

@@ -2,7 +2,8 @@ Imports System.ComponentModel
 
 ''' <summary>メニューの画面: 登録 (Form3)、修正・削除 (Form7)、原材料欄の検索 (Form10)、削除 (ItemSakujo)。</summary>
 Public Class ItemFormTests
-    Private Const Menu1 As String = "1,トマトカレー定食,トマトカレーテイショク,説明1<br>説明2,,1#トマト#100#主#####<>JG-1#ソース#50######<>TP-1#カレー#200######,175,80,60,.png,350,1000,g,定食,,,2,100,1100,0.1,名称<><><><><><>製造者<>,,,,,,,削除厳禁"
+    Private Const Menu1 As String = "1,トマトカレー定食,トマトカレーテイショク,説明1<br>説明2,,1#トマト#100#主#####<>JG-1#ソース#50######<>TP-1#カレー#200######,175,80,60,.png,350,1000,g,定食,,,2,100,1100,0.1,名称<><><><>製造者<><><>,,,,,,,削除厳禁"
+    Private Const Menu2 As String = "2,サラダ,サラダ,,,1#トマト#50######,50,,,,50,,g,サラダ,,,1,100,,,<><><><><><><>,,,,,,,削除厳禁"
 
     ''' <summary>s の後ろを空の欄で埋めて n 欄の行にします。</summary>
     Private Shared Function Gyo(n As Integer, s As String) As String
@@ -31,6 +32,13 @@ Public Class ItemFormTests
     ''' <summary>原材料欄の分野ツリーの、分類の根 k・分野 Bunrui の葉の名前。</summary>
     Private Shared Function Ha(t As TreeView, k As Integer, Bunrui As String) As String()
         Return t.Nodes(k).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = Bunrui).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray()
+    End Function
+
+    ''' <summary>主画面で一覧のメニュー Mei を選び、Koumoku (メニューの修正・削除) を押して開いた Form7。</summary>
+    Private Shared Function Hiraku(Mei As String, Koumoku As ToolStripMenuItem) As Form7
+        Gamen.Form1.ListBox1.SelectedItem = Mei
+        Osu(Koumoku)
+        Return Gamen.Form7
     End Function
 
     <Fact>
@@ -69,11 +77,9 @@ Public Class ItemFormTests
     Public Sub EditAMenuThroughForm7WithASlotSearchAndATreePick()
         Zairyo(Menu1)
         Gazou(Module1.Dir & "/ItemsImage/1.png", 80, 60)
-        Gamen.Form1.ListBox1.SelectedItem = "1,トマトカレー定食"
-        Osu(Gamen.Form1.訂正削除ToolStripMenuItem)
-        Dim f = Gamen.Form7
+        Dim f = Hiraku("1,トマトカレー定食", Gamen.Form1.訂正削除ToolStripMenuItem)
         Assert.Equal({"1", "トマトカレー定食", "説明1" & vbCrLf & "説明2", "1,トマト", "100", "主", "JG-1,ソース(自家製)", "TP-1,カレー(単品)", "200", "1000", "10%", "2", "100", "定食", "名称", "製造者", ".png"},
-                     {f.TextBox21.Text, f.TextBox1.Text, f.TextBox3.Text, f.ComboBox1.Text, f.TextBox5.Text, f.HaigoKind1.Text, f.ComboBox2.Text, f.ComboBox3.Text, f.TextBox7.Text, f.TextBox26.Text, f.ComboBox16.Text, f.TextBox20.Text, f.TextBox27.Text, f.ComboBox29.Text, f.TextBox58.Text, f.TextBox64.Text, f.TextBox53.Text})
+                     {f.TextBox21.Text, f.TextBox1.Text, f.TextBox3.Text, f.ComboBox1.Text, f.TextBox5.Text, f.HaigoKind1.Text, f.ComboBox2.Text, f.ComboBox3.Text, f.TextBox7.Text, f.TextBox26.Text, f.ComboBox16.Text, f.TextBox20.Text, f.TextBox27.Text, f.ComboBox29.Text, f.TextBox58.Text, f.TextBox62.Text, f.TextBox53.Text})
         Assert.Equal(80, f.PictureBox1.Image.Width)
         ' 4行目の S: 検索画面 (Form10) で見つけた単品料理を入れる
         Osu(f.Button42)
@@ -82,9 +88,12 @@ Public Class ItemFormTests
         Osu(Gamen.Form10.Button1)
         Assert.Equal("TP-1,カレー(単品)", f.ComboBox4.Text)
         f.TextBox8.Text = "20"
-        ' 20行目の T: 分野ツリーで原材料を選ぶ
+        ' 20行目の T: 分野ツリーはほかへ移ると閉じ、ダブルクリックした原材料を入れる
         Osu(f.Button25)
-        Assert.True(f.TreeView20.Visible)
+        f.TextBox1.Focus()
+        Assert.False(f.TreeView20.Visible)
+        Osu(f.Button25)
+        Assert.Equal({True, f.ComboBox15_5.Top - 250}, {f.TreeView20.Visible, f.TreeView20.Top})
         Dim Node = f.TreeView20.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "調味料及び香辛料類").Nodes(0)
         f.TreeView20.SelectedNode = Node
         Hassei(f.TreeView20, "OnNodeMouseDoubleClick", New TreeNodeMouseClickEventArgs(Node, MouseButtons.Left, 2, 0, 0))
@@ -96,7 +105,7 @@ Public Class ItemFormTests
         Dim s = Split(Yomu(Module1.File2).TrimEnd(), ",")
         Assert.Equal("1#トマト#100#主#####<>JG-1#ソース#50######<>TP-1#カレー#200######<>TP-1#カレー#20######<>2#塩#5######", s(5))
         ' 写真を読み込んでいたので、修正しても写真は残る
-        Assert.Equal({"80", "60", ".png", "名称<><><><><><>製造者<>"}, {s(7), s(8), s(9), s(20)})
+        Assert.Equal({"80", "60", ".png", "名称<><><><>製造者<><><>"}, {s(7), s(8), s(9), s(20)})
         Assert.True(IO.File.Exists(Module1.Dir & "/ItemsImage/1.png"))
         f.Close()
     End Sub
@@ -105,21 +114,20 @@ Public Class ItemFormTests
     Public Sub Form7PictureCarriesToANewMenuAndIsReplacedOrRemoved()
         Zairyo(Menu1)
         Gazou(Module1.Dir & "/ItemsImage/1.png", 80, 60)
-        Gamen.Form1.ListBox1.SelectedItem = "1,トマトカレー定食"
-        Osu(Gamen.Form1.商品の修正削除ToolStripMenuItem)
-        Dim f = Gamen.Form7
+        Dim f = Hiraku("1,トマトカレー定食", Gamen.Form1.商品の修正削除ToolStripMenuItem)
         ' 新たに登録: 読み込んだ写真が新しいメニューにも付く
         Osu(f.Button38)
         Assert.Equal({"2", "80", "60", ".png"}, Split(Split(Yomu(Module1.File2), vbNewLine)(1), ",").Where(Function(x, i) i = 0 Or (i >= 7 And i <= 9)).ToArray())
         Assert.True(IO.File.Exists(Module1.Dir & "/ItemsImage/2.png"))
         ' 画像ファイルの選択 (OpenFileDialog1 で選んだとき) で差し替え
-        Gazou("/tmp/home-itemform/new.png", 40, 30)
-        f.OpenFileDialog1.FileName = "/tmp/home-itemform/new.png"
+        Dim Atarashii = Module1.Dir & "/new.png"
+        Gazou(Atarashii, 40, 30)
+        f.OpenFileDialog1.FileName = Atarashii
         Hassei(f.OpenFileDialog1, "OnFileOk", New CancelEventArgs())
-        Assert.Equal({"40", "30", ".png", "/tmp/home-itemform/new.png"}, {f.TextBox22.Text, f.TextBox23.Text, f.TextBox24.Text, f.TextBox25.Text})
+        Assert.Equal({"40", "30", ".png", Atarashii}, {f.TextBox22.Text, f.TextBox23.Text, f.TextBox24.Text, f.TextBox25.Text})
         Osu(f.Button1)
         Assert.StartsWith("1,トマトカレー定食,トマトカレーテイショク,説明1<br>説明2,,1#トマト#100#主#####<>JG-1#ソース#50######<>TP-1#カレー#200######,175,40,30,.png,", Yomu(Module1.File2))
-        Assert.Equal(IO.File.ReadAllBytes("/tmp/home-itemform/new.png"), IO.File.ReadAllBytes(Module1.Dir & "/ItemsImage/1.png"))
+        Assert.Equal(IO.File.ReadAllBytes(Atarashii), IO.File.ReadAllBytes(Module1.Dir & "/ItemsImage/1.png"))
         ' 画像ファイルの削除のあと修正すると写真はなくなる
         Osu(f.Button5)
         Assert.Null(f.PictureBox1.Image)
@@ -131,7 +139,7 @@ Public Class ItemFormTests
 
     <Fact>
     Public Sub DeleteAMenuAfterConfirmationFromTheListOrForm7()
-        Zairyo(Menu1, "2,サラダ,サラダ,,,1#トマト#50######,50,,,,50,,g,サラダ,,,1,100,,,<><><><><><><>,,,,,,,削除厳禁")
+        Zairyo(Menu1, Menu2)
         Gazou(Module1.Dir & "/ItemsImage/1.png", 8, 6)
         Gamen.Form1.ListBox1.SelectedItem = "1,トマトカレー定食"
         Answers.Enqueue(DialogResult.No)
@@ -144,29 +152,28 @@ Public Class ItemFormTests
         Assert.False(IO.File.Exists(Module1.Dir & "/ItemsImage/1.png"))
         Assert.Equal({"2,サラダ"}, Gamen.Form1.ListBox1.Items.Cast(Of String).ToArray())
         ' Form7 の 削除 は、そのメニューを開いている Form7 を閉じる
-        Gamen.Form1.ListBox1.SelectedItem = "2,サラダ"
-        Osu(Gamen.Form1.商品の修正削除ToolStripMenuItem)
         Answers.Enqueue(DialogResult.Yes)
-        Osu(Gamen.Form7.Button2)
+        Osu(Hiraku("2,サラダ", Gamen.Form1.商品の修正削除ToolStripMenuItem).Button2)
         Assert.False(Gamen.Form7.Visible)
         Assert.Equal("", Yomu(Module1.File2))
         Assert.Empty(Gamen.Form1.ListBox1.Items)
     End Sub
 
     <Fact>
-    Public Sub EditAndDeleteNeedASelectedMenuAndForm7MarksAMissingIngredient()
-        Zairyo(Menu1.Replace("TP-1#カレー#200######", "TP-9#消えた料理#200######"))
+    Public Sub Form7NeedsASelectionMarksAMissingIngredientAndReloadsOnReopening()
+        Zairyo(Menu1.Replace("TP-1#カレー#200######", "TP-9#消えた料理#200######"), Menu2)
         Osu(Gamen.Form1.商品の修正削除ToolStripMenuItem)
         Assert.Equal("メニューが選択されていません", Saigo())
         Osu(Gamen.Form1.削除ToolStripMenuItem)
         Assert.Equal("メニューが選択されていません。", Saigo())
         Assert.Equal(2, Messages.Count)
-        Gamen.Form1.ListBox1.SelectedItem = "1,トマトカレー定食"
-        Osu(Gamen.Form1.商品の修正削除ToolStripMenuItem)
-        Dim f = Gamen.Form7
+        Dim f = Hiraku("1,トマトカレー定食", Gamen.Form1.商品の修正削除ToolStripMenuItem)
         Assert.Equal({"", "200"}, {f.ComboBox3.Text, f.TextBox7.Text})
         Assert.Equal(Drawing.Color.Yellow, f.ComboBox3.BackColor)
         Assert.NotEqual(Drawing.Color.Yellow, f.ComboBox2.BackColor)
+        ' 開いたまま別のメニューを選んで開き直すと、そのメニューを読み込む
+        f = Hiraku("2,サラダ", Gamen.Form1.商品の修正削除ToolStripMenuItem)
+        Assert.Equal({"2", "サラダ", ""}, {f.TextBox21.Text, f.TextBox1.Text, f.ComboBox2.Text})
         f.Close()
     End Sub
 End Class
