@@ -194,10 +194,10 @@ Public Module Module1
     ''' </summary>
     Public Sub Tanpin_Load_Include_Deled_Check()
         Try
-            Dim Gen As List(Of String) = Gyou_Yomikomi(File)
-            Dim Jika As List(Of String) = Gyou_Yomikomi(File6)
+            Dim Gen As List(Of String) = Gyou_Yomu(File)
+            Dim Jika As List(Of String) = Gyou_Yomu(File6)
             Form24.Close()
-            For Each Gyou As String In Gyou_Yomikomi(File7)
+            For Each Gyou As String In Gyou_Yomu(File7)
                 Dim s() As String = Split(Gyou, ",")
                 For Each Zairyou As String In Split(s(5), "<>")
                     Dim z() As String = Split(Zairyou, "#")
@@ -217,23 +217,6 @@ Public Module Module1
             MsgBox(ex.Message)
         End Try
     End Sub
-
-    ''' <summary>
-    ''' データファイルの行をすべて読みます。ファイルがなければ空です。
-    ''' </summary>
-    Private Function Gyou_Yomikomi(ByVal DataFile As String) As List(Of String)
-        Gyou_Yomikomi = New List(Of String)
-        If Not My.Computer.FileSystem.FileExists(DataFile) Then Exit Function
-        Dim n As Integer = FreeFile()
-        FileOpen(n, DataFile, OpenMode.Input)
-        Try
-            Do Until EOF(n)
-                Gyou_Yomikomi.Add(LineInput(n))
-            Loop
-        Finally
-            FileClose(n)
-        End Try
-    End Function
 
     ''' <summary>
     ''' 主画面のメニュー一覧 (ListBox1) を File2 から「ID,名前」で作り直します。
@@ -498,32 +481,20 @@ Public Module Module1
     ''' </summary>
     Public Sub TanpinSakujo(ByVal ID As String)
         Try
-            Dim Nokori As String = ""
-            Dim Namae As String = ""
-            Dim Gazou As String = ""
-            For Each Gyou As String In Gyou_Yomikomi(File7)
-                Dim s() As String = Split(Gyou, ",")
-                If s(0) = ID Then
-                    Namae = s(1)
-                    Gazou = Dir & "\TanpinImage\" & ID & s(9)
-                Else
-                    Nokori &= Gyou & vbNewLine
-                End If
-            Next
-            If Namae = "" Then
+            Dim Gyou As List(Of String) = Gyou_Yomu(File7)
+            Dim i As Integer = Gyou.FindIndex(Function(l) Split(l, ",")(0) = ID)
+            If i < 0 Then
                 MsgBox("処理しようとしているデータはすでに削除されています。", , "お知らせ")
                 Exit Sub
             End If
-            If MsgBox(HalfItemName & "「" & Namae & "」を削除しますか。", vbYesNo, "お知らせ") = vbNo Then Exit Sub
-            Dim n As Integer = FreeFile()
-            FileOpen(n, File7, OpenMode.Output)
-            Try
-                Print(n, Nokori)
-            Finally
-                FileClose(n)
-            End Try
-            If My.Computer.FileSystem.FileExists(Gazou) Then
-                My.Computer.FileSystem.DeleteFile(Gazou, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
+            Dim s() As String = Split(Gyou(i), ",")
+            If MsgBox(HalfItemName & "「" & s(1) & "」を削除しますか？" & vbCrLf & vbCrLf & "この" & HalfItemName & "を使用しているメニューでは、削除済と表示されます。", MsgBoxStyle.YesNo, "お知らせ") = MsgBoxResult.No Then
+                Exit Sub
+            End If
+            Gyou.RemoveAt(i)
+            Gyou_Kaku(File7, Gyou)
+            If My.Computer.FileSystem.FileExists(Dir & "\TanpinImage\" & ID & s(9)) Then
+                My.Computer.FileSystem.DeleteFile(Dir & "\TanpinImage\" & ID & s(9), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
             End If
             Tanpin_Load()
             If Form3.Visible Then Form3.Shokika()

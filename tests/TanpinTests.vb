@@ -74,6 +74,7 @@ Public Class TanpinTests
         Osu(f1.原価の内訳ToolStripMenuItem1)
         page = Yomu(Module1.File9)
         Assert.Contains("Curry(単品)</font><br>(原価の内訳)", page)
+        Assert.Contains("<tr><td>Tomato</td><td>1</td><td>1.08</td>", page)
         Assert.Contains("<TD>原価</TD><TD>162円</TD><TD>324円</TD></TR></TBODY>", page)
         Osu(f1.栄養の内訳ToolStripMenuItem2)
         page = Yomu(Module1.File9)
@@ -135,7 +136,8 @@ Public Class TanpinTests
         Assert.False(IO.File.Exists(gazou))
         Assert.Equal({"TP-2,Soup(単品)"}, f1.ListBox7.Items.Cast(Of String))
         Assert.True(f.IsDisposed)
-        Assert.Equal({"単品料理「Curry」を削除しますか。", "単品料理「Curry」を削除しますか。", "削除しました。"}, Messages)
+        Dim Kakunin = "単品料理「Curry」を削除しますか？" & vbCrLf & vbCrLf & "この単品料理を使用しているメニューでは、削除済と表示されます。"
+        Assert.Equal({Kakunin, Kakunin, "削除しました。"}, Messages)
         Module1.TanpinSakujo("TP-1")
         Assert.Equal("処理しようとしているデータはすでに削除されています。", Saigo())
     End Sub
