@@ -408,7 +408,7 @@ Partial Public Class Form1
                 pagedata2 = "page1"
             ElseIf 原価の内訳ToolStripMenuItem.Checked = True Then
                 pagedata2 = "page2"
-            ElseIf 栄養の内訳ToolStripMenuItem.Checked = True Then
+            ElseIf 栄養の内訳ToolStripMenuItem1.Checked = True Then
                 pagedata2 = "page3"
             End If
             Dim pagedata3 As String = ""

@@ -113,6 +113,58 @@ Partial Public Class Form1
         End Try
     End Sub
 
+    ''' <summary>
+    ''' 起動時: 一覧表の範囲を最初の範囲にし、Form1_Closing が WhichItemPageFile に保存した表示
+    ''' (メニュー・自家製原材料・単品料理の順に "page1,page3,page2," など) のチェックを戻して、初期画面にします。
+    ''' </summary>
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Try
+            ComboBox4.SelectedIndex = 0
+            If My.Computer.FileSystem.FileExists(WhichItemPageFile) Then
+                FileOpen(1, WhichItemPageFile, OpenMode.Input)
+                Dim pagedata() As String = Split(LineInput(1), ",")
+                Dim Hyouji()() As ToolStripMenuItem = {
+                    New ToolStripMenuItem() {レシピ原価栄養ToolStripMenuItem, レシピ原価栄養ToolStripMenuItem1, 食品表示ラベルToolStripMenuItem, 栄養の内訳ToolStripMenuItem},
+                    New ToolStripMenuItem() {自家製原材料データToolStripMenuItem, 原価の内訳ToolStripMenuItem, 栄養の内訳ToolStripMenuItem1},
+                    New ToolStripMenuItem() {単品料理データToolStripMenuItem, 原価の内訳ToolStripMenuItem1, 栄養の内訳ToolStripMenuItem2}}
+                For i As Integer = 0 To 2
+                    For j As Integer = 0 To Hyouji(i).Length - 1
+                        Hyouji(i)(j).Checked = (pagedata(i) = "page" & (j + 1))
+                    Next
+                Next
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            FileClose(1)
+        End Try
+        ShikiGamen()
+    End Sub
+
+    ''' <summary>
+    ''' 起動時の確認 (ライセンス・使用許諾・税設定)。一度に一つの画面だけを開きます。
+    ''' </summary>
+    Private Sub Form1_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+        Kyodaku_Kakunin()
+    End Sub
+
+    Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click, スタート画面RToolStripMenuItem.Click
+        ShikiGamen()
+    End Sub
+
+    Private Sub MenuItem3_Click(sender As Object, e As EventArgs) Handles MenuItem3.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' メニューから開いたときは、登録せずに閉じてもプログラムを終わらないように TextBox2 を "done" にします。
+    ''' </summary>
+    Private Sub ライセンス登録ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ライセンス登録ToolStripMenuItem.Click
+        LicenceSend.Show()
+        LicenceSend.TextBox2.Text = "done"
+        LicenceSend.Activate()
+    End Sub
+
     'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
     <System.Diagnostics.DebuggerNonUserCode()>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -246,16 +246,90 @@ Public Module Module1
         End Try
     End Sub
 
+    ''' <summary>
+    ''' 起動時の確認: ライセンスファイルがないか、その期限 (最後の行の3番目) が過ぎているか日付でなければ
+    ''' LicenceSend を、使用許諾がまだなら SplashScreen1 を開きます。どちらも開かなかったときだけ Zei_Settei に進みます。
+    ''' </summary>
     Public Sub Kyodaku_Kakunin()
+        Dim Licence() As String = {}
+        Dim kigen As Date
+        Dim n As Integer = FreeFile()
+        Try
+            If My.Computer.FileSystem.FileExists(licenceFile) Then
+                FileOpen(n, licenceFile, OpenMode.Input)
+                Do Until EOF(n)
+                    Licence = Split(LineInput(n), ",")
+                Loop
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        Finally
+            FileClose(n)
+        End Try
+        If Licence.Length < 3 OrElse Not Date.TryParse(Licence(2), kigen) OrElse kigen < Today Then
+            LicenceSend.Show()
+            LicenceSend.Activate()
+        ElseIf Not My.Computer.FileSystem.FileExists(KyodakuDoneFile) Then
+            SplashScreen1.Show()
+            SplashScreen1.Activate()
+        Else
+            Zei_Settei()
+        End If
     End Sub
 
+    ''' <summary>
+    ''' 税抜き・税込みがまだ決まっていなければ Form26 (初回の税設定) を開きます。
+    ''' </summary>
     Public Sub Zei_Settei()
+        If Config1 <> "税抜き" And Config1 <> "税込み" Then
+            Form26.Show()
+            Form26.Activate()
+        End If
     End Sub
 
+    ''' <summary>
+    ''' 原材料データファイル (File) がまだなければ、食品データベース (Fooddb_Url) の表をダウンロードして
+    ''' File に書きます。失敗したときはメッセージを出すだけです。
+    ''' </summary>
     Public Sub Fooddb_Download()
+        If My.Computer.FileSystem.FileExists(File) Then Exit Sub
+        Try
+            Dim HttpClient As New System.Net.WebClient()
+            HttpClient.Encoding = System.Text.Encoding.UTF8
+            Dim Gyou() As String = HttpClient.DownloadString(Fooddb_Url).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            HttpClient.Dispose()
+            My.Computer.FileSystem.CreateDirectory(Dir)
+            Dim n As Integer = FreeFile()
+            FileOpen(n, File, OpenMode.Output)
+            For Each s As String In Gyou
+                PrintLine(n, s)
+            Next
+            FileClose(n)
+        Catch ex As Exception
+            MsgBox("食品データベースをダウンロードできませんでした。" & vbCrLf & ex.Message, vbInformation, "お知らせ")
+        End Try
     End Sub
 
+    ''' <summary>
+    ''' 初期画面: 設定を読み直し、三つの一覧を作り直し (選択も外れます)、スタートページ (File14) を表示します。
+    ''' データフォルダ (Dir) は作りません。
+    ''' </summary>
     Public Sub ShikiGamen()
+        Try
+            ConfigData_Read()
+            Genzairyo_Load()
+            Tanpin_Load()
+            Item_Load()
+            My.Computer.FileSystem.CreateDirectory(AppDataDir)
+            Dim n As Integer = FreeFile()
+            FileOpen(n, File14, OpenMode.Output)
+            PrintLine(n, "<HTML><HEAD><META http-equiv=""Content-Type"" content=""text/html; charset=Shift_JIS""><TITLE>" & ProName & "</TITLE></HEAD>")
+            PrintLine(n, "<BODY><CENTER><FONT size=+3>" & ProName & "</FONT><P>左の一覧から" & GenName & "・" & JikaGenName & "・" & HalfItemName & "・メニューを選ぶと、ここに表示されます。</P></CENTER></BODY></HTML>")
+            FileClose(n)
+            Form1.WebBrowser1.Navigate(File14)
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
 End Module

@@ -3,6 +3,7 @@ Public NotInheritable Class SplashScreen1
         ' On failure the message is shown and this window stays open, though the acceptance file
         ' may already be written.
         Try
+            My.Computer.FileSystem.CreateDirectory(AppDataDir)
             ' Output mode replaces any earlier content; Finally closes file 4 on every path,
             ' including Exit Sub.
             FileOpen(4, KyodakuDoneFile, OpenMode.Output)
