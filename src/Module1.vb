@@ -608,18 +608,10 @@ Public Module Module1
     Public Sub Kyodaku_Kakunin()
         Dim Licence() As String = {}
         Dim kigen As Date
-        Dim n As Integer = FreeFile()
         Try
-            If My.Computer.FileSystem.FileExists(licenceFile) Then
-                FileOpen(n, licenceFile, OpenMode.Input)
-                Do Until EOF(n)
-                    Licence = Split(LineInput(n), ",")
-                Loop
-            End If
+            Licence = Split(Gyou_Yomu(licenceFile).LastOrDefault(), ",")
         Catch ex As Exception
             MsgBox(ex.Message)
-        Finally
-            FileClose(n)
         End Try
         If Licence.Length < 3 OrElse Not Date.TryParse(Licence(2), kigen) OrElse kigen < Today Then
             LicenceSend.Show()
@@ -651,15 +643,8 @@ Public Module Module1
         Try
             Dim HttpClient As New System.Net.WebClient()
             HttpClient.Encoding = System.Text.Encoding.UTF8
-            Dim Gyou() As String = HttpClient.DownloadString(Fooddb_Url).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            Gyou_Kaku(File, HttpClient.DownloadString(Fooddb_Url).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries).ToList())
             HttpClient.Dispose()
-            My.Computer.FileSystem.CreateDirectory(Dir)
-            Dim n As Integer = FreeFile()
-            FileOpen(n, File, OpenMode.Output)
-            For Each s As String In Gyou
-                PrintLine(n, s)
-            Next
-            FileClose(n)
         Catch ex As Exception
             MsgBox("食品データベースをダウンロードできませんでした。" & vbCrLf & ex.Message, vbInformation, "お知らせ")
         End Try
