@@ -472,37 +472,24 @@ Public Module Module1
     End Sub
 
     ''' <summary>
-    ''' 確認のあと、自家製原材料 ID の行を File6 から消し、その画像 (Dir\IngImage\ID拡張子) をごみ箱に
-    ''' 移します。主画面の一覧と、開いている登録・修正画面を作り直し、その自家製原材料を表示中の
-    ''' Form13 は閉じます。使っていた単品料理・メニューの配合はそのままです (削除済として表示)。
+    ''' 自家製原材料を削除します。確かめてから File6 のその行と画像 (Dir\IngImage\ID と拡張子) を消し、
+    ''' 一覧と開いている画面を読み直して、その自家製原材料を表示している修正画面 (Form13) を閉じます。
+    ''' 単品料理・メニューの配合はそのままです (削除済として表示されます)。
     ''' </summary>
     Public Sub JikaGenSakujo(ByVal ID As String)
         Try
-            If MsgBox(JikaGenName & "「" & ID & "」を削除します。よろしいですか？", vbYesNo, JikaGenName & "の削除") <> vbYes Then Exit Sub
-            Dim Nokori As String = ""
-            Dim n As Integer = FreeFile()
-            FileOpen(n, File6, OpenMode.Input)
-            Try
-                Do Until EOF(n)
-                    Dim Gyo As String = LineInput(n)
-                    Dim Ran() As String = Split(Gyo, ",")
-                    If Ran(0) <> ID Then
-                        Nokori &= Gyo & vbNewLine
-                    ElseIf My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & ID & Ran(9)) Then
-                        My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & ID & Ran(9), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
-                    End If
-                Loop
-            Finally
-                FileClose(n)
-            End Try
-            FileOpen(n, File6, OpenMode.Output)
-            Print(n, Nokori)
-            FileClose(n)
-            Genzairyo_Load()
-            If Form18.Visible Then Form18.Shokika()
-            If Form19.Visible Then Form19.Shokika()
-            If Form3.Visible Then Form3.Shokika()
-            If Form7.Visible Then Form7.Shokika()
+            Dim Gyou As List(Of String) = Gyou_Yomu(File6)
+            Dim i As Integer = Gyou.FindIndex(Function(l) Split(l, ",")(0) = ID)
+            Dim s() As String = Split(Gyou(i), ",")
+            If MsgBox(JikaGenName & "「" & s(1) & "」を削除しますか？" & vbCrLf & vbCrLf & "この" & JikaGenName & "を使用している単品料理やメニューでは、削除済と表示されます。", MsgBoxStyle.YesNo, "お知らせ") = MsgBoxResult.No Then
+                Exit Sub
+            End If
+            Gyou.RemoveAt(i)
+            Gyou_Kaku(File6, Gyou)
+            If My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & ID & s(9)) Then
+                My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & ID & s(9), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
+            End If
+            Genzairyo_Saiyomikomi()
             If Form13.Visible And Form13.TextBox21.Text = ID Then Form13.Close()
             MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
         Catch ex As Exception
