@@ -169,7 +169,39 @@ Public Module Module1
         Ichiran_Tsukuru(Form1.ListBox1, Form1.ListBox3, Form1.ListBox5)
     End Sub
 
+    ''' <summary>
+    ''' メニュー一覧 (ListBox1) を読み直し、配合に削除された原材料・自家製原材料・単品料理があるメニュー
+    ''' (ItemKeisan の ListBox10 の行で名前に (削除済) が付くもの) に ▼ を付けて、その数を知らせます。
+    ''' </summary>
     Public Sub Item_Load_Include_Deled_Check()
+        Try
+            Item_Load()
+            Dim Kazu As Integer = 0
+            If My.Computer.FileSystem.FileExists(File2) Then
+                Dim n As Integer = FreeFile()
+                FileOpen(n, File2, OpenMode.Input)
+                Try
+                    Do Until EOF(n)
+                        Dim ItemLine As String = LineInput(n)
+                        ItemKeisan(ItemLine)
+                        If Form1.ListBox10.Items.Cast(Of String).Any(Function(s) Split(s, ",")(2).Contains("(削除済)")) Then
+                            Dim i As Integer = Form1.ListBox1.Items.IndexOf(Split(ItemLine, ",")(0) & "," & Split(ItemLine, ",")(1))
+                            Form1.ListBox1.Items(i) &= "▼"
+                            Kazu += 1
+                        End If
+                    Loop
+                Finally
+                    FileClose(n)
+                End Try
+            End If
+            If Kazu = 0 Then
+                MsgBox("削除された原材料・自家製原材料・単品料理を使用しているメニューはありません。", vbInformation, "お知らせ")
+            Else
+                MsgBox("削除された原材料・自家製原材料・単品料理を使用しているメニューが" & Kazu & OneUnit & "あります。メニュー一覧の▼の付いたメニューです。", vbInformation, "お知らせ")
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     '----- 計算 -----

@@ -71,4 +71,21 @@ Public Module Kotae
             End If
         Next
     End Sub
+
+    ''' <summary>
+    ''' 次に開くファイルダイアログ (SaveFileDialog・OpenFileDialog) に入れるパス。開いたダイアログにファイル名を入れて
+    ''' 保存・開くを押します (FileOk も上書きの確認もプログラムどおりに起きます)。
+    ''' </summary>
+    Public FileAnswers As New Queue(Of String)
+
+    Private Sub FileDialog_Tick(sender As Object, e As EventArgs) Handles T.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "DialogForm" AndAlso FileAnswers.Count > 0 Then
+                Dim d = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                Dim Naka = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)
+                Naka("fileNameComboBox").Text = FileAnswers.Dequeue()
+                Naka("openSaveButton").PerformClick()
+            End If
+        Next
+    End Sub
 End Module
