@@ -17,14 +17,7 @@ Partial Public Class Form1
 
             ' ▼ が付いていても、最初のカンマの前が ID です。
             Dim ID As String = Split(ListBox1.SelectedItem, ",")(0)
-            Dim ItemLine As String = ""
-            If My.Computer.FileSystem.FileExists(File2) Then
-                FileOpen(1, File2, OpenMode.Input)
-                Do Until EOF(1)
-                    StrBuff = LineInput(1)
-                    If Split(StrBuff, ",")(0) = ID Then ItemLine = StrBuff
-                Loop
-            End If
+            Dim ItemLine As String = Gyou_Yomu(File2).Find(Function(l) Split(l, ",")(0) = ID)
             If ItemLine = "" Then
                 MsgBox("メニューIDが一致するものがありません。", MsgBoxStyle.OkOnly, "お知らせ")
                 ToolStripStatusLabel1.Text = ""
@@ -125,7 +118,6 @@ Partial Public Class Form1
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally
-            FileClose(1)
             FileClose(22)
             ToolStripProgressBar1.Visible = False
         End Try
@@ -142,17 +134,13 @@ Partial Public Class Form1
             ' 読み仮名のある行を読み仮名順に先に、ない行をファイルの順に後に並べます。
             ComboBox1.Items.Clear()
             ComboBox6.Items.Clear()
-            If My.Computer.FileSystem.FileExists(File2) Then
-                FileOpen(12, File2, OpenMode.Input)
-                Do Until EOF(12)
-                    StrBuff2 = LineInput(12)
-                    If Split(StrBuff2, ",")(2) <> "" Then
-                        ComboBox1.Items.Add(Split(StrBuff2, ",")(2) & "<<<" & StrBuff2)
-                    Else
-                        ComboBox6.Items.Add("<<<" & StrBuff2)
-                    End If
-                Loop
-            End If
+            For Each Gyou As String In Gyou_Yomu(File2)
+                If Split(Gyou, ",")(2) <> "" Then
+                    ComboBox1.Items.Add(Split(Gyou, ",")(2) & "<<<" & Gyou)
+                Else
+                    ComboBox6.Items.Add("<<<" & Gyou)
+                End If
+            Next
             If ComboBox1.Items.Count + ComboBox6.Items.Count = 0 Then
                 MsgBox("メニューが登録されていません。", MsgBoxStyle.OkOnly, "お知らせ")
                 ToolStripStatusLabel1.Text = ""
@@ -211,7 +199,6 @@ Partial Public Class Form1
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally
-            FileClose(12)
             FileClose(2)
             ToolStripProgressBar1.Visible = False
         End Try

@@ -8,13 +8,9 @@ Public Class Form5
         Try
             ' メニュー ID ごとの分野 (File2 の欄 13)
             Dim Bunrui As New Dictionary(Of String, String)
-            If My.Computer.FileSystem.FileExists(File2) Then
-                FileOpen(12, File2, OpenMode.Input)
-                While EOF(12) = False
-                    Dim csvS() As String = Split(LineInput(12), ",")
-                    Bunrui(csvS(0)) = csvS(13)
-                End While
-            End If
+            For Each Gyou As String In Gyou_Yomu(File2)
+                Bunrui(Split(Gyou, ",")(0)) = Split(Gyou, ",")(13)
+            Next
             ' 分野が ItemBunrui にないメニューは木に入りません。
             For Each bun As String In ItemBunrui
                 Dim Eda As TreeNode = TreeView1.Nodes.Add(bun)
@@ -25,8 +21,6 @@ Public Class Form5
             TreeView1.SelectedNode = TreeView1.Nodes(0)
         Catch ex As Exception
             MsgBox(ex.Message)
-        Finally
-            FileClose(12)
         End Try
     End Sub
 

@@ -209,28 +209,15 @@ Public Module Module1
         Try
             Item_Load()
             Dim Kazu As Integer = 0
-            If My.Computer.FileSystem.FileExists(File2) Then
-                Dim n As Integer = FreeFile()
-                FileOpen(n, File2, OpenMode.Input)
-                Try
-                    Do Until EOF(n)
-                        Dim ItemLine As String = LineInput(n)
-                        ItemKeisan(ItemLine)
-                        If Form1.ListBox10.Items.Cast(Of String).Any(Function(s) Split(s, ",")(2).Contains("(削除済)")) Then
-                            Dim i As Integer = Form1.ListBox1.Items.IndexOf(Split(ItemLine, ",")(0) & "," & Split(ItemLine, ",")(1))
-                            Form1.ListBox1.Items(i) &= "▼"
-                            Kazu += 1
-                        End If
-                    Loop
-                Finally
-                    FileClose(n)
-                End Try
-            End If
-            If Kazu = 0 Then
-                MsgBox("削除された原材料・自家製原材料・単品料理を使用しているメニューはありません。", vbInformation, "お知らせ")
-            Else
-                MsgBox("削除された原材料・自家製原材料・単品料理を使用しているメニューが" & Kazu & OneUnit & "あります。メニュー一覧の▼の付いたメニューです。", vbInformation, "お知らせ")
-            End If
+            For Each ItemLine As String In Gyou_Yomu(File2)
+                ItemKeisan(ItemLine)
+                If Form1.ListBox10.Items.Cast(Of String).Any(Function(s) Split(s, ",")(2).Contains("(削除済)")) Then
+                    Dim i As Integer = Form1.ListBox1.Items.IndexOf(Split(ItemLine, ",")(0) & "," & Split(ItemLine, ",")(1))
+                    Form1.ListBox1.Items(i) &= "▼"
+                    Kazu += 1
+                End If
+            Next
+            MsgBox(If(Kazu = 0, "削除された原材料・自家製原材料・単品料理を使用しているメニューはありません。", "削除された原材料・自家製原材料・単品料理を使用しているメニューが" & Kazu & "件あります。" & vbCrLf & vbCrLf & "一覧に▼を付けて表示しています。"), MsgBoxStyle.Information, "お知らせ")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

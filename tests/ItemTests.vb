@@ -101,7 +101,7 @@ Public Class ItemTests
         Kaku(Module1.File7, Dish("Rice2"))
         Osu(f1.削除原材料使用メニューToolStripMenuItem)
         Assert.Equal({"1,カレー▼", "2,サラダ"}, f1.ListBox1.Items.Cast(Of String).ToArray())
-        Assert.Contains("1つあります", Saigo())
+        Assert.Contains("1件あります", Saigo())
 
         f1.ListBox1.SelectedIndex = 0
         Osu(f1.レシピ原価栄養ToolStripMenuItem)
