@@ -44,6 +44,19 @@ Public Class ItemTests
     End Sub
 
     <Fact>
+    Public Sub HomemadeBreakdownUsesTheSameTableWithItsFinishedWeight()
+        ' 仕上り重量比 80%: 使用量の合計は「材料の量 1250 ⇒ 仕上り 1000」、見つからない材料は黄色で合計は "-"。
+        Kaku(Module1.File6, "JG-1,Sauce,ソース,,,1#Tomato#300######<>9#Gone#100######,,,,,,1000,g,その他,,,1000,,1000,,1000,,1000,,1000,,1000,,1000,,1000,,1000,80,,,,,,,,,,削除厳禁")
+        Module1.Genzairyo_Load()
+        Osu(f1.原価の内訳ToolStripMenuItem)
+        f1.ListBox2.SelectedItem = "JG-1,Sauce(自家製)"
+        Dim p = Yomu(Module1.File8)
+        Assert.Contains("<tr><td>Tomato</td><td>0.2</td><td>0.22</td><td nowrap>937.5</td><td>187.5</td><td>202.5</td>", p)
+        Assert.Contains("<tr bgcolor=yellow><td>Gone(削除済)</td><td>-</td><td>-</td><td nowrap>312.5</td>", p)
+        Assert.Contains("<th nowrap>1250 &#8658; 1000<br><br><font style='font-weight: normal;font-size: 10pt;'>仕上がり重量比80%</font></th><th>-</th><th>-</th>", p)
+    End Sub
+
+    <Fact>
     Public Sub MenuListsShowTheRangeWithAndWithoutNutrition()
         f1.ComboBox4.SelectedItem = "1-100"
         Osu(f1.商品一覧ToolStripMenuItem)
