@@ -76,7 +76,7 @@ Partial Public Class Form1
                 For Each Bu As Integer In {1, 0}
                     Dim Shoku As String = If(Bu = 1, "1", syuturyoku2(16)) & "食"
                     Hon &= "<div id='tbl-bdr'><center style='margin-bottom: 3px;'>(" & Shoku & "分)</center><table width='100%'><tbody>" _
-                        & Utiwake(ListBox10.Items, If(Genka, {3, 4}, EiyouRan), If(Genka, {en_s & "(円", sho_3 & "(円"}, EiyouMei), Shoku, Bu, 1, "100") & "</tbody></table></div><br>"
+                        & UchiwakeHyou(ListBox10.Items, If(Genka, {3, 4}, EiyouRan), If(Genka, {en_s & "(円", sho_3 & "(円"}, EiyouMei), Shoku, Bu, 1, "100") & "</tbody></table></div><br>"
                 Next
 
             ElseIf 食品表示ラベルToolStripMenuItem.Checked Then
@@ -257,7 +257,7 @@ Partial Public Class Form1
     ''' 欄は "-" で、その欄の合計も "-" になります。名前に (削除済) があり 1g当たりの値がどれも数値でない行は黄色です。
     ''' Hiritsu (仕上がり重量比) が 100 でなければ、使用量の合計は「行の使用量の合計 ⇒ もう一方の合計」です。
     ''' </summary>
-    Private Function Utiwake(Rows As ListBox.ObjectCollection, Ran As Integer(), Mei As String(), Tani As String, Bu As Integer, Waru As Decimal, Hiritsu As String) As String
+    Private Function UchiwakeHyou(Rows As ListBox.ObjectCollection, Ran As Integer(), Mei As String(), Tani As String, Bu As Integer, Waru As Decimal, Hiritsu As String) As String
         Dim Maru = Function(x As Decimal) CStr(Convert.ToDouble(Math.Round(x, 2, MidpointRounding.AwayFromZero)))
         Dim L As Integer = Ran.Length
         Dim Sho As String = "<tr><th>材料名</th>"
