@@ -36,9 +36,9 @@ Partial Public Class Form1
                     ToolStripStatusLabel1.Text = ""
                     Exit Sub
                 End If
-                ' Lines whose third field is non-empty go to ComboBox1 and the rest to ComboBox6.
-                ' Merged in that order through ComboBox7, the CSV lists every categorised menu
-                ' first and the uncategorised ones after, each group in file order.
+                ' Lines whose third field (the reading) is non-empty go to ComboBox1 and the rest to
+                ' ComboBox6. Merged in that order through ComboBox7, the CSV lists the menus with a
+                ' reading first, sorted by it (ComboBox1 is Sorted), and the others after, in file order.
                 ComboBox1.Items.Clear()
                 ComboBox6.Items.Clear()
                 Do Until EOF(10)
