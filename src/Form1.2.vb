@@ -809,15 +809,938 @@ Partial Public Class Form1
                                     sho_3 = "税抜価格"
                                 End If
 
-                                sho_1 = UchiwakeHyou(Uchiwake.Items, {3, 4}, {en_s & "(円", sho_3 & "(円"}, "1000g", 1, 1, syuturyoku2(33))
+                                sho_1 = ""
+
+                                sho_1 = "<tr><th>材料名</th>" _
+                                   & "<th>" & en_s & "(円/1g)</th>" _
+                                   & "<th>" & sho_3 & "(円/1g)</th>" _
+                                   & "<th>使用量(g/1000g)</th>" _
+                                   & "<th>" & en_s & "(円/1000g)</th>" _
+                                   & "<th>" & sho_3 & "(円/1000g)</th>" _
+                                   & "<th>説明文・備考</th></tr>"
+
+                                Dim syokuen_1 As String = ""
+                                Dim syokuen_2 As String = ""
+                                Dim syokuen_x As Decimal = 0
+                                Dim syokuen_y As Decimal = 0
+                                Dim syokuen_z As Decimal = 0
+                                Dim zikka_1 As String = ""
+                                Dim zikka_k As Integer = 0
+                                Dim zikka_1000 As Decimal = 0
+                                Dim zikka_2 As String = ""
+                                Dim zikka_k2 As Integer = 0
+                                Dim zikka_1000_2 As Decimal = 0
+                                Dim daisuu_3 As String = ""
+                                Dim daisuu_k3 As Integer = 0
+                                Dim daisuu_1000_3 As Decimal = 0
+                                Dim syokuen_k5 As Integer = 0
+                                Dim syokuen_k6 As Integer = 0
+                                Dim syokuen_k7 As Integer = 0
+
+                                Dim syokuen_519y As Decimal = 0
+                                Dim syokuen_519z As Decimal = 0
+
+                                Dim zikka_519 As String = ""
+                                Dim zikka_519y As Decimal = 0
+                                Dim zikka_519y2 As Decimal = 0
+                                Dim daisuu_519 As String = ""
+                                Dim daisuu_519y As Decimal = 0
+                                Dim daisuu_519y2 As Decimal = 0
+
+                                Dim kyounotokibi_519_a As String = ""
+                                Dim kyounotokibi_519_b As String = ""
+
+                                Dim hihyouji As String = ""
+
+                                ' Each ListBox11 entry is split on commas. Field 2 is the name.
+                                ' Field 3 is printed under the stored-basis yen-per-gram header
+                                ' and field 4 under the other basis. Field 14 holds two amounts
+                                ' joined by "<>". Field 15 holds the remarks.
+                                For Each s1 In Uchiwake.Items
+
+                                    Dim genSyosai1 As String()
+                                    ' Every value printed in a row is assigned on every path
+                                    ' below. So nothing carries over from the previous row, even
+                                    ' though the variables are declared outside the loop.
+                                    genSyosai1 = Split(s1, ",")
+
+                                    Dim genSyosai1_2 As String()
+                                    genSyosai1_2 = Split(genSyosai1(14), "<>")
+
+                                    ' Each cost cell is the per-gram price × the amount. Example:
+                                    ' 0.45 yen/g with 200 g gives 90. If a price or amount is not
+                                    ' numeric, the cell prints "-" and that column's counter goes
+                                    ' up; a counter above zero later turns the column total into
+                                    ' "-".
+                                    If IsNumeric(genSyosai1(3)) Then
+                                        If IsNumeric(genSyosai1_2(0)) Then
+                                            syokuen_x = CDbl(genSyosai1(3)) * CDbl(genSyosai1_2(0))
+                                            syokuen_519y = syokuen_519y + syokuen_x
+                                            ' The sum takes the unrounded product, and only the
+                                            ' shown value is rounded. Three rows of 0.3333 each
+                                            ' show 0.33, but the total shows 1.
+                                            syokuen_x = Math.Round(syokuen_x, 2, MidpointRounding.AwayFromZero)
+                                            hihyouji = Convert.ToDouble(syokuen_x)
+                                            syokuen_1 = Convert.ToDouble(Math.Round(CDec(genSyosai1(3)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            syokuen_k6 = syokuen_k6 + 1
+                                            syokuen_1 = Convert.ToDouble(Math.Round(CDec(genSyosai1(3)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+
+                                        If IsNumeric(genSyosai1_2(1)) Then
+                                            syokuen_z = CDbl(genSyosai1(3)) * CDbl(genSyosai1_2(1))
+                                            syokuen_519z = syokuen_519z + syokuen_z
+                                            syokuen_z = Math.Round(syokuen_z, 2, MidpointRounding.AwayFromZero)
+                                            zikka_1 = Convert.ToDouble(syokuen_z)
+                                            syokuen_1 = Convert.ToDouble(Math.Round(CDec(genSyosai1(3)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            zikka_1 = "-"
+                                            zikka_k = zikka_k + 1
+                                            syokuen_1 = Convert.ToDouble(Math.Round(CDec(genSyosai1(3)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+                                    Else
+                                        syokuen_k6 = syokuen_k6 + 1
+                                        zikka_1 = "-"
+                                        zikka_k = zikka_k + 1
+                                        syokuen_1 = "-"
+                                    End If
+
+                                    If IsNumeric(genSyosai1(4)) Then
+                                        If IsNumeric(genSyosai1_2(0)) Then
+                                            syokuen_y = CDbl(genSyosai1(4)) * CDbl(genSyosai1_2(0))
+                                            zikka_519y = zikka_519y + syokuen_y
+                                            syokuen_y = Math.Round(syokuen_y, 2, MidpointRounding.AwayFromZero)
+                                            hihyouji = Convert.ToDouble(syokuen_y)
+                                            syokuen_2 = Convert.ToDouble(Math.Round(CDec(genSyosai1(4)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            syokuen_k7 = syokuen_k7 + 1
+                                            syokuen_2 = Convert.ToDouble(Math.Round(CDec(genSyosai1(4)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+
+                                        If IsNumeric(genSyosai1_2(1)) Then
+                                            zikka_1000 = CDbl(genSyosai1(4)) * CDbl(genSyosai1_2(1))
+                                            zikka_519y2 = zikka_519y2 + zikka_1000
+                                            zikka_1000 = Math.Round(zikka_1000, 2, MidpointRounding.AwayFromZero)
+                                            zikka_2 = Convert.ToDouble(zikka_1000)
+                                            syokuen_2 = Convert.ToDouble(Math.Round(CDec(genSyosai1(4)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            zikka_2 = "-"
+                                            zikka_k2 = zikka_k2 + 1
+                                            syokuen_2 = Convert.ToDouble(Math.Round(CDec(genSyosai1(4)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+                                    Else
+                                        syokuen_k7 = syokuen_k7 + 1
+                                        zikka_2 = "-"
+                                        zikka_k2 = zikka_k2 + 1
+                                        syokuen_2 = "-"
+                                    End If
+
+                                    ' First-part usage total. One non-numeric entry in any row
+                                    ' makes this total "-".
+                                    If IsNumeric(genSyosai1_2(0)) Then
+                                        daisuu_1000_3 = CDec(genSyosai1_2(0))
+                                        daisuu_519y = daisuu_519y + daisuu_1000_3
+                                        daisuu_1000_3 = Math.Round(daisuu_1000_3, 2, MidpointRounding.AwayFromZero)
+                                        hihyouji = Convert.ToDouble(daisuu_1000_3)
+                                    Else
+                                        syokuen_k5 = syokuen_k5 + 1
+                                    End If
+
+                                    ' The second part is what each row prints in the usage column.
+                                    If IsNumeric(genSyosai1_2(1)) Then
+                                        zikka_1000_2 = CDec(genSyosai1_2(1))
+                                        daisuu_519y2 = daisuu_519y2 + zikka_1000_2
+                                        zikka_1000_2 = Math.Round(zikka_1000_2, 2, MidpointRounding.AwayFromZero)
+                                        daisuu_3 = Convert.ToDouble(zikka_1000_2)
+                                    Else
+                                        daisuu_3 = "-"
+                                        daisuu_k3 = daisuu_k3 + 1
+                                    End If
+
+                                    If syuturyoku2(33) <> 100 Then
+                                        Dim butuki As String = daisuu_3 & " &#8658; "
+                                    End If
+
+                                    ' A row is yellow only when its name carries the deleted
+                                    ' marker and neither per-gram price is numeric. A deleted
+                                    ' ingredient that still has a price gets a plain row.
+                                    If genSyosai1(2).Contains("(削除済)") And syokuen_1 = "-" And syokuen_2 = "-" Then
+
+                                        sho_1 = sho_1 + "<tr bgcolor=yellow><td>" & genSyosai1(2) & "</td>" _
+                                        & "<td>" & syokuen_1 & "</td>" _
+                                        & "<td>" & syokuen_2 & "</td>" _
+                                        & "<td nowrap>" & daisuu_3 & "</td>" _
+                                        & "<td>" & zikka_1 & "</td>" _
+                                        & "<td>" & zikka_2 & "</td>" _
+                                        & "<td>" & genSyosai1(15) & "</td></tr>"
+
+                                    Else
+
+                                        sho_1 = sho_1 + "<tr><td>" & genSyosai1(2) & "</td>" _
+                                        & "<td>" & syokuen_1 & "</td>" _
+                                        & "<td>" & syokuen_2 & "</td>" _
+                                        & "<td nowrap>" & daisuu_3 & "</td>" _
+                                        & "<td>" & zikka_1 & "</td>" _
+                                        & "<td>" & zikka_2 & "</td>" _
+                                        & "<td>" & genSyosai1(15) & "</td></tr>"
+
+                                    End If
+
+                                Next
+
+                                ' A column total is shown only when every row in that column was
+                                ' numeric. Otherwise it prints "-", so one missing price blanks
+                                ' the whole total.
+                                If syokuen_k6 = 0 Then
+                                    syokuen_519y = Math.Round(syokuen_519y, 2, MidpointRounding.AwayFromZero)
+                                    hihyouji = Convert.ToDouble(syokuen_519y)
+                                End If
+                                If zikka_k = 0 Then
+                                    syokuen_519z = Math.Round(syokuen_519z, 2, MidpointRounding.AwayFromZero)
+                                    zikka_519 = Convert.ToDouble(syokuen_519z)
+                                Else
+                                    zikka_519 = "-"
+                                End If
+                                If syokuen_k7 = 0 Then
+                                    zikka_519y = Math.Round(zikka_519y, 2, MidpointRounding.AwayFromZero)
+                                    hihyouji = Convert.ToDouble(zikka_519y)
+                                End If
+                                If zikka_k2 = 0 Then
+                                    zikka_519y2 = Math.Round(zikka_519y2, 2, MidpointRounding.AwayFromZero)
+                                    daisuu_519 = Convert.ToDouble(zikka_519y2)
+                                Else
+                                    daisuu_519 = "-"
+                                End If
+                                ' The rounded first-part sum is printed last in the usage total
+                                ' cell.
+                                If syokuen_k5 = 0 Then
+                                    Dim kakou_a As Decimal = Convert.ToDouble(daisuu_519y) * (CDbl(syuturyoku2(33)) / 100)
+                                    daisuu_519y = Math.Round(daisuu_519y, 2, MidpointRounding.AwayFromZero)
+                                    kyounotokibi_519_a = Convert.ToDouble(daisuu_519y)
+                                    hihyouji = Convert.ToDouble(Math.Round(kakou_a, 2, MidpointRounding.AwayFromZero))
+                                Else
+                                    kyounotokibi_519_a = "-"
+                                End If
+                                If daisuu_k3 = 0 Then
+                                    Dim kakou_b As Decimal = Convert.ToDouble(daisuu_519y2) * (CDbl(syuturyoku2(33)) / 100)
+                                    daisuu_519y2 = Math.Round(daisuu_519y2, 2, MidpointRounding.AwayFromZero)
+                                    kyounotokibi_519_b = Convert.ToDouble(daisuu_519y2)
+                                    hihyouji = Convert.ToDouble(Math.Round(kakou_b, 2, MidpointRounding.AwayFromZero))
+                                Else
+                                    kyounotokibi_519_b = "-"
+                                End If
+
+                                ' When the ratio is not 100, the usage total reads: second-part
+                                ' sum, the arrow entity, first-part sum, then the ratio. At
+                                ' exactly 100, only the first-part sum appears.
+                                Dim before_after3 As String = ""
+                                If syuturyoku2(33) <> 100 Then
+                                    before_after3 = kyounotokibi_519_b & " &#8658; "
+                                End If
+                                Dim syoriaato_sho As String = ""
+                                If syuturyoku2(33) <> 100 Then
+                                    syoriaato_sho = "<br><br><font style='font-weight: normal;font-size: 10pt;'>仕上がり重量比" & syuturyoku2(33) & "%</font>"
+                                End If
+
+                                ' The per-gram and remarks columns have no total and print "-".
+                                sho_1 = sho_1 + "<tr><th>合計</th><th>-</th><th>-</th><th nowrap>" & before_after3 & kyounotokibi_519_a & syoriaato_sho & "</th><th>" & zikka_519 & "</th><th>" & daisuu_519 & "</th><th>-</th></tr>"
 
                             End If
 
                             ' sho_1 holds the 1000 g table and sho_2 the 100 g table. Both are
                             ' rebuilt from scratch here.
                             If EiyouView.Checked = True Then
-                                sho_1 = UchiwakeHyou(Uchiwake.Items, EiyouRan, EiyouMei, "1000g", 1, 1, syuturyoku2(33))
-                                sho_2 = UchiwakeHyou(Uchiwake.Items, EiyouRan, EiyouMei, "100g", 1, 10, syuturyoku2(33))
+                                sho_1 = ""
+                                sho_2 = ""
+                                sho_1 = "<tr><th>材料名</th>" _
+                                   & "<th>熱量(kcal/1g)</th>" _
+                                    & "<th>たんぱく質(g/1g)</th>" _
+                                    & "<th>脂質(g/1g)</th>" _
+                                    & "<th>炭水化物(g/1g)</th>" _
+                                    & "<th>食塩相当量(g/1g)</th>" _
+                                   & "<th>使用量(g/1000g)</th>" _
+                                    & "<th>熱量(kcal/1000g)</th>" _
+                                    & "<th>たんぱく質(g/1000g)</th>" _
+                                    & "<th>脂質(g/1000g)</th>" _
+                                    & "<th>炭水化物(g/1000g)</th>" _
+                                    & "<th>食塩相当量(g/1000g)</th>" _
+                                    & "<th>説明文・備考</th></tr>"
+                                sho_2 = "<tr><th>材料名</th>" _
+                                   & "<th>熱量(kcal/1g)</th>" _
+                                    & "<th>たんぱく質(g/1g)</th>" _
+                                    & "<th>脂質(g/1g)</th>" _
+                                    & "<th>炭水化物(g/1g)</th>" _
+                                    & "<th>食塩相当量(g/1g)</th>" _
+                                   & "<th>使用量(g/100g)</th>" _
+                                    & "<th>熱量(kcal/100g)</th>" _
+                                    & "<th>たんぱく質(g/100g)</th>" _
+                                    & "<th>脂質(g/100g)</th>" _
+                                    & "<th>炭水化物(g/100g)</th>" _
+                                    & "<th>食塩相当量(g/100g)</th>" _
+                                    & "<th>説明文・備考</th></tr>"
+
+                                ' Declared as strings because each holds either a rounded per-gram
+                                ' value or "-".
+                                Dim syokuen_g0 As String = 0
+                                Dim syokuen_g1 As String = 0
+                                Dim syokuen_g2 As String = 0
+                                Dim syokuen_g3 As String = 0
+                                Dim syokuen_g4 As String = 0
+
+                                Dim g0_a As Decimal = 0
+                                Dim g0_a_err As Integer = 0
+                                Dim g0_b As Decimal = 0
+                                Dim g0_b_str As String = ""
+                                Dim g0_b_err As Integer = 0
+                                Dim g0_c As Decimal = 0
+                                Dim g0_c_err As Integer = 0
+                                Dim g0_d As Decimal = 0
+                                Dim g0_d_str As String = ""
+                                Dim g0_d_err As Integer = 0
+
+                                Dim g1_a As Decimal = 0
+                                Dim g1_a_err As Integer = 0
+                                Dim g1_b As Decimal = 0
+                                Dim g1_b_str As String = ""
+                                Dim g1_b_err As Integer = 0
+                                Dim g1_c As Decimal = 0
+                                Dim g1_c_err As Integer = 0
+                                Dim g1_d As Decimal = 0
+                                Dim g1_d_str As String = ""
+                                Dim g1_d_err As Integer = 0
+
+                                Dim g2_a As Decimal = 0
+                                Dim g2_a_err As Integer = 0
+                                Dim g2_b As Decimal = 0
+                                Dim g2_b_str As String = ""
+                                Dim g2_b_err As Integer = 0
+                                Dim g2_c As Decimal = 0
+                                Dim g2_c_err As Integer = 0
+                                Dim g2_d As Decimal = 0
+                                Dim g2_d_str As String = ""
+                                Dim g2_d_err As Integer = 0
+
+                                Dim g3_a As Decimal = 0
+                                Dim g3_a_err As Integer = 0
+                                Dim g3_b As Decimal = 0
+                                Dim g3_b_str As String = ""
+                                Dim g3_b_err As Integer = 0
+                                Dim g3_c As Decimal = 0
+                                Dim g3_c_err As Integer = 0
+                                Dim g3_d As Decimal = 0
+                                Dim g3_d_str As String = ""
+                                Dim g3_d_err As Integer = 0
+
+                                Dim g4_a As Decimal = 0
+                                Dim g4_a_err As Integer = 0
+                                Dim g4_b As Decimal = 0
+                                Dim g4_b_str As String = ""
+                                Dim g4_b_err As Integer = 0
+                                Dim g4_c As Decimal = 0
+                                Dim g4_c_err As Integer = 0
+                                Dim g4_d As Decimal = 0
+                                Dim g4_d_str As String = ""
+                                Dim g4_d_err As Integer = 0
+
+                                Dim siyou_a As Decimal = 0
+                                Dim siyou_a_err As Integer = 0
+                                Dim siyou_b As Decimal = 0
+                                Dim siyou_b_str As String = ""
+                                Dim siyou_b_err As Integer = 0
+                                Dim siyou_c As Decimal = 0
+                                Dim siyou_c_err As Integer = 0
+                                Dim siyou_d As Decimal = 0
+                                Dim siyou_d_str As String = ""
+                                Dim siyou_d_err As Integer = 0
+
+                                Dim sum_g0_a As Decimal = 0
+                                Dim sum_g0_b As Decimal = 0
+                                Dim total_g0_b As String = ""
+                                Dim sum_g0_c As Decimal = 0
+                                Dim sum_g0_d As Decimal = 0
+                                Dim total_g0_d As String = ""
+
+                                Dim sum_g1_a As Decimal = 0
+                                Dim sum_g1_b As Decimal = 0
+                                Dim total_g1_b As String = ""
+                                Dim sum_g1_c As Decimal = 0
+                                Dim sum_g1_d As Decimal = 0
+                                Dim total_g1_d As String = ""
+
+                                Dim sum_g2_a As Decimal = 0
+                                Dim sum_g2_b As Decimal = 0
+                                Dim total_g2_b As String = ""
+                                Dim sum_g2_c As Decimal = 0
+                                Dim sum_g2_d As Decimal = 0
+                                Dim total_g2_d As String = ""
+
+                                Dim sum_g3_a As Decimal = 0
+                                Dim sum_g3_b As Decimal = 0
+                                Dim total_g3_b As String = ""
+                                Dim sum_g3_c As Decimal = 0
+                                Dim sum_g3_d As Decimal = 0
+                                Dim total_g3_d As String = ""
+
+                                Dim sum_g4_a As Decimal = 0
+                                Dim sum_g4_b As Decimal = 0
+                                Dim total_g4_b As String = ""
+                                Dim sum_g4_c As Decimal = 0
+                                Dim sum_g4_d As Decimal = 0
+                                Dim total_g4_d As String = ""
+
+                                Dim sum_siyou_a As Decimal = 0
+                                Dim total_siyou_a As String = ""
+                                Dim sum_siyou_b As Decimal = 0
+                                Dim total_siyou_b As String = ""
+                                Dim sum_siyou_c As Decimal = 0
+                                Dim total_siyou_c As String = ""
+                                Dim sum_siyou_d As Decimal = 0
+                                Dim total_siyou_d As String = ""
+
+                                Dim hihyouji As String = ""
+
+                                ' Fields per entry are 5 energy, 9 protein, 6 fat, 10 carbohydrate
+                                ' and 8 salt, all per gram. g0 to g4 follow the header order, not
+                                ' the field order.
+                                For Each s1 In Uchiwake.Items
+
+                                    Dim genSyosai1 As String()
+                                    genSyosai1 = Split(s1, ",")
+
+                                    Dim genSyosai1_2 As String()
+                                    genSyosai1_2 = Split(genSyosai1(14), "<>")
+
+                                    ' The 1000 g cell is the per-gram value × the amount. The 100
+                                    ' g cell is the same product divided by 10. Example: 3.5
+                                    ' kcal/g with 200 g gives 700 and 70.
+                                    If IsNumeric(genSyosai1(5)) Then
+                                        If IsNumeric(genSyosai1_2(0)) Then
+                                            g0_a = CDbl(genSyosai1(5)) * CDbl(genSyosai1_2(0))
+                                            sum_g0_a = sum_g0_a + g0_a
+                                            g0_a = Math.Round(g0_a, 2, MidpointRounding.AwayFromZero)
+                                            hihyouji = Convert.ToDouble(g0_a)
+
+                                            ' Dividing by 10 scales the 1000 g figure to a 100 g
+                                            ' batch.
+                                            g0_c = ((CDbl(genSyosai1(5)) * CDbl(genSyosai1_2(0))) / 10)
+                                            sum_g0_c = sum_g0_c + g0_c
+                                            g0_c = Math.Round(g0_c, 2, MidpointRounding.AwayFromZero)
+                                            hihyouji = Convert.ToDouble(g0_c)
+
+                                            syokuen_g0 = Convert.ToDouble(Math.Round(CDec(genSyosai1(5)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            g0_a_err = g0_a_err + 1
+                                            g0_c_err = g0_c_err + 1
+                                            syokuen_g0 = Convert.ToDouble(Math.Round(CDec(genSyosai1(5)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+
+                                        ' Rows print the products that use the second amount part.
+                                        ' The first part only feeds the sums, which are never
+                                        ' printed.
+                                        If IsNumeric(genSyosai1_2(1)) Then
+                                            g0_b = CDbl(genSyosai1(5)) * CDbl(genSyosai1_2(1))
+                                            sum_g0_b = sum_g0_b + g0_b
+                                            g0_b = Math.Round(g0_b, 2, MidpointRounding.AwayFromZero)
+                                            g0_b_str = Convert.ToDouble(g0_b)
+
+                                            g0_d = ((CDbl(genSyosai1(5)) * CDbl(genSyosai1_2(1))) / 10)
+                                            sum_g0_d = sum_g0_d + g0_d
+                                            g0_d = Math.Round(g0_d, 2, MidpointRounding.AwayFromZero)
+                                            g0_d_str = Convert.ToDouble(g0_d)
+
+                                            syokuen_g0 = Convert.ToDouble(Math.Round(CDec(genSyosai1(5)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            g0_b_str = "-"
+                                            g0_b_err = g0_b_err + 1
+                                            g0_d_str = "-"
+                                            g0_d_err = g0_d_err + 1
+                                            syokuen_g0 = Convert.ToDouble(Math.Round(CDec(genSyosai1(5)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+                                    Else
+                                        g0_a_err = g0_a_err + 1
+                                        g0_c_err = g0_c_err + 1
+                                        g0_b_str = "-"
+                                        g0_b_err = g0_b_err + 1
+                                        g0_d_str = "-"
+                                        g0_d_err = g0_d_err + 1
+                                        syokuen_g0 = "-"
+                                    End If
+
+                                    If IsNumeric(genSyosai1(9)) Then
+                                        If IsNumeric(genSyosai1_2(0)) Then
+                                            g1_a = CDbl(genSyosai1(9)) * CDbl(genSyosai1_2(0))
+                                            sum_g1_a = sum_g1_a + g1_a
+                                            g1_a = Math.Round(g1_a, 2, MidpointRounding.AwayFromZero)
+                                            hihyouji = Convert.ToDouble(g1_a)
+
+                                            g1_c = ((CDbl(genSyosai1(9)) * CDbl(genSyosai1_2(0))) / 10)
+                                            sum_g1_c = sum_g1_c + g1_c
+                                            g1_c = Math.Round(g1_c, 2, MidpointRounding.AwayFromZero)
+                                            hihyouji = Convert.ToDouble(g1_c)
+
+                                            syokuen_g1 = Convert.ToDouble(Math.Round(CDec(genSyosai1(9)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            g1_a_err = g1_a_err + 1
+                                            g1_c_err = g1_c_err + 1
+                                            syokuen_g1 = Convert.ToDouble(Math.Round(CDec(genSyosai1(9)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+
+                                        If IsNumeric(genSyosai1_2(1)) Then
+                                            g1_b = CDbl(genSyosai1(9)) * CDbl(genSyosai1_2(1))
+                                            sum_g1_b = sum_g1_b + g1_b
+                                            g1_b = Math.Round(g1_b, 2, MidpointRounding.AwayFromZero)
+                                            g1_b_str = Convert.ToDouble(g1_b)
+
+                                            g1_d = ((CDbl(genSyosai1(9)) * CDbl(genSyosai1_2(1))) / 10)
+                                            sum_g1_d = sum_g1_d + g1_d
+                                            g1_d = Math.Round(g1_d, 2, MidpointRounding.AwayFromZero)
+                                            g1_d_str = Convert.ToDouble(g1_d)
+
+                                            syokuen_g1 = Convert.ToDouble(Math.Round(CDec(genSyosai1(9)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            g1_b_str = "-"
+                                            g1_b_err = g1_b_err + 1
+                                            g1_d_str = "-"
+                                            g1_d_err = g1_d_err + 1
+                                            syokuen_g1 = Convert.ToDouble(Math.Round(CDec(genSyosai1(9)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+                                    Else
+                                        g1_a_err = g1_a_err + 1
+                                        g1_c_err = g1_c_err + 1
+                                        g1_b_str = "-"
+                                        g1_b_err = g1_b_err + 1
+                                        g1_d_str = "-"
+                                        g1_d_err = g1_d_err + 1
+                                        syokuen_g1 = "-"
+                                    End If
+
+                                    If IsNumeric(genSyosai1(6)) Then
+                                        If IsNumeric(genSyosai1_2(0)) Then
+                                            g2_a = CDbl(genSyosai1(6)) * CDbl(genSyosai1_2(0))
+                                            sum_g2_a = sum_g2_a + g2_a
+                                            g2_a = Math.Round(g2_a, 2, MidpointRounding.AwayFromZero)
+                                            hihyouji = Convert.ToDouble(g2_a)
+
+                                            g2_c = ((CDbl(genSyosai1(6)) * CDbl(genSyosai1_2(0))) / 10)
+                                            sum_g2_c = sum_g2_c + g2_c
+                                            g2_c = Math.Round(g2_c, 2, MidpointRounding.AwayFromZero)
+                                            hihyouji = Convert.ToDouble(g2_c)
+
+                                            syokuen_g2 = Convert.ToDouble(Math.Round(CDec(genSyosai1(6)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            g2_a_err = g2_a_err + 1
+                                            g2_c_err = g2_c_err + 1
+                                            syokuen_g2 = Convert.ToDouble(Math.Round(CDec(genSyosai1(6)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+
+                                        If IsNumeric(genSyosai1_2(1)) Then
+                                            g2_b = CDbl(genSyosai1(6)) * CDbl(genSyosai1_2(1))
+                                            sum_g2_b = sum_g2_b + g2_b
+                                            g2_b = Math.Round(g2_b, 2, MidpointRounding.AwayFromZero)
+                                            g2_b_str = Convert.ToDouble(g2_b)
+
+                                            g2_d = ((CDbl(genSyosai1(6)) * CDbl(genSyosai1_2(1))) / 10)
+                                            sum_g2_d = sum_g2_d + g2_d
+                                            g2_d = Math.Round(g2_d, 2, MidpointRounding.AwayFromZero)
+                                            g2_d_str = Convert.ToDouble(g2_d)
+
+                                            syokuen_g2 = Convert.ToDouble(Math.Round(CDec(genSyosai1(6)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            g2_b_str = "-"
+                                            g2_b_err = g2_b_err + 1
+                                            g2_d_str = "-"
+                                            g2_d_err = g2_d_err + 1
+                                            syokuen_g2 = Convert.ToDouble(Math.Round(CDec(genSyosai1(6)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+                                    Else
+                                        g2_a_err = g2_a_err + 1
+                                        g2_c_err = g2_c_err + 1
+                                        g2_b_str = "-"
+                                        g2_b_err = g2_b_err + 1
+                                        g2_d_str = "-"
+                                        g2_d_err = g2_d_err + 1
+                                        syokuen_g2 = "-"
+                                    End If
+
+                                    If IsNumeric(genSyosai1(10)) Then
+                                        If IsNumeric(genSyosai1_2(0)) Then
+                                            g3_a = CDbl(genSyosai1(10)) * CDbl(genSyosai1_2(0))
+                                            sum_g3_a = sum_g3_a + g3_a
+                                            g3_a = Math.Round(g3_a, 2, MidpointRounding.AwayFromZero)
+                                            hihyouji = Convert.ToDouble(g3_a)
+
+                                            g3_c = ((CDbl(genSyosai1(10)) * CDbl(genSyosai1_2(0))) / 10)
+                                            sum_g3_c = sum_g3_c + g3_c
+                                            g3_c = Math.Round(g3_c, 2, MidpointRounding.AwayFromZero)
+                                            hihyouji = Convert.ToDouble(g3_c)
+
+                                            syokuen_g3 = Convert.ToDouble(Math.Round(CDec(genSyosai1(10)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            g3_a_err = g3_a_err + 1
+                                            g3_c_err = g3_c_err + 1
+                                            syokuen_g3 = Convert.ToDouble(Math.Round(CDec(genSyosai1(10)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+
+                                        If IsNumeric(genSyosai1_2(1)) Then
+                                            g3_b = CDbl(genSyosai1(10)) * CDbl(genSyosai1_2(1))
+                                            sum_g3_b = sum_g3_b + g3_b
+                                            g3_b = Math.Round(g3_b, 2, MidpointRounding.AwayFromZero)
+                                            g3_b_str = Convert.ToDouble(g3_b)
+
+                                            g3_d = ((CDbl(genSyosai1(10)) * CDbl(genSyosai1_2(1))) / 10)
+                                            sum_g3_d = sum_g3_d + g3_d
+                                            g3_d = Math.Round(g3_d, 2, MidpointRounding.AwayFromZero)
+                                            g3_d_str = Convert.ToDouble(g3_d)
+
+                                            syokuen_g3 = Convert.ToDouble(Math.Round(CDec(genSyosai1(10)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            g3_b_str = "-"
+                                            g3_b_err = g3_b_err + 1
+                                            g3_d_str = "-"
+                                            g3_d_err = g3_d_err + 1
+                                            syokuen_g3 = Convert.ToDouble(Math.Round(CDec(genSyosai1(10)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+
+                                    Else
+
+                                        g3_a_err = g3_a_err + 1
+                                        g3_c_err = g3_c_err + 1
+                                        g3_b_str = "-"
+                                        g3_b_err = g3_b_err + 1
+                                        g3_d_str = "-"
+                                        g3_d_err = g3_d_err + 1
+                                        syokuen_g3 = "-"
+
+                                    End If
+
+                                    If IsNumeric(genSyosai1(8)) Then
+                                        If IsNumeric(genSyosai1_2(0)) Then
+                                            g4_a = CDbl(genSyosai1(8)) * CDbl(genSyosai1_2(0))
+                                            sum_g4_a = sum_g4_a + g4_a
+                                            g4_a = Math.Round(g4_a, 2, MidpointRounding.AwayFromZero)
+                                            hihyouji = Convert.ToDouble(g4_a)
+
+                                            g4_c = ((CDbl(genSyosai1(8)) * CDbl(genSyosai1_2(0))) / 10)
+                                            sum_g4_c = sum_g4_c + g4_c
+                                            g4_c = Math.Round(g4_c, 2, MidpointRounding.AwayFromZero)
+                                            hihyouji = Convert.ToDouble(g4_c)
+
+                                            syokuen_g4 = Convert.ToDouble(Math.Round(CDec(genSyosai1(8)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            g4_a_err = g4_a_err + 1
+                                            g4_c_err = g4_c_err + 1
+                                            syokuen_g4 = Convert.ToDouble(Math.Round(CDec(genSyosai1(8)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+
+                                        If IsNumeric(genSyosai1_2(1)) Then
+                                            g4_b = CDbl(genSyosai1(8)) * CDbl(genSyosai1_2(1))
+                                            sum_g4_b = sum_g4_b + g4_b
+                                            g4_b = Math.Round(g4_b, 2, MidpointRounding.AwayFromZero)
+                                            g4_b_str = Convert.ToDouble(g4_b)
+
+                                            g4_d = ((CDbl(genSyosai1(8)) * CDbl(genSyosai1_2(1))) / 10)
+                                            sum_g4_d = sum_g4_d + g4_d
+                                            g4_d = Math.Round(g4_d, 2, MidpointRounding.AwayFromZero)
+                                            g4_d_str = Convert.ToDouble(g4_d)
+
+                                            syokuen_g4 = Convert.ToDouble(Math.Round(CDec(genSyosai1(8)), 2, MidpointRounding.AwayFromZero))
+                                        Else
+                                            g4_b_str = "-"
+                                            g4_b_err = g4_b_err + 1
+                                            g4_d_str = "-"
+                                            g4_d_err = g4_d_err + 1
+                                            syokuen_g4 = Convert.ToDouble(Math.Round(CDec(genSyosai1(8)), 2, MidpointRounding.AwayFromZero))
+                                        End If
+                                    Else
+                                        g4_a_err = g4_a_err + 1
+                                        g4_c_err = g4_c_err + 1
+                                        g4_b_str = "-"
+                                        g4_b_err = g4_b_err + 1
+                                        g4_d_str = "-"
+                                        g4_d_err = g4_d_err + 1
+                                        syokuen_g4 = "-"
+                                    End If
+
+
+                                    ' Usage is shown as given for the 1000 g table and divided by
+                                    ' 10 for the 100 g table. Example: 200 becomes 20.
+                                    If IsNumeric(genSyosai1_2(0)) Then
+                                        siyou_a = CDec(genSyosai1_2(0))
+                                        sum_siyou_a = sum_siyou_a + siyou_a
+                                        siyou_a = Math.Round(siyou_a, 2, MidpointRounding.AwayFromZero)
+                                        hihyouji = Convert.ToDouble(siyou_a)
+
+                                        siyou_c = CDbl(genSyosai1_2(0)) / 10
+                                        sum_siyou_c = sum_siyou_c + siyou_c
+                                        siyou_c = Math.Round(siyou_c, 2, MidpointRounding.AwayFromZero)
+                                        hihyouji = Convert.ToDouble(siyou_c)
+
+                                    Else
+                                        siyou_a_err = siyou_a_err + 1
+                                        siyou_c_err = siyou_c_err + 1
+                                    End If
+
+                                    If IsNumeric(genSyosai1_2(1)) Then
+                                        siyou_b = CDec(genSyosai1_2(1))
+                                        sum_siyou_b = sum_siyou_b + siyou_b
+                                        siyou_b = Math.Round(siyou_b, 2, MidpointRounding.AwayFromZero)
+                                        siyou_b_str = Convert.ToDouble(siyou_b)
+
+                                        siyou_d = CDbl(genSyosai1_2(1)) / 10
+                                        sum_siyou_d = sum_siyou_d + siyou_d
+                                        siyou_d = Math.Round(siyou_d, 2, MidpointRounding.AwayFromZero)
+                                        siyou_d_str = Convert.ToDouble(siyou_d)
+
+                                    Else
+                                        siyou_b_str = "-"
+                                        siyou_b_err = siyou_b_err + 1
+                                        siyou_d_str = "-"
+                                        siyou_d_err = siyou_d_err + 1
+                                    End If
+
+                                    If syuturyoku2(33) <> 100 Then
+                                        Dim kinyuu As String = siyou_b_str & " &#8658; "
+                                    End If
+                                    If syuturyoku2(33) <> 100 Then
+                                        Dim kinyuu2 As String = siyou_d_str & " &#8658; "
+                                    End If
+
+                                    ' For the yellow row, all five per-gram values must be "-" and
+                                    ' the name must carry the deleted marker.
+                                    If genSyosai1(2).Contains("(削除済)") And syokuen_g0 = "-" And syokuen_g1 = "-" And syokuen_g2 = "-" And syokuen_g3 = "-" And syokuen_g4 = "-" Then
+
+                                        sho_1 = sho_1 + "<tr bgcolor=yellow><td>" & genSyosai1(2) & "</td>" _
+                                        & "<td>" & syokuen_g0 & "</td>" _
+                                        & "<td>" & syokuen_g1 & "</td>" _
+                                        & "<td>" & syokuen_g2 & "</td>" _
+                                        & "<td>" & syokuen_g3 & "</td>" _
+                                        & "<td>" & syokuen_g4 & "</td>" _
+                                        & "<td nowrap>" & siyou_b_str & "</td>" _
+                                        & "<td>" & g0_b_str & "</td>" _
+                                        & "<td>" & g1_b_str & "</td>" _
+                                        & "<td>" & g2_b_str & "</td>" _
+                                        & "<td>" & g3_b_str & "</td>" _
+                                        & "<td>" & g4_b_str & "</td>" _
+                                        & "<td>" & genSyosai1(15) & "</td></tr>"
+
+                                    Else
+
+                                        sho_1 = sho_1 + "<tr><td>" & genSyosai1(2) & "</td>" _
+                                        & "<td>" & syokuen_g0 & "</td>" _
+                                        & "<td>" & syokuen_g1 & "</td>" _
+                                        & "<td>" & syokuen_g2 & "</td>" _
+                                        & "<td>" & syokuen_g3 & "</td>" _
+                                        & "<td>" & syokuen_g4 & "</td>" _
+                                        & "<td nowrap>" & siyou_b_str & "</td>" _
+                                        & "<td>" & g0_b_str & "</td>" _
+                                        & "<td>" & g1_b_str & "</td>" _
+                                        & "<td>" & g2_b_str & "</td>" _
+                                        & "<td>" & g3_b_str & "</td>" _
+                                        & "<td>" & g4_b_str & "</td>" _
+                                        & "<td>" & genSyosai1(15) & "</td></tr>"
+
+                                    End If
+
+                                    ' This repeats the test above so the 100 g table highlights
+                                    ' the same rows as the 1000 g table.
+                                    If genSyosai1(2).Contains("(削除済)") And syokuen_g0 = "-" And syokuen_g1 = "-" And syokuen_g2 = "-" And syokuen_g3 = "-" And syokuen_g4 = "-" Then
+
+                                        sho_2 = sho_2 + "<tr bgcolor=yellow><td>" & genSyosai1(2) & "</td>" _
+                                        & "<td>" & syokuen_g0 & "</td>" _
+                                        & "<td>" & syokuen_g1 & "</td>" _
+                                        & "<td>" & syokuen_g2 & "</td>" _
+                                        & "<td>" & syokuen_g3 & "</td>" _
+                                        & "<td>" & syokuen_g4 & "</td>" _
+                                        & "<td nowrap>" & siyou_d_str & "</td>" _
+                                        & "<td>" & g0_d_str & "</td>" _
+                                        & "<td>" & g1_d_str & "</td>" _
+                                        & "<td>" & g2_d_str & "</td>" _
+                                        & "<td>" & g3_d_str & "</td>" _
+                                        & "<td>" & g4_d_str & "</td>" _
+                                        & "<td>" & genSyosai1(15) & "</td></tr>"
+
+                                    Else
+
+                                        sho_2 = sho_2 + "<tr><td>" & genSyosai1(2) & "</td>" _
+                                        & "<td>" & syokuen_g0 & "</td>" _
+                                        & "<td>" & syokuen_g1 & "</td>" _
+                                        & "<td>" & syokuen_g2 & "</td>" _
+                                        & "<td>" & syokuen_g3 & "</td>" _
+                                        & "<td>" & syokuen_g4 & "</td>" _
+                                        & "<td nowrap>" & siyou_d_str & "</td>" _
+                                        & "<td>" & g0_d_str & "</td>" _
+                                        & "<td>" & g1_d_str & "</td>" _
+                                        & "<td>" & g2_d_str & "</td>" _
+                                        & "<td>" & g3_d_str & "</td>" _
+                                        & "<td>" & g4_d_str & "</td>" _
+                                        & "<td>" & genSyosai1(15) & "</td></tr>"
+
+                                    End If
+
+                                Next
+
+
+                                ' Totals follow the same rule as the cost table. Any non-numeric
+                                ' row makes its column total "-", and only the rounded sum is
+                                ' shown.
+                                If g0_a_err = 0 Then
+                                    sum_g0_a = Math.Round(sum_g0_a, 2, MidpointRounding.AwayFromZero)
+                                    hihyouji = Convert.ToDouble(sum_g0_a)
+                                End If
+                                If g0_b_err = 0 Then
+                                    sum_g0_b = Math.Round(sum_g0_b, 2, MidpointRounding.AwayFromZero)
+                                    total_g0_b = Convert.ToDouble(sum_g0_b)
+                                Else
+                                    total_g0_b = "-"
+                                End If
+                                If g0_c_err = 0 Then
+                                    sum_g0_c = Math.Round(sum_g0_c, 2, MidpointRounding.AwayFromZero)
+                                    hihyouji = Convert.ToDouble(sum_g0_c)
+                                End If
+                                If g0_d_err = 0 Then
+                                    sum_g0_d = Math.Round(sum_g0_d, 2, MidpointRounding.AwayFromZero)
+                                    total_g0_d = Convert.ToDouble(sum_g0_d)
+                                Else
+                                    total_g0_d = "-"
+                                End If
+
+                                If g1_a_err = 0 Then
+                                    sum_g1_a = Math.Round(sum_g1_a, 2, MidpointRounding.AwayFromZero)
+                                    hihyouji = Convert.ToDouble(sum_g1_a)
+                                End If
+                                If g1_b_err = 0 Then
+                                    sum_g1_b = Math.Round(sum_g1_b, 2, MidpointRounding.AwayFromZero)
+                                    total_g1_b = Convert.ToDouble(sum_g1_b)
+                                Else
+                                    total_g1_b = "-"
+                                End If
+                                If g1_c_err = 0 Then
+                                    sum_g1_c = Math.Round(sum_g1_c, 2, MidpointRounding.AwayFromZero)
+                                    hihyouji = Convert.ToDouble(sum_g1_c)
+                                End If
+                                If g1_d_err = 0 Then
+                                    sum_g1_d = Math.Round(sum_g1_d, 2, MidpointRounding.AwayFromZero)
+                                    total_g1_d = Convert.ToDouble(sum_g1_d)
+                                Else
+                                    total_g1_d = "-"
+                                End If
+
+                                If g2_a_err = 0 Then
+                                    sum_g2_a = Math.Round(sum_g2_a, 2, MidpointRounding.AwayFromZero)
+                                    hihyouji = Convert.ToDouble(sum_g2_a)
+                                End If
+                                If g2_b_err = 0 Then
+                                    sum_g2_b = Math.Round(sum_g2_b, 2, MidpointRounding.AwayFromZero)
+                                    total_g2_b = Convert.ToDouble(sum_g2_b)
+                                Else
+                                    total_g2_b = "-"
+                                End If
+                                If g2_c_err = 0 Then
+                                    sum_g2_c = Math.Round(sum_g2_c, 2, MidpointRounding.AwayFromZero)
+                                    hihyouji = Convert.ToDouble(sum_g2_c)
+                                End If
+                                If g2_d_err = 0 Then
+                                    sum_g2_d = Math.Round(sum_g2_d, 2, MidpointRounding.AwayFromZero)
+                                    total_g2_d = Convert.ToDouble(sum_g2_d)
+                                Else
+                                    total_g2_d = "-"
+                                End If
+
+                                If g3_a_err = 0 Then
+                                    sum_g3_a = Math.Round(sum_g3_a, 2, MidpointRounding.AwayFromZero)
+                                    hihyouji = Convert.ToDouble(sum_g3_a)
+                                End If
+                                If g3_b_err = 0 Then
+                                    sum_g3_b = Math.Round(sum_g3_b, 2, MidpointRounding.AwayFromZero)
+                                    total_g3_b = Convert.ToDouble(sum_g3_b)
+                                Else
+                                    total_g3_b = "-"
+                                End If
+                                If g3_c_err = 0 Then
+                                    sum_g3_c = Math.Round(sum_g3_c, 2, MidpointRounding.AwayFromZero)
+                                    hihyouji = Convert.ToDouble(sum_g3_c)
+                                End If
+                                If g3_d_err = 0 Then
+                                    sum_g3_d = Math.Round(sum_g3_d, 2, MidpointRounding.AwayFromZero)
+                                    total_g3_d = Convert.ToDouble(sum_g3_d)
+                                Else
+                                    total_g3_d = "-"
+                                End If
+
+                                If g4_a_err = 0 Then
+                                    sum_g4_a = Math.Round(sum_g4_a, 2, MidpointRounding.AwayFromZero)
+                                    hihyouji = Convert.ToDouble(sum_g4_a)
+                                End If
+                                If g4_b_err = 0 Then
+                                    sum_g4_b = Math.Round(sum_g4_b, 2, MidpointRounding.AwayFromZero)
+                                    total_g4_b = Convert.ToDouble(sum_g4_b)
+                                Else
+                                    total_g4_b = "-"
+                                End If
+                                If g4_c_err = 0 Then
+                                    sum_g4_c = Math.Round(sum_g4_c, 2, MidpointRounding.AwayFromZero)
+                                    hihyouji = Convert.ToDouble(sum_g4_c)
+                                End If
+                                If g4_d_err = 0 Then
+                                    sum_g4_d = Math.Round(sum_g4_d, 2, MidpointRounding.AwayFromZero)
+                                    total_g4_d = Convert.ToDouble(sum_g4_d)
+                                Else
+                                    total_g4_d = "-"
+                                End If
+
+                                ' siyou_a_err guards both the 1000 g and the 100 g totals of the
+                                ' first part, and siyou_b_err both totals of the second part. This
+                                ' works because each pair is counted together.
+                                If siyou_a_err = 0 Then
+                                    Dim kakou_1 As Decimal = Convert.ToDouble(sum_siyou_a) * (CDbl(syuturyoku2(33)) / 100)
+                                    sum_siyou_a = Math.Round(sum_siyou_a, 2, MidpointRounding.AwayFromZero)
+                                    total_siyou_a = Convert.ToDouble(sum_siyou_a)
+                                    hihyouji = Convert.ToDouble(Math.Round(kakou_1, 2, MidpointRounding.AwayFromZero))
+                                Else
+                                    total_siyou_a = "-"
+                                End If
+                                If siyou_b_err = 0 Then
+                                    Dim kakou_2 As Decimal = Convert.ToDouble(sum_siyou_b) * (CDbl(syuturyoku2(33)) / 100)
+                                    sum_siyou_b = Math.Round(sum_siyou_b, 2, MidpointRounding.AwayFromZero)
+                                    total_siyou_b = Convert.ToDouble(sum_siyou_b)
+                                    hihyouji = Convert.ToDouble(Math.Round(kakou_2, 2, MidpointRounding.AwayFromZero))
+                                Else
+                                    total_siyou_b = "-"
+                                End If
+                                If siyou_a_err = 0 Then
+                                    Dim kakou_3 As Decimal = Convert.ToDouble(sum_siyou_c) * (CDbl(syuturyoku2(33)) / 100)
+                                    sum_siyou_c = Math.Round(sum_siyou_c, 2, MidpointRounding.AwayFromZero)
+                                    total_siyou_c = Convert.ToDouble(sum_siyou_c)
+                                    hihyouji = Convert.ToDouble(Math.Round(kakou_3, 2, MidpointRounding.AwayFromZero))
+                                Else
+                                    total_siyou_c = "-"
+                                End If
+                                If siyou_b_err = 0 Then
+                                    Dim kakou_4 As Decimal = Convert.ToDouble(sum_siyou_d) * (CDbl(syuturyoku2(33)) / 100)
+                                    sum_siyou_d = Math.Round(sum_siyou_d, 2, MidpointRounding.AwayFromZero)
+                                    total_siyou_d = Convert.ToDouble(sum_siyou_d)
+                                    hihyouji = Convert.ToDouble(Math.Round(kakou_4, 2, MidpointRounding.AwayFromZero))
+                                Else
+                                    total_siyou_d = "-"
+                                End If
+
+                                ' The usage total reads "second-part sum ⇒" before the first-part
+                                ' sum only when the ratio is not 100. The 100 g table uses the
+                                ' sums divided by 10.
+                                Dim kinyuu_1 As String = ""
+                                Dim kinyuu_1_2 As String = ""
+                                If syuturyoku2(33) <> 100 Then
+                                    kinyuu_1 = total_siyou_b & " &#8658; "
+                                    kinyuu_1_2 = total_siyou_d & " &#8658; "
+                                End If
+
+                                Dim syoriaato_sho As String = ""
+                                If syuturyoku2(33) <> 100 Then
+                                    syoriaato_sho = "<br><br><font style='font-weight: normal;font-size: 10pt;'>仕上がり重量比" & syuturyoku2(33) & "%</font>"
+                                End If
+
+                                sho_1 = sho_1 + "<tr><th>合計</th><th>-</th><th>-</th><th>-</th><th>-</th><th>-</th><th nowrap>" & kinyuu_1 & total_siyou_a & syoriaato_sho & "</th><th>" & total_g0_b & "</th><th>" & total_g1_b & "</th><th>" & total_g2_b & "</th><th>" & total_g3_b & "</th><th>" & total_g4_b & "</th><th>-</th></tr>"
+                                sho_2 = sho_2 + "<tr><th>合計</th><th>-</th><th>-</th><th>-</th><th>-</th><th>-</th><th nowrap>" & kinyuu_1_2 & total_siyou_c & syoriaato_sho & "</th><th>" & total_g0_d & "</th><th>" & total_g1_d & "</th><th>" & total_g2_d & "</th><th>" & total_g3_d & "</th><th>" & total_g4_d & "</th><th>-</th></tr>"
 
                             End If
 
