@@ -67,7 +67,8 @@ Public Class JikaGenTests
         f.ComboBox20.SelectedItem = "2,Salt" : f.TextBox34.Text = "10"
         Osu(f.Button1)
         Assert.Equal("登録しました。", Saigo())
-        Assert.StartsWith("JG-13,Puree,ピューレ,,,1#Tomato#300######<>2#Salt#10######,", Yomu(Module1.File6).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)(2))
+        Dim s = Split(Yomu(Module1.File6).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)(2), ",")
+        Assert.Equal({"JG-13", "Puree", "1#Tomato#300######<>2#Salt#10######", "98.39", "193.55", "100", "削除厳禁"}, {s(0), s(1), s(5), s(10), s(15), s(33), s(43)})
         Assert.Equal("JG-13,Puree(自家製)", Gamen.Form1.ListBox2.SelectedItem)
         ' 編集メニューからも開く
         f.Close()
@@ -75,6 +76,25 @@ Public Class JikaGenTests
         Matsu()
         Assert.True(Gamen.Form12.Visible)
         Gamen.Form12.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PageShowsThreeViewsWithADeletedIngredient()
+        Junbi2()
+        Kaku(Module1.File6, Jika("JG-1", "Sauce", "1#Tomato#300######<>9#Gone#10######", "12.5"))
+        Module1.Genzairyo_Load()
+        Gamen.Form1.ListBox2.SelectedItem = "JG-1,Sauce(自家製)"
+        Osu(Gamen.Form1.自家製原材料データToolStripMenuItem)
+        Assert.Contains("1つが削除されているので", Yomu(Module1.File8))
+        Assert.Contains("<B>価格 ： </B><BR>12.5円/1000ｸﾞﾗﾑ", Yomu(Module1.File8))
+        Osu(Gamen.Form1.原価の内訳ToolStripMenuItem)
+        Assert.Contains("<tr><td>Tomato</td><td>0.1</td><td>0.1</td><td nowrap>967.74</td><td>96.77</td><td>96.77</td>", Yomu(Module1.File8))
+        Assert.Contains("<tr bgcolor=yellow><td>Gone(削除済)</td><td>-</td><td>-</td>", Yomu(Module1.File8))
+        Osu(Gamen.Form1.栄養の内訳ToolStripMenuItem1)
+        Assert.Contains("<td>Tomato</td><td>0.2</td>", Yomu(Module1.File8))
+        Assert.Contains("<td>193.55</td>", Yomu(Module1.File8))
+        Assert.Contains("<tr bgcolor=yellow><td>Gone(削除済)</td>", Yomu(Module1.File8))
+        Osu(Gamen.Form1.自家製原材料データToolStripMenuItem)
     End Sub
 
     <Fact>
@@ -95,7 +115,7 @@ Public Class JikaGenTests
         f.TextBox1.Text = "Vinaigrette"
         Osu(f.Button1)
         Assert.Equal("修正しました。", Saigo())
-        Assert.Contains("JG-12,Vinaigrette,", Yomu(Module1.File6))
+        Assert.Contains("JG-12,Vinaigrette,ヨミJG-12,,,2#Salt#5######,,,,,50,", Yomu(Module1.File6))
         Assert.Equal("JG-12,Vinaigrette(自家製)", Gamen.Form1.ListBox2.SelectedItem)
         f.Close()
     End Sub
