@@ -490,7 +490,30 @@ Public Module Module1
         Next
     End Sub
 
+    ''' <summary>
+    ''' 自家製原材料を削除します。確かめてから File6 のその行と画像 (Dir\IngImage\ID と拡張子) を消し、
+    ''' 一覧と開いている画面を読み直して、その自家製原材料を表示している修正画面 (Form13) を閉じます。
+    ''' 単品料理・メニューの配合はそのままです (削除済として表示されます)。
+    ''' </summary>
     Public Sub JikaGenSakujo(ByVal ID As String)
+        Try
+            Dim Gyou As List(Of String) = Gyou_Yomu(File6)
+            Dim i As Integer = Gyou.FindIndex(Function(l) Split(l, ",")(0) = ID)
+            Dim s() As String = Split(Gyou(i), ",")
+            If MsgBox(JikaGenName & "「" & s(1) & "」を削除しますか？" & vbCrLf & vbCrLf & "この" & JikaGenName & "を使用している単品料理やメニューでは、削除済と表示されます。", MsgBoxStyle.YesNo, "お知らせ") = MsgBoxResult.No Then
+                Exit Sub
+            End If
+            Gyou.RemoveAt(i)
+            Gyou_Kaku(File6, Gyou)
+            If My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & ID & s(9)) Then
+                My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & ID & s(9), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
+            End If
+            Genzairyo_Saiyomikomi()
+            If Form13.Visible And Form13.TextBox21.Text = ID Then Form13.Close()
+            MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
     End Sub
 
     ''' <summary>
