@@ -36,9 +36,9 @@ Partial Public Class Form1
                     ToolStripStatusLabel1.Text = ""
                     Exit Sub
                 End If
-                ' Lines whose third field is non-empty go to ComboBox1 and the rest to ComboBox6.
-                ' Merged in that order through ComboBox7, the CSV lists every categorised menu
-                ' first and the uncategorised ones after, each group in file order.
+                ' Lines whose third field (the reading) is non-empty go to ComboBox1 and the rest to
+                ' ComboBox6. Merged in that order through ComboBox7, the CSV lists the menus with a
+                ' reading first, sorted by it (ComboBox1 is Sorted), and the others after, in file order.
                 ComboBox1.Items.Clear()
                 ComboBox6.Items.Clear()
                 Do Until EOF(10)
@@ -489,5 +489,29 @@ Partial Public Class Form1
 
     Private Sub 削除原材料使用自家原ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 削除原材料使用自家原ToolStripMenuItem.Click
         Call Genzairyo_Load_Include_Deled_Check()
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click, 商品の登録ToolStripMenuItem1.Click
+        Form3.Show()
+        Form3.Activate()
+    End Sub
+
+    Private Sub 商品の修正削除ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 商品の修正削除ToolStripMenuItem.Click, 訂正削除ToolStripMenuItem.Click
+        If ListBox1.SelectedItem = "" Then
+            MsgBox("メニューが選択されていません", vbInformation, "お知らせ")
+            Return
+        End If
+        ' 閉じてから開くと、Form7_Shown が今選んでいるメニューを読み込みます。
+        Form7.Close()
+        Form7.Show()
+        Form7.Activate()
+    End Sub
+
+    Private Sub 削除ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 削除ToolStripMenuItem.Click
+        If ListBox1.SelectedItem = "" Then
+            MsgBox("メニューが選択されていません。", vbInformation, "お知らせ")
+            Exit Sub
+        End If
+        Call ItemSakujo(Split(ListBox1.SelectedItem, ",")(0))
     End Sub
 End Class

@@ -8,13 +8,7 @@ Public Class Form30
         Try
             Label1.Text = ProName & vbCrLf & "バージョン: " & NewProVersion & vbCrLf & vbCrLf
             If My.Computer.FileSystem.FileExists(licenceFile) Then
-                Dim fileReader As String = ""
-                FileOpen(1, licenceFile, OpenMode.Input)
-                Do Until EOF(1)
-                    fileReader = LineInput(1)
-                Loop
-                FileClose(1)
-                Dim result() As String = Split(fileReader, ",")
+                Dim result() As String = Split(Gyou_Yomu(licenceFile).LastOrDefault(), ",")
                 Label1.Text &= "ライセンスキー: " & result(0) & vbCrLf & "有効期限: " & result(2) & vbCrLf & "登録したバージョン: " & result(3)
             Else
                 Label1.Text &= "このパソコンにはライセンスが登録されていません。"

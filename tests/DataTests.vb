@@ -40,29 +40,31 @@ Public Class DataTests
             a.CreateEntry(Module1.DirName & "/Item.dat")
         End Using
         Kaku(Module1.File2, "1,Curry,カレー")
-        FileDialogAnswers.Enqueue(zip) : Answers.Enqueue(DialogResult.Yes)
+        FileAnswers.Enqueue(zip) : Answers.Enqueue(DialogResult.Yes)
         Osu(F.登録データのエクスポートToolStripMenuItem)
         Kaku(Module1.File2, "2,Changed,カエタ")
-        FileDialogAnswers.Enqueue(bad) : Answers.Enqueue(DialogResult.Yes)
+        FileAnswers.Enqueue(bad) : Answers.Enqueue(DialogResult.Yes)
         Osu(F.登録データインポートToolStripMenuItem)
         Assert.Equal("インポートできない形式のデータをインポートしようとしたので、インポートは行われませんでした。", Saigo())
         Assert.StartsWith("2,Changed", Yomu(Module1.File2))
-        FileDialogAnswers.Enqueue(zip) : Answers.Enqueue(DialogResult.Yes)
+        FileAnswers.Enqueue(zip) : Answers.Enqueue(DialogResult.Yes)
         Osu(F.登録データインポートToolStripMenuItem)
         Assert.Equal("選択した新しい登録データをインポートしました。", Saigo())
         Assert.StartsWith("1,Curry", Yomu(Module1.File2))
     End Sub
 
     <Fact>
-    Public Sub DeleteAllLeavesNoDataFolderOnlyAfterYes()
+    Public Sub DeleteAllLeavesNoDataFolderAndEmptyListsOnlyAfterYes()
         Kotae.Junbi()
         Kaku(Module1.File2, "1,Curry,カレー")
+        Module1.Item_Load()
         Answers.Enqueue(DialogResult.No)
         Osu(F.すべての登録データを削除ToolStripMenuItem)
         Assert.True(IO.File.Exists(Module1.File2))
         Answers.Enqueue(DialogResult.Yes)
         Osu(F.すべての登録データを削除ToolStripMenuItem)
         Assert.False(IO.Directory.Exists(Module1.Dir))
+        Assert.Empty(F.ListBox1.Items)
     End Sub
 
     <Fact>

@@ -73,18 +73,18 @@ Public Module Kotae
     End Sub
 
     ''' <summary>
-    ''' 次に開くファイルダイアログ (開く・保存) に順に入れるパス。入れて「開く」「保存」を押します。空のときはキャンセルします。
+    ''' 次に開くファイルダイアログ (SaveFileDialog・OpenFileDialog) に入れるパス。開いたダイアログにファイル名を入れて
+    ''' 保存・開くを押します (FileOk も上書きの確認もプログラムどおりに起きます)。
     ''' </summary>
-    Public FileDialogAnswers As New Queue(Of String)
+    Public FileAnswers As New Queue(Of String)
 
-    Private Sub T_Tick_FileDialog(sender As Object, e As EventArgs) Handles T.Tick
-        Dim NP = BindingFlags.NonPublic Or BindingFlags.Instance
+    Private Sub FileDialog_Tick(sender As Object, e As EventArgs) Handles T.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            Dim d = If(f.GetType().Name = "DialogForm", f.GetType().GetField("owner", NP).GetValue(f), Nothing)
-            If TypeOf d Is FileDialog Then
-                If FileDialogAnswers.Count = 0 Then f.DialogResult = DialogResult.Cancel : Continue For
-                CType(GetType(FileDialog).GetField("fileNameComboBox", NP).GetValue(d), ComboBox).Text = FileDialogAnswers.Dequeue()
-                CType(GetType(FileDialog).GetField("openSaveButton", NP).GetValue(d), Button).PerformClick()
+            If f.GetType().Name = "DialogForm" AndAlso FileAnswers.Count > 0 Then
+                Dim d = f.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+                Dim Naka = Function(n As String) GetType(FileDialog).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d)
+                Naka("fileNameComboBox").Text = FileAnswers.Dequeue()
+                Naka("openSaveButton").PerformClick()
             End If
         Next
     End Sub
