@@ -105,23 +105,16 @@ Public Module Module1
     ''' ない行はもう一方の一覧に入れます。ファイルがなければ何もしません。
     ''' </summary>
     Private Sub Ichiran_Yomikomi(ByVal DataFile As String, ByVal YomiCol As Integer, ByVal Sorted As ListBox, ByVal Others As ListBox)
-        If Not My.Computer.FileSystem.FileExists(DataFile) Then Exit Sub
-        Dim n As Integer = FreeFile()
-        FileOpen(n, DataFile, OpenMode.Input)
-        Try
-            Do Until EOF(n)
-                Dim csvS() As String = Split(LineInput(n), ",")
-                If csvS.Length > YomiCol Then
-                    If csvS(YomiCol) <> "" Then
-                        Sorted.Items.Add(csvS(YomiCol) & "," & csvS(0) & "," & csvS(1))
-                    Else
-                        Others.Items.Add(csvS(YomiCol) & "," & csvS(0) & "," & csvS(1))
-                    End If
+        For Each Gyo As String In Gyou_Yomu(DataFile)
+            Dim csvS() As String = Split(Gyo, ",")
+            If csvS.Length > YomiCol Then
+                If csvS(YomiCol) <> "" Then
+                    Sorted.Items.Add(csvS(YomiCol) & "," & csvS(0) & "," & csvS(1))
+                Else
+                    Others.Items.Add(csvS(YomiCol) & "," & csvS(0) & "," & csvS(1))
                 End If
-            Loop
-        Finally
-            FileClose(n)
-        End Try
+            End If
+        Next
     End Sub
 
     ''' <summary>
@@ -132,13 +125,7 @@ Public Module Module1
         For Each Buff As ListBox In {Sorted, Others}
             For Each ItmStr As String In Buff.Items
                 Dim ItmStrA() As String = Split(ItmStr, ",")
-                If ItmStrA(1).Contains(JikaGenNameIni) Then
-                    Ichiran.Items.Add(ItmStrA(1) & "," & ItmStrA(2) & JikaAddWord)
-                ElseIf ItmStrA(1).Contains(HalfItemNameIni) Then
-                    Ichiran.Items.Add(ItmStrA(1) & "," & ItmStrA(2) & HalfItemAddWord)
-                Else
-                    Ichiran.Items.Add(ItmStrA(1) & "," & ItmStrA(2))
-                End If
+                Ichiran.Items.Add(Hyojimei(ItmStrA(1), ItmStrA(2)))
             Next
         Next
     End Sub
@@ -429,27 +416,41 @@ Public Module Module1
     '----- 削除 -----
 
     ''' <summary>
-    ''' 原材料を削除します。確かめてから File のその行と画像 (Dir\IngImage\ID と拡張子) を消し、一覧を読み直します。
+    ''' 原材料を削除します。確かめてから File のその行と画像 (Dir\IngImage\ID と拡張子) を消し、一覧と開いている画面を読み直します。
     ''' </summary>
     Public Sub GenzairyoSakujo(ByVal ID As String)
         Try
-            Dim Gyou As List(Of String) = Gyou_Yomu(File)
-            Dim i As Integer = Gyou.FindIndex(Function(l) Split(l, ",")(0) = ID)
-            Dim s() As String = Split(Gyou(i), ",")
-            If MsgBox("原材料「" & s(1) & "」を削除しますか？" & vbCrLf & vbCrLf & "この原材料を使用している自家製原材料や単品料理では、削除済と表示されます。", MsgBoxStyle.YesNo, "お知らせ") = MsgBoxResult.No Then
-                Exit Sub
+            If Gyou_Sakujo(File, ID, GenName, "自家製原材料や単品料理", "IngImage") Then
+                Genzairyo_Saiyomikomi()
+                MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
             End If
-            Gyou.RemoveAt(i)
-            Gyou_Kaku(File, Gyou)
-            If My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & ID & s(9)) Then
-                My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & ID & s(9))
-            End If
-            Genzairyo_Saiyomikomi()
-            MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' データファイルの ID の行を、確かめてから除き、その画像 (Dir\Gazou\ID と拡張子) をごみ箱に送ります。
+    ''' 除いたら True。Tsukau はその項目を配合に使うもの ("" ならメニューで、使うものはありません)。
+    ''' </summary>
+    Private Function Gyou_Sakujo(ByVal DataFile As String, ByVal ID As String, ByVal Namae As String, ByVal Tsukau As String, ByVal Gazou As String) As Boolean
+        Dim Gyou As List(Of String) = Gyou_Yomu(DataFile)
+        Dim i As Integer = Gyou.FindIndex(Function(l) Split(l, ",")(0) = ID)
+        If i < 0 Then
+            MsgBox("処理しようとしているデータはすでに削除されています。", , "お知らせ")
+            Return False
+        End If
+        Dim s() As String = Split(Gyou(i), ",")
+        If MsgBox(Namae & "「" & s(1) & "」を削除しますか？" & If(Tsukau = "", "", vbCrLf & vbCrLf & "この" & Namae & "を使用している" & Tsukau & "では、削除済と表示されます。"), MsgBoxStyle.YesNo, "お知らせ") = MsgBoxResult.No Then
+            Return False
+        End If
+        Gyou.RemoveAt(i)
+        Gyou_Kaku(DataFile, Gyou)
+        If My.Computer.FileSystem.FileExists(Dir & "\" & Gazou & "\" & ID & s(9)) Then
+            My.Computer.FileSystem.DeleteFile(Dir & "\" & Gazou & "\" & ID & s(9), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
+        End If
+        Return True
+    End Function
 
     ''' <summary>データファイルの行をすべて読みます (ファイルがなければ空)。</summary>
     Public Function Gyou_Yomu(ByVal DataFile As String) As List(Of String)
@@ -497,20 +498,11 @@ Public Module Module1
     ''' </summary>
     Public Sub JikaGenSakujo(ByVal ID As String)
         Try
-            Dim Gyou As List(Of String) = Gyou_Yomu(File6)
-            Dim i As Integer = Gyou.FindIndex(Function(l) Split(l, ",")(0) = ID)
-            Dim s() As String = Split(Gyou(i), ",")
-            If MsgBox(JikaGenName & "「" & s(1) & "」を削除しますか？" & vbCrLf & vbCrLf & "この" & JikaGenName & "を使用している単品料理やメニューでは、削除済と表示されます。", MsgBoxStyle.YesNo, "お知らせ") = MsgBoxResult.No Then
-                Exit Sub
+            If Gyou_Sakujo(File6, ID, JikaGenName, "単品料理やメニュー", "IngImage") Then
+                Genzairyo_Saiyomikomi()
+                If Form13.Visible And Form13.TextBox21.Text = ID Then Form13.Close()
+                MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
             End If
-            Gyou.RemoveAt(i)
-            Gyou_Kaku(File6, Gyou)
-            If My.Computer.FileSystem.FileExists(Dir & "\IngImage\" & ID & s(9)) Then
-                My.Computer.FileSystem.DeleteFile(Dir & "\IngImage\" & ID & s(9), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
-            End If
-            Genzairyo_Saiyomikomi()
-            If Form13.Visible And Form13.TextBox21.Text = ID Then Form13.Close()
-            MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -523,61 +515,29 @@ Public Module Module1
     ''' </summary>
     Public Sub TanpinSakujo(ByVal ID As String)
         Try
-            Dim Gyou As List(Of String) = Gyou_Yomu(File7)
-            Dim i As Integer = Gyou.FindIndex(Function(l) Split(l, ",")(0) = ID)
-            If i < 0 Then
-                MsgBox("処理しようとしているデータはすでに削除されています。", , "お知らせ")
-                Exit Sub
+            If Gyou_Sakujo(File7, ID, HalfItemName, "メニュー", "TanpinImage") Then
+                Tanpin_Load()
+                If Form3.Visible Then Form3.Shokika()
+                If Form7.Visible Then Form7.Shokika()
+                If Form19.Visible And Form19.TextBox21.Text = ID Then Form19.Close()
+                MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
             End If
-            Dim s() As String = Split(Gyou(i), ",")
-            If MsgBox(HalfItemName & "「" & s(1) & "」を削除しますか？" & vbCrLf & vbCrLf & "この" & HalfItemName & "を使用しているメニューでは、削除済と表示されます。", MsgBoxStyle.YesNo, "お知らせ") = MsgBoxResult.No Then
-                Exit Sub
-            End If
-            Gyou.RemoveAt(i)
-            Gyou_Kaku(File7, Gyou)
-            If My.Computer.FileSystem.FileExists(Dir & "\TanpinImage\" & ID & s(9)) Then
-                My.Computer.FileSystem.DeleteFile(Dir & "\TanpinImage\" & ID & s(9), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
-            End If
-            Tanpin_Load()
-            If Form3.Visible Then Form3.Shokika()
-            If Form7.Visible Then Form7.Shokika()
-            If Form19.Visible And Form19.TextBox21.Text = ID Then Form19.Close()
-            MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
     End Sub
 
+    ''' <summary>
+    ''' メニューを削除します。確かめてから File2 のその行と写真 (Dir\ItemsImage\ID と拡張子) を消し、主画面の
+    ''' メニュー一覧を読み直します。そのメニューを開いている修正・削除画面 (Form7) は閉じます。
+    ''' </summary>
     Public Sub ItemSakujo(ByVal ID As String)
-        ' 確認のうえメニュー (ID) を File2 から削除し、その写真 (Dir\ItemsImage\ID＋拡張子) も削除して、主画面の
-        ' メニュー一覧を読み直します。そのメニューを開いている修正・削除画面 (Form7) は閉じます。
         Try
-            If MsgBox("このメニューを削除します。よろしいですか？", vbYesNo, "メニューの削除") = vbNo Then Exit Sub
-            Dim Nokori As String = ""
-            Dim n As Integer = FreeFile()
-            FileOpen(n, File2, OpenMode.Input)
-            Try
-                Do Until EOF(n)
-                    Dim Gyo As String = LineInput(n)
-                    Dim s() As String = Split(Gyo, ",")
-                    If s(0) <> ID Then
-                        Nokori &= Gyo & vbNewLine
-                    ElseIf My.Computer.FileSystem.FileExists(Dir & "\ItemsImage\" & ID & s(9)) Then
-                        My.Computer.FileSystem.DeleteFile(Dir & "\ItemsImage\" & ID & s(9), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
-                    End If
-                Loop
-            Finally
-                FileClose(n)
-            End Try
-            FileOpen(n, File2, OpenMode.Output)
-            Try
-                Print(n, Nokori)
-            Finally
-                FileClose(n)
-            End Try
-            Item_Load()
-            If Form7.Visible AndAlso Form7.TextBox21.Text = ID Then Form7.Close()
-            MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
+            If Gyou_Sakujo(File2, ID, "メニュー", "", "ItemsImage") Then
+                Item_Load()
+                If Form7.Visible AndAlso Form7.TextBox21.Text = ID Then Form7.Close()
+                MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
+            End If
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -610,19 +570,11 @@ Public Module Module1
             Yomi.Items.Clear()
             Nashi.Items.Clear()
             For Each Fairu As Object() In {New Object() {File, 6, 17}, New Object() {File6, 2, 13}, New Object() {File7, 2, 13}}
-                If My.Computer.FileSystem.FileExists(Fairu(0)) Then
-                    Dim n As Integer = FreeFile()
-                    FileOpen(n, Fairu(0), OpenMode.Input)
-                    Try
-                        Do Until EOF(n)
-                            Dim s() As String = Split(LineInput(n), ",")
-                            Dim Ichiran As ListBox = If(s(Fairu(1)) <> "", Yomi, Nashi)
-                            Ichiran.Items.Add(s(Fairu(1)) & "," & s(0) & "," & s(1) & "," & s(Fairu(2)))
-                        Loop
-                    Finally
-                        FileClose(n)
-                    End Try
-                End If
+                For Each Gyo As String In Gyou_Yomu(Fairu(0))
+                    Dim s() As String = Split(Gyo, ",")
+                    Dim Ichiran As ListBox = If(s(Fairu(1)) <> "", Yomi, Nashi)
+                    Ichiran.Items.Add(s(Fairu(1)) & "," & s(0) & "," & s(1) & "," & s(Fairu(2)))
+                Next
             Next
             Dim Ne As String() = {GenName, JikaGenName, HalfItemName}
             Dim Bunrui As String()() = {GenBunrui, GenBunrui, TanpinBunrui}
