@@ -136,24 +136,15 @@ Public Module Module1
     ''' </summary>
     Public Sub Genzairyo_Load_Include_Deled_Check()
         Try
-            Dim Ari As New List(Of String)
-            For Each Gyou As String In Gyou_Yomu(File)
-                Dim s() As String = Split(Gyou, ",")
-                Ari.Add(s(0) & "#" & s(1) & "#")
-            Next
             Genzairyo_Load()
             Dim Kazu As Integer = 0
             For Each Gyou As String In Gyou_Yomu(File6)
                 Dim s() As String = Split(Gyou, ",")
-                For Each Haigo As String In Split(s(5), "<>")
-                    Dim h() As String = Split(Haigo, "#")
-                    If Not Ari.Contains(h(0) & "#" & h(1) & "#") Then
-                        Dim i As Integer = Form1.ListBox2.Items.IndexOf(s(0) & "," & s(1) & JikaAddWord)
-                        Form1.ListBox2.Items(i) = Form1.ListBox2.Items(i) & "▼"
-                        Kazu += 1
-                        Exit For
-                    End If
-                Next
+                If Sakujozumi_Ari(s(5)) Then
+                    Dim i As Integer = Form1.ListBox2.Items.IndexOf(s(0) & "," & s(1) & JikaAddWord)
+                    Form1.ListBox2.Items(i) = Form1.ListBox2.Items(i) & "▼"
+                    Kazu += 1
+                End If
             Next
             If Kazu = 0 Then
                 MsgBox("削除された原材料を使用している自家製原材料はありません。", MsgBoxStyle.Information, "お知らせ")
@@ -181,18 +172,10 @@ Public Module Module1
     ''' </summary>
     Public Sub Tanpin_Load_Include_Deled_Check()
         Try
-            Dim Gen As List(Of String) = Gyou_Yomu(File)
-            Dim Jika As List(Of String) = Gyou_Yomu(File6)
             Form24.Close()
             For Each Gyou As String In Gyou_Yomu(File7)
                 Dim s() As String = Split(Gyou, ",")
-                For Each Zairyou As String In Split(s(5), "<>")
-                    Dim z() As String = Split(Zairyou, "#")
-                    If Not If(z(0).Contains(JikaGenNameIni), Jika, Gen).Exists(Function(m) m.StartsWith(z(0) & "," & z(1) & ",")) Then
-                        Form24.ListBox1.Items.Add(s(0) & "," & s(1) & HalfItemAddWord & "▼")
-                        Exit For
-                    End If
-                Next
+                If Sakujozumi_Ari(s(5)) Then Form24.ListBox1.Items.Add(s(0) & "," & s(1) & HalfItemAddWord & "▼")
             Next
             If Form24.ListBox1.Items.Count = 0 Then
                 MsgBox("削除された原材料・自家製原材料を使用している" & HalfItemName & "はありません。", vbInformation, "お知らせ")
@@ -217,15 +200,14 @@ Public Module Module1
 
     ''' <summary>
     ''' メニュー一覧 (ListBox1) を読み直し、配合に削除された原材料・自家製原材料・単品料理があるメニュー
-    ''' (ItemKeisan の ListBox10 の行で名前に (削除済) が付くもの) に ▼ を付けて、その数を知らせます。
+    ''' に ▼ を付けて、その数を知らせます。
     ''' </summary>
     Public Sub Item_Load_Include_Deled_Check()
         Try
             Item_Load()
             Dim Kazu As Integer = 0
             For Each ItemLine As String In Gyou_Yomu(File2)
-                ItemKeisan(ItemLine)
-                If Form1.ListBox10.Items.Cast(Of String).Any(Function(s) Split(s, ",")(2).Contains("(削除済)")) Then
+                If Sakujozumi_Ari(Split(ItemLine, ",")(5)) Then
                     Dim i As Integer = Form1.ListBox1.Items.IndexOf(Split(ItemLine, ",")(0) & "," & Split(ItemLine, ",")(1))
                     Form1.ListBox1.Items(i) &= "▼"
                     Kazu += 1
@@ -380,6 +362,11 @@ Public Module Module1
             End If
         Next
         Return Gyo
+    End Function
+
+    ' 配合に、ID と名前の両方が合う行のない材料 (削除済) があれば True。
+    Private Function Sakujozumi_Ari(ByVal Haigo As String) As Boolean
+        Return Split(Haigo, "<>").Any(Function(Z) Zairyo_Gyo(Z)(2).EndsWith("(削除済)"))
     End Function
 
     ' データファイルの全行をカンマで分けて返します (ファイルがなければ1行もなし)。
