@@ -44,7 +44,7 @@ Public Class ItemTests
     End Sub
 
     <Fact>
-    Public Sub HomemadeBreakdownUsesTheSameTableWithItsFinishedWeight()
+    Public Sub HomemadeCostBreakdownShowsTheRawAmountsForItsFinishedWeight()
         ' 仕上り重量比 80%: 使用量の合計は「材料の量 1250 ⇒ 仕上り 1000」、見つからない材料は黄色で合計は "-"。
         Kaku(Module1.File6, "JG-1,Sauce,ソース,,,1#Tomato#300######<>9#Gone#100######,,,,,,1000,g,その他,,,1000,,1000,,1000,,1000,,1000,,1000,,1000,,1000,,1000,80,,,,,,,,,,削除厳禁")
         Module1.Genzairyo_Load()
