@@ -76,7 +76,7 @@ Partial Public Class Form1
                 For Each Bu As Integer In {1, 0}
                     Dim Shoku As String = If(Bu = 1, "1", syuturyoku2(16)) & "食"
                     Hon &= "<div id='tbl-bdr'><center style='margin-bottom: 3px;'>(" & Shoku & "分)</center><table width='100%'><tbody>" _
-                        & UchiwakeHyou(ListBox10.Items, If(Genka, {3, 4}, EiyouRan), If(Genka, {en_s & "(円", sho_3 & "(円"}, EiyouMei), Shoku, Bu, 1, "100") & "</tbody></table></div><br>"
+                        & UchiwakeHyou(ListBox10.Items, If(Genka, {3, 4}, EiyouRan), If(Genka, {en_s & "(円", sho_3 & "(円"}, EiyouMei), Shoku, Bu) & "</tbody></table></div><br>"
                 Next
 
             ElseIf 食品表示ラベルToolStripMenuItem.Checked Then
@@ -251,13 +251,12 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' 内訳表 (見出し行・材料ごとの行・合計行) を ListBox10・ListBox11 の行 (欄 2 名前、欄 14 使用量 a&lt;&gt;b、
+    ''' 内訳表 (見出し行・材料ごとの行・合計行) を ListBox10 の行 (欄 2 名前、欄 14 使用量 a&lt;&gt;b、
     ''' 欄 15 説明文・備考) から作ります。Ran は 1g当たりの値の欄、Mei はその見出し ("熱量(kcal" など)、Tani は使用量の
-    ''' 単位 ("1000g" など)、Bu は行に使う使用量 (0 = a、1 = b)、Waru は割る数 (100g 分なら 10) です。値が数値でない
-    ''' 欄は "-" で、その欄の合計も "-" になります。名前に (削除済) があり 1g当たりの値がどれも数値でない行は黄色です。
-    ''' Hiritsu (仕上がり重量比) が 100 でなければ、使用量の合計は「行の使用量の合計 ⇒ もう一方の合計」です。
+    ''' 単位 ("1食" など)、Bu は行に使う使用量 (0 = a、1 = b) です。値が数値でない欄は "-" で、その欄の合計も "-"
+    ''' になります。名前に (削除済) があり 1g当たりの値がどれも数値でない行は黄色です。
     ''' </summary>
-    Private Function UchiwakeHyou(Rows As ListBox.ObjectCollection, Ran As Integer(), Mei As String(), Tani As String, Bu As Integer, Waru As Decimal, Hiritsu As String) As String
+    Private Function UchiwakeHyou(Rows As ListBox.ObjectCollection, Ran As Integer(), Mei As String(), Tani As String, Bu As Integer) As String
         Dim Maru = Function(x As Decimal) CStr(Convert.ToDouble(Math.Round(x, 2, MidpointRounding.AwayFromZero)))
         Dim L As Integer = Ran.Length
         Dim Sho As String = "<tr><th>材料名</th>"
@@ -271,9 +270,9 @@ Partial Public Class Form1
             Sho &= "<th>" & m & "/" & Tani & ")</th>"
         Next
         Sho &= "<th>説明文・備考</th></tr>"
-        ' 欄ごとの合計。L は行の使用量、L + 1 はもう一方の使用量の合計。Nashi はその合計が "-" になる印です。
-        Dim Goukei(L + 1) As Decimal
-        Dim Nashi(L + 1) As Boolean
+        ' 欄ごとの合計。L は使用量の合計。Nashi はその合計が "-" になる印です。
+        Dim Goukei(L) As Decimal
+        Dim Nashi(L) As Boolean
         For Each s1 As String In Rows
             Dim r() As String = Split(s1, ",")
             Dim Ryou() As String = Split(r(14), "<>")
@@ -288,7 +287,7 @@ Partial Public Class Form1
                     Tanka &= "<td>-</td>"
                 End If
                 If IsNumeric(r(Ran(c))) And IsNumeric(Ryou(Bu)) Then
-                    Dim x As Decimal = CDbl(r(Ran(c))) * CDbl(Ryou(Bu)) / Waru
+                    Dim x As Decimal = CDbl(r(Ran(c))) * CDbl(Ryou(Bu))
                     Goukei(c) += x
                     Kingaku &= "<td>" & Maru(x) & "</td>"
                 Else
@@ -296,20 +295,14 @@ Partial Public Class Form1
                     Kingaku &= "<td>-</td>"
                 End If
             Next
-            For k As Integer = 0 To 1
-                If IsNumeric(Ryou(Math.Abs(Bu - k))) Then
-                    Goukei(L + k) += CDbl(Ryou(Math.Abs(Bu - k))) / Waru
-                Else
-                    Nashi(L + k) = True
-                End If
-            Next
-            Sho &= "<tr" & If(Kiiro, " bgcolor=yellow", "") & "><td>" & r(2) & "</td>" & Tanka & "<td nowrap>" & If(IsNumeric(Ryou(Bu)), Maru(CDbl(Ryou(Bu)) / Waru), "-") & "</td>" & Kingaku & "<td>" & r(15) & "</td></tr>"
+            If IsNumeric(Ryou(Bu)) Then
+                Goukei(L) += CDbl(Ryou(Bu))
+            Else
+                Nashi(L) = True
+            End If
+            Sho &= "<tr" & If(Kiiro, " bgcolor=yellow", "") & "><td>" & r(2) & "</td>" & Tanka & "<td nowrap>" & If(IsNumeric(Ryou(Bu)), Maru(CDbl(Ryou(Bu))), "-") & "</td>" & Kingaku & "<td>" & r(15) & "</td></tr>"
         Next
-        Dim Siyou As String = If(Nashi(L), "-", Maru(Goukei(L)))
-        If Hiritsu <> 100 Then
-            Siyou &= " &#8658; " & If(Nashi(L + 1), "-", Maru(Goukei(L + 1))) & "<br><br><font style='font-weight: normal;font-size: 10pt;'>仕上がり重量比" & Hiritsu & "%</font>"
-        End If
-        Sho &= "<tr><th>合計</th>" & Sen & "<th nowrap>" & Siyou & "</th>"
+        Sho &= "<tr><th>合計</th>" & Sen & "<th nowrap>" & If(Nashi(L), "-", Maru(Goukei(L))) & "</th>"
         For c As Integer = 0 To L - 1
             Sho &= "<th>" & If(Nashi(c), "-", Maru(Goukei(c))) & "</th>"
         Next
