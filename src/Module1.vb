@@ -137,23 +137,30 @@ Public Module Module1
     Public Sub Genzairyo_Load_Include_Deled_Check()
         Try
             Genzairyo_Load()
-            Dim Kazu As Integer = 0
-            For Each Gyou As String In Gyou_Yomu(File6)
-                Dim s() As String = Split(Gyou, ",")
-                If Sakujozumi_Ari(s(5)) Then
-                    Dim i As Integer = Form1.ListBox2.Items.IndexOf(s(0) & "," & s(1) & JikaAddWord)
-                    Form1.ListBox2.Items(i) = Form1.ListBox2.Items(i) & "▼"
-                    Kazu += 1
-                End If
-            Next
-            If Kazu = 0 Then
-                MsgBox("削除された原材料を使用している自家製原材料はありません。", MsgBoxStyle.Information, "お知らせ")
-            Else
-                MsgBox("削除された原材料を使用している自家製原材料が" & Kazu & "件あります。" & vbCrLf & vbCrLf & "一覧に▼を付けて表示しています。", MsgBoxStyle.Information, "お知らせ")
-            End If
+            Sakujozumi_Shirushi(File6, Form1.ListBox2, GenName, JikaGenName)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' DataFile の行のうち、配合に削除された材料 (Tsukau) があるものに一覧 Ichiran で ▼ を付けて、その数を知らせます。
+    ''' </summary>
+    Private Sub Sakujozumi_Shirushi(ByVal DataFile As String, ByVal Ichiran As ListBox, ByVal Tsukau As String, ByVal Namae As String)
+        Dim Kazu As Integer = 0
+        For Each Gyou As String In Gyou_Yomu(DataFile)
+            Dim s() As String = Split(Gyou, ",")
+            If Sakujozumi_Ari(s(5)) Then
+                Dim i As Integer = Ichiran.Items.IndexOf(Hyojimei(s(0), s(1)))
+                Ichiran.Items(i) &= "▼"
+                Kazu += 1
+            End If
+        Next
+        If Kazu = 0 Then
+            MsgBox("削除された" & Tsukau & "を使用している" & Namae & "はありません。", MsgBoxStyle.Information, "お知らせ")
+        Else
+            MsgBox("削除された" & Tsukau & "を使用している" & Namae & "が" & Kazu & "件あります。" & vbCrLf & vbCrLf & "一覧に▼を付けて表示しています。", MsgBoxStyle.Information, "お知らせ")
+        End If
     End Sub
 
     ''' <summary>
@@ -205,15 +212,7 @@ Public Module Module1
     Public Sub Item_Load_Include_Deled_Check()
         Try
             Item_Load()
-            Dim Kazu As Integer = 0
-            For Each ItemLine As String In Gyou_Yomu(File2)
-                If Sakujozumi_Ari(Split(ItemLine, ",")(5)) Then
-                    Dim i As Integer = Form1.ListBox1.Items.IndexOf(Split(ItemLine, ",")(0) & "," & Split(ItemLine, ",")(1))
-                    Form1.ListBox1.Items(i) &= "▼"
-                    Kazu += 1
-                End If
-            Next
-            MsgBox(If(Kazu = 0, "削除された原材料・自家製原材料・単品料理を使用しているメニューはありません。", "削除された原材料・自家製原材料・単品料理を使用しているメニューが" & Kazu & "件あります。" & vbCrLf & vbCrLf & "一覧に▼を付けて表示しています。"), MsgBoxStyle.Information, "お知らせ")
+            Sakujozumi_Shirushi(File2, Form1.ListBox1, "原材料・自家製原材料・単品料理", "メニュー")
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
