@@ -114,8 +114,11 @@ Public Class Form2
             End If
             f(0) = Write_ID
             Dim n As Integer = Gyou.FindIndex(Function(l) Split(l, ",")(0) = Write_ID)
-            If n < 0 Then
+            If ID = "" Then
                 Gyou.Add(Join(f, ","))
+            ElseIf n < 0 Then
+                MsgBox("処理しようとしているデータはすでに削除されています。", , "お知らせ")
+                Exit Sub
             Else
                 Gyou(n) = Join(f, ",")
             End If

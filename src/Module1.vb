@@ -402,12 +402,14 @@ Public Module Module1
     '----- 削除 -----
 
     ''' <summary>
-    ''' 原材料を削除します。確かめてから File のその行と画像 (Dir\IngImage\ID と拡張子) を消し、一覧と開いている画面を読み直します。
+    ''' 原材料を削除します。確かめてから File のその行と画像 (Dir\IngImage\ID と拡張子) を消し、一覧と開いている画面を読み直して、
+    ''' その原材料を表示している修正画面 (Form2) を閉じます。
     ''' </summary>
     Public Sub GenzairyoSakujo(ByVal ID As String)
         Try
             If Gyou_Sakujo(File, ID, GenName, "自家製原材料や単品料理", "IngImage") Then
                 Genzairyo_Saiyomikomi()
+                If Form2.Visible And Form2.ID = ID Then Form2.Close()
                 MsgBox("削除しました。", MsgBoxStyle.Information, "お知らせ")
             End If
         Catch ex As Exception

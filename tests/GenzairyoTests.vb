@@ -130,6 +130,35 @@ Public Class GenzairyoTests
         Assert.Equal("削除しました。", Saigo())
     End Sub
 
+    ''' <summary>
+    ''' 行の順が 2, 3, 1 のとき (前の版の修正が残した順): 削除は修正中の Form2 を閉じ、登録は同じ ID の行を
+    ''' 書き換えずに足し、消えた原材料の修正は何も書きません。
+    ''' </summary>
+    <Fact>
+    Public Sub DeletingAndSavingKeepTheOtherRawIngredients()
+        Kotae.Junbi()
+        Dim Nokori = New String(","c, 31)
+        Kaku(Module1.File, "2,牛乳,,,,,ギュウニュウ" & Nokori, "3,塩,,,,,シオ" & Nokori, "1,トマト,,,,,トマト,,,,,,,,,,,野菜類,,,,,,,,,,,100" & New String(","c, 9))
+        Module1.Genzairyo_Load()
+        Dim m = Gamen.Form1
+        m.ListBox2.SelectedItem = "3,塩"
+        Osu(m.訂正削除ToolStripMenuItem1)
+        Dim f = Gamen.Form2
+        Answers.Enqueue(DialogResult.Yes)
+        Osu(m.削除ToolStripMenuItem1)
+        Assert.True(f.IsDisposed)
+        Osu(m.Button2)
+        Ireru("胡椒", "コショウ", "調味料及び香辛料類", "80", "100", "8%")
+        Assert.Equal({"2,牛乳", "1,トマト", "2,胡椒"}, Split(Yomu(Module1.File), vbCrLf).Take(3).Select(Function(l) Join(Split(l, ",").Take(2).ToArray(), ",")))
+        m.ListBox2.SelectedItem = "1,トマト"
+        Osu(m.訂正削除ToolStripMenuItem1)
+        Answers.Enqueue(DialogResult.Yes)
+        Osu(m.すべての登録データを削除ToolStripMenuItem)
+        Osu(Gamen.Form2.Button1)
+        Assert.Equal("処理しようとしているデータはすでに削除されています。", Saigo())
+        Assert.False(IO.File.Exists(Module1.File))
+    End Sub
+
     <Fact>
     Public Sub PageAndListShowWhatForm2Registered()
         Kotae.Junbi()
