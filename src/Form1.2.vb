@@ -2001,11 +2001,12 @@ Partial Public Class Form1
                     MessageBox.Show(ex.Message)
                     Exit Sub
                 Finally
-                    ' Closes the numbers used by either page. File number 32 is closed inside the
-                    ' recipe loop, not here.
+                    ' Closes the numbers used by either page, and number 32 when a recipe item
+                    ' failed before the recipe loop closed it.
                     FileClose(1)
                     FileClose(2)
                     FileClose(22)
+                    FileClose(32)
                 End Try
 
             End If

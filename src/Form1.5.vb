@@ -398,6 +398,7 @@ Partial Public Class Form1
         End Try
     End Sub
     Private Sub 単品料理の検索EToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 単品料理の検索ToolStripMenuItem.Click, 単品料理の検索EToolStripMenuItem.Click
+        Form22.Close()
         Form22.Show()
         Form22.Activate()
     End Sub
@@ -439,8 +440,9 @@ Partial Public Class Form1
                     ToolStripStatusLabel1.Text = "バックアップデータへの復元を完了しました。"
                     ToolStripProgressBar1.Visible = False
                     MsgBox("バックアップデータへの復元を完了しました", vbInformation, "お知らせ")
-                    ' Reload the item, dish and ingredient lists so the screen shows the restored
-                    ' files.
+                    ' Re-read the settings and reload the item, dish and ingredient lists so the
+                    ' screen shows the restored files.
+                    ConfigData_Read()
                     Item_Load()
                     Tanpin_Load()
                     Genzairyo_Load()
@@ -471,6 +473,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub 単品料理の分野PToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 単品料理の分野ToolStripMenuItem.Click, 単品料理の分野PToolStripMenuItem.Click
+        Form23.Close()
         Form23.Show()
         Form23.Activate()
 

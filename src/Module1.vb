@@ -674,7 +674,7 @@ Public Module Module1
 
     ''' <summary>
     ''' 原材料データファイル (File) がまだなければ、食品データベース (Fooddb_Url) の表をダウンロードして
-    ''' File に書きます。失敗したときはメッセージを出すだけです。
+    ''' File に書き、原材料の一覧を読み直します。失敗したときはメッセージを出すだけです。
     ''' </summary>
     Public Sub Fooddb_Download()
         If My.Computer.FileSystem.FileExists(File) Then Exit Sub
@@ -682,6 +682,7 @@ Public Module Module1
             Dim HttpClient As New System.Net.WebClient()
             HttpClient.Encoding = System.Text.Encoding.UTF8
             Gyou_Kaku(File, HttpClient.DownloadString(Fooddb_Url).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries).ToList())
+            Genzairyo_Load()
             HttpClient.Dispose()
         Catch ex As Exception
             MsgBox("食品データベースをダウンロードできませんでした。" & vbCrLf & ex.Message, vbInformation, "お知らせ")

@@ -16,6 +16,7 @@ Public Class DataTests
         Assert.Equal("登録データがまだありません", Saigo())
         Kaku(Module1.File7, "TP-1,Old,オールド")
         Kaku(Module1.File2, "1,Curry,カレー")
+        Kaku(Module1.ConfigFile, "税込み")
         Answers.Enqueue(DialogResult.Yes)
         Osu(F.登録データをバックアップToolStripMenuItem)
         IO.File.Delete(Module1.File7)
@@ -23,10 +24,12 @@ Public Class DataTests
         Osu(F.登録データをバックアップToolStripMenuItem)
         Assert.Equal("登録データのバックアップを完了しました", Saigo())
         Kaku(Module1.File2, "2,Changed,カエタ")
+        Module1.Config1 = "税抜き"
         Answers.Enqueue(DialogResult.Yes) : Answers.Enqueue(DialogResult.Yes)
         Osu(F.バックアップデータに復元ToolStripMenuItem)
         Assert.Equal({"1,Curry"}, F.ListBox1.Items.Cast(Of String).ToArray())
         Assert.False(IO.File.Exists(Module1.File7))
+        Assert.Equal("税込み", Module1.Config1)
     End Sub
 
     <Fact>

@@ -98,6 +98,19 @@ Public Class JikaGenTests
     End Sub
 
     <Fact>
+    Public Sub AFailingRecipeRowLeavesTheRawPagesWorking()
+        Junbi2()
+        Kaku(Module1.File6, Jika("JG-1", "Sauce", "1#Tomato#abc######"))
+        Module1.Genzairyo_Load()
+        Gamen.Form1.ListBox2.SelectedItem = "JG-1,Sauce(自家製)"
+        Assert.NotEmpty(Messages)
+        Messages.Clear()
+        Gamen.Form1.ListBox2.SelectedItem = "1,Tomato"
+        Assert.Empty(Messages)
+        Assert.Contains("Tomato</font>", Yomu(Module1.File3))
+    End Sub
+
+    <Fact>
     Public Sub EditOpensOnlyForAHomemadeSelectionLoadsItAndSaves()
         Junbi2()
         Gamen.Form1.ListBox2.SelectedIndex = -1

@@ -66,7 +66,6 @@ Public Class KidouTests
         Osu(Gamen.SplashScreen1.Button1)
         Assert.Contains(":*done*:", Yomu(Module1.KyodakuDoneFile))
         Assert.Equal(38, Split(IO.File.ReadAllLines(Module1.File)(0), ",").Length)
-        Module1.Genzairyo_Load()
         Assert.Contains("1,精白米", f1.ListBox2.Items.Cast(Of String))
         Assert.True(Gamen.Form26.Visible)
         Gamen.Form26.Close()

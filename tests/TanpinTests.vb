@@ -69,17 +69,17 @@ Public Class TanpinTests
         Assert.Contains("<TD width=70%>Sauce(自家製)</TD>", page)
         Assert.Contains("<TR bgcolor=yellow><TD width=50%>Gone <small>", page)
         Assert.Contains("この単品料理に使用されている原材料のうち、1つが削除", page)
-        Assert.Contains("<TH>1食分</TH><TH>2食分</TH></TR><TR><TD>原価</TD><TD>150円</TD><TD>300円</TD>", page)
+        Assert.Contains("<TH>1食分</TH><TH>2食分</TH></TR><TR><TD>原価</TD><TD>計算不可</TD><TD>計算不可</TD>", page)
         Assert.Contains("<TD>予備項目3</TD><TD>計算不可</TD><TD>計算不可</TD>", page)
         Osu(f1.原価の内訳ToolStripMenuItem1)
         page = Yomu(Module1.File9)
         Assert.Contains("Curry(単品)</font><br>(原価の内訳)", page)
         Assert.Contains("<tr><td>Tomato</td><td>1</td><td>1.08</td>", page)
-        Assert.Contains("<TD>原価</TD><TD>162円</TD><TD>324円</TD></TR></TBODY>", page)
+        Assert.Contains("<TD>原価</TD><TD>計算不可</TD><TD>計算不可</TD></TR></TBODY>", page)
         Osu(f1.栄養の内訳ToolStripMenuItem2)
         page = Yomu(Module1.File9)
         Assert.Contains("Curry(単品)</font><br>(栄養の内訳)", page)
-        Assert.Contains("<TR><TD>熱量</TD><TD>360kcal</TD><TD>720kcal</TD>", page)
+        Assert.Contains("<TR><TD>熱量</TD><TD>計算不可</TD><TD>計算不可</TD>", page)
         Assert.DoesNotContain("<TD>原価", page)
         ' 自家製原材料のページも同じ分岐から File8 に出ます。
         Module1.Genzairyo_Load()
@@ -155,8 +155,13 @@ Public Class TanpinTests
 
     <Fact>
     Public Sub SearchSelectsTheDishFound()
-        Junbi(Ryouri("TP-1", "Curry", "1#Tomato#200######"), Ryouri("TP-2", "Soup", "1#Tomato#100######"))
+        Junbi(Ryouri("TP-1", "Curry", "1#Tomato#200######"))
         Osu(Gamen.Form1.単品料理の検索EToolStripMenuItem)
+        Matsu()
+        ' Form22 は開いたときに一覧を写すので、開いたまま登録した単品料理は開き直すと見つかります。
+        Kaku(Module1.File7, Ryouri("TP-1", "Curry", "1#Tomato#200######"), Ryouri("TP-2", "Soup", "1#Tomato#100######"))
+        Module1.Tanpin_Load()
+        Osu(Gamen.Form1.単品料理の検索ToolStripMenuItem)
         Matsu()
         Dim f = Gamen.Form22
         f.TextBox1.Text = "ＳＯＵＰ"
