@@ -11,14 +11,12 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' 単品料理の1食分と入力した食数分の表 (File7 の 35 列が食数、値はこのページのために TanpinKeisan が
-    ''' 求めた StShow…1_1portion と StShow…1_Nportion)。Kara～Made は 0 原価・1 もう一方の税の原価・2 熱量・3 脂質・4 食物繊維総量・
+    ''' 求めた1食分と食数分 (Ichishokubun_Atai))。Kara～Made は 0 原価・1 もう一方の税の原価・2 熱量・3 脂質・4 食物繊維総量・
     ''' 5 食塩相当量・6 たんぱく質・7 炭水化物・8～10 予備項目1～3 のうち表に出す範囲です。
     ''' </summary>
     Private Function Ichishokubun(ByVal s As String(), ByVal zei1 As String, ByVal zei2 As String, ByVal Kara As Integer, ByVal Made As Integer) As String
         Dim Koumoku As String() = {"原価" & zei1, "原価" & zei2, "熱量", "脂質", "食物繊維総量", "食塩相当量", "たんぱく質", "炭水化物", "予備項目1", "予備項目2", "予備項目3"}
-        Dim p As String() = {StShowGenka1_1portion, StShowGenka1_Nportion, StShowDai2Genka1_1portion, StShowDai2Genka1_Nportion, StShowCalory1_1portion, StShowCalory1_Nportion,
-            StShowFat1_1portion, StShowFat1_Nportion, StShowSeni1_1portion, StShowSeni1_Nportion, StShowShio1_1portion, StShowShio1_Nportion, StShowTanpaku1_1portion, StShowTanpaku1_Nportion,
-            StShowTansui1_1portion, StShowTansui1_Nportion, StShowYobi11_1portion, StShowYobi11_Nportion, StShowYobi21_1portion, StShowYobi21_Nportion, StShowYobi31_1portion, StShowYobi31_Nportion}
+        Dim p As String() = Split(Ichishokubun_Atai(), "<>")
         Dim Hyou As String = "<TABLE cellpadding=3 cellspacing=0 border=1><TBODY><TR><TH></TH><TH>1食分</TH><TH>" & s(35) & "食分</TH></TR>"
         For i As Integer = Kara To Made
             Hyou &= "<TR><TD>" & Koumoku(i) & "</TD>"

@@ -243,6 +243,17 @@ Public Module Module1
     End Sub
 
     ''' <summary>
+    ''' 単品料理の 36 列: TanpinKeisan が求めた1食分 (_1portion) と食数分 (_Nportion) を項目ごとに交互に "<>" でつないだもの。
+    ''' </summary>
+    Public Function Ichishokubun_Atai() As String
+        Dim s As String = ""
+        For k As Integer = 0 To 10
+            s &= Atai("StShow" & Koumoku(k) & "1_1portion") & "<>" & Atai("StShow" & Koumoku(k) & "1_Nportion") & "<>"
+        Next
+        Return s
+    End Function
+
+    ''' <summary>
     ''' 配合に自家製原材料 JikaGenID (IDが完全に一致するもの) を使う単品料理を計算し直して File7 に書き直します。
     ''' </summary>
     Public Sub TanpinKeisan_WhenJikaGenChanged(ByVal JikaGenID As String)
@@ -252,11 +263,10 @@ Public Module Module1
             If Split(csvS(5), "<>").Any(Function(Z) Split(Z, "#")(0) = JikaGenID) Then
                 TanpinKeisan(csvS(5), csvS(33), csvS(35))
                 Dim Retsu() As Integer = {10, 34, 15, 17, 19, 21, 23, 25, 27, 29, 31}
-                csvS(36) = ""
                 For k As Integer = 0 To 10
                     csvS(Retsu(k)) = Atai("StShow" & Koumoku(k) & "1")
-                    csvS(36) &= Atai("StShow" & Koumoku(k) & "1_1portion") & "<>" & Atai("StShow" & Koumoku(k) & "1_Nportion") & "<>"
                 Next
+                csvS(36) = Ichishokubun_Atai()
             End If
             GGG &= Join(csvS, ",") & vbNewLine
         Next
