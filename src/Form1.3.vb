@@ -506,7 +506,7 @@ Partial Public Class Form1
                 Next
 
                 If DATA1 = "" Then
-                    DATA1 = "<TR><TD colspan=16>指定した範囲内にデータがありませんでした。</TD></TR>"
+                    DATA1 = "<TR><TD colspan=17>指定した範囲内にデータがありませんでした。</TD></TR>"
                 End If
 
 
@@ -585,8 +585,9 @@ Partial Public Class Form1
 
             KKDATA = KKDATA & "\ヘルプ\インストール方法.htm"
             ' If the current directory is a drive root such as C:\, the joined path contains a
-            ' double backslash. This Replace turns it back into a single one.
-            KKDATA = Replace(KKDATA, "\\", "\")
+            ' double backslash. This Replace turns it back into a single one. The first two
+            ' characters are left out of it, so a network share path keeps its leading "\\".
+            KKDATA = Strings.Left(KKDATA, 2) & Replace(Mid(KKDATA, 3), "\\", "\")
 
             ToolStripProgressBar1.PerformStep()
             ToolStripProgressBar1.PerformStep()
