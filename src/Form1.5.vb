@@ -176,7 +176,7 @@ Partial Public Class Form1
                             ' through the catch below. Numbers are rounded to two places away from
                             ' zero, so 0.125 becomes 0.13.
                             Dim dec As Decimal = YY(3)
-                            YY(3) = Math.Round(CDbl(dec), 2, MidpointRounding.AwayFromZero)
+                            YY(3) = CDbl(Math.Round(dec, 2, MidpointRounding.AwayFromZero))
                         End If
                         ' The fields printed after a slash (4, 6, 8, 10, 12, 15, 17, 19, 21, 23)
                         ' are never rounded. Only empty ones are replaced.
@@ -187,7 +187,7 @@ Partial Public Class Form1
                             YY(5) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim dec As Decimal = YY(5)
-                            YY(5) = Math.Round(CDbl(dec), 2, MidpointRounding.AwayFromZero)
+                            YY(5) = CDbl(Math.Round(dec, 2, MidpointRounding.AwayFromZero))
                         End If
                         If YY(6) = "" Then
                             YY(6) = "<SMALL>計算不可</SMALL>"
@@ -196,7 +196,7 @@ Partial Public Class Form1
                             YY(7) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim dec As Decimal = YY(7)
-                            YY(7) = Math.Round(CDbl(dec), 2, MidpointRounding.AwayFromZero)
+                            YY(7) = CDbl(Math.Round(dec, 2, MidpointRounding.AwayFromZero))
                         End If
                         If YY(8) = "" Then
                             YY(8) = "<SMALL>計算不可</SMALL>"
@@ -205,7 +205,7 @@ Partial Public Class Form1
                             YY(9) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim dec As Decimal = YY(9)
-                            YY(9) = Math.Round(CDbl(dec), 2, MidpointRounding.AwayFromZero)
+                            YY(9) = CDbl(Math.Round(dec, 2, MidpointRounding.AwayFromZero))
                         End If
 
                         If YY(10) = "" Then
@@ -215,7 +215,7 @@ Partial Public Class Form1
                             YY(11) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim dec As Decimal = YY(11)
-                            YY(11) = Math.Round(CDbl(dec), 2, MidpointRounding.AwayFromZero)
+                            YY(11) = CDbl(Math.Round(dec, 2, MidpointRounding.AwayFromZero))
                         End If
                         If YY(12) = "" Then
                             YY(12) = "<SMALL>計算不可</SMALL>"
@@ -224,7 +224,7 @@ Partial Public Class Form1
                             YY(14) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim dec As Decimal = YY(14)
-                            YY(14) = Math.Round(CDbl(dec), 2, MidpointRounding.AwayFromZero)
+                            YY(14) = CDbl(Math.Round(dec, 2, MidpointRounding.AwayFromZero))
                         End If
                         If YY(15) = "" Then
                             YY(15) = "<SMALL>計算不可</SMALL>"
@@ -233,7 +233,7 @@ Partial Public Class Form1
                             YY(16) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim dec As Decimal = YY(16)
-                            YY(16) = Math.Round(CDbl(dec), 2, MidpointRounding.AwayFromZero)
+                            YY(16) = CDbl(Math.Round(dec, 2, MidpointRounding.AwayFromZero))
                         End If
                         If YY(17) = "" Then
                             YY(17) = "<SMALL>計算不可</SMALL>"
@@ -242,7 +242,7 @@ Partial Public Class Form1
                             YY(18) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim dec As Decimal = YY(18)
-                            YY(18) = Math.Round(CDbl(dec), 2, MidpointRounding.AwayFromZero)
+                            YY(18) = CDbl(Math.Round(dec, 2, MidpointRounding.AwayFromZero))
                         End If
                         If YY(19) = "" Then
                             YY(19) = "<SMALL>計算不可</SMALL>"
@@ -251,7 +251,7 @@ Partial Public Class Form1
                             YY(20) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim dec As Decimal = YY(20)
-                            YY(20) = Math.Round(CDbl(dec), 2, MidpointRounding.AwayFromZero)
+                            YY(20) = CDbl(Math.Round(dec, 2, MidpointRounding.AwayFromZero))
                         End If
                         If YY(21) = "" Then
                             YY(21) = "<SMALL>計算不可</SMALL>"
@@ -260,7 +260,7 @@ Partial Public Class Form1
                             YY(22) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim dec As Decimal = YY(22)
-                            YY(22) = Math.Round(CDbl(dec), 2, MidpointRounding.AwayFromZero)
+                            YY(22) = CDbl(Math.Round(dec, 2, MidpointRounding.AwayFromZero))
                         End If
                         If YY(23) = "" Then
                             YY(23) = "<SMALL>計算不可</SMALL>"
@@ -277,7 +277,7 @@ Partial Public Class Form1
                             YY(25) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim dec As Decimal = YY(25)
-                            YY(25) = Math.Round(CDbl(dec), 2, MidpointRounding.AwayFromZero)
+                            YY(25) = CDbl(Math.Round(dec, 2, MidpointRounding.AwayFromZero))
 
                         End If
                         Dim HTML1 As String
