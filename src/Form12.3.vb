@@ -138,10 +138,15 @@ Partial Public Class Form12
             ALLHAIGO = ALLHAIGO & TextBox18.Text
             ALLHAIGO = ALLHAIGO & TextBox19.Text
             ALLHAIGO = ALLHAIGO & TextBox20.Text
+            ALLHAIGO = ALLHAIGO & TextBox26.Text
+            ALLHAIGO = ALLHAIGO & TextBox28.Text
+            ALLHAIGO = ALLHAIGO & TextBox30.Text
+            ALLHAIGO = ALLHAIGO & TextBox32.Text
+            ALLHAIGO = ALLHAIGO & TextBox34.Text
 
             ' Half- and full-width decimal points are stripped so that only digits should remain.
             ' A minus sign or a letter is rejected, so amounts must be zero or positive. This
-            ' string holds the amounts of rows 1 to 15 plus the finished-weight ratio in
+            ' string holds the amounts of rows 1 to 20 plus the finished-weight ratio in
             ' TextBox20.
             ALLHAIGO = Replace(ALLHAIGO, ".", "")
             ALLHAIGO = Replace(ALLHAIGO, "．", "")
@@ -241,6 +246,13 @@ Partial Public Class Form12
                 MessageBox.Show((TextBox20.Text & "は、数字ではありません。"), "お知らせ", System.Windows.Forms.MessageBoxButtons.OK)
                 Exit Sub
             End If
+
+            For Each am As Control In New Control() {TextBox26, TextBox28, TextBox30, TextBox32, TextBox34}
+                If am.Text <> "" And Not IsNumeric(am.Text) Then
+                    MessageBox.Show((am.Text & "は、数字ではありません。"), "お知らせ", System.Windows.Forms.MessageBoxButtons.OK)
+                    Exit Sub
+                End If
+            Next
 
             If TextBox20.Text = "" Then
                 MessageBox.Show(("仕上り重量比は、必ず入力してください。"), "お知らせ", System.Windows.Forms.MessageBoxButtons.OK)
