@@ -22,7 +22,10 @@ Partial Public Class Form12
                 ' If the file cannot be decoded as an image, this assignment never happens. The
                 ' message is shown and Exit Sub leaves the previous picture, path, size and type
                 ' on screen, so the boxes can describe an earlier file.
-                PictureBox1.Image = System.Drawing.Image.FromStream(fs)
+                Dim ms As New IO.MemoryStream()
+                fs.CopyTo(ms)
+                ms.Position = 0
+                PictureBox1.Image = System.Drawing.Image.FromStream(ms)
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub
