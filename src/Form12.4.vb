@@ -86,8 +86,6 @@ Partial Public Class Form12
         Next
         PictureBox1.Image = Nothing
         RadioButton2.Checked = True
-        ' Form12_Shown adds the categories without clearing them first.
-        ComboBox29.Items.Clear()
         Form12_Shown(sender, e)
     End Sub
 

@@ -3,8 +3,8 @@ Partial Public Class Form12
 
     ''' <summary>
     ''' Rebuilds every list on each run. All drop-downs, list boxes and trees are cleared first, so
-    ''' showing the form again does not add duplicates. The exception is ComboBox29, which is only
-    ''' added to.
+    ''' showing the form again does not add duplicates. ComboBox29 is cleared just before its
+    ''' categories are added.
     ''' </summary>
     Private Sub Form12_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Dim str As String
@@ -60,6 +60,7 @@ Partial Public Class Form12
 
             ' The category list follows GenBunrui order, the same order the tree category nodes
             ' use below.
+            ComboBox29.Items.Clear()
             For Each str In GenBunrui
                 ComboBox29.Items.Add(str)
             Next
