@@ -82,6 +82,11 @@ Partial Public Class Form13
             HaigoKind13.Text = Replace(HaigoKind13.Text, ",", "，")
             HaigoKind14.Text = Replace(HaigoKind14.Text, ",", "，")
             HaigoKind15.Text = Replace(HaigoKind15.Text, ",", "，")
+            HaigoKind16.Text = Replace(HaigoKind16.Text, ",", "，")
+            HaigoKind17.Text = Replace(HaigoKind17.Text, ",", "，")
+            HaigoKind18.Text = Replace(HaigoKind18.Text, ",", "，")
+            HaigoKind19.Text = Replace(HaigoKind19.Text, ",", "，")
+            HaigoKind20.Text = Replace(HaigoKind20.Text, ",", "，")
 
             HaigoKind1.Text = Replace(HaigoKind1.Text, "<>", "＜＞")
             HaigoKind2.Text = Replace(HaigoKind2.Text, "<>", "＜＞")
@@ -98,6 +103,11 @@ Partial Public Class Form13
             HaigoKind13.Text = Replace(HaigoKind13.Text, "<>", "＜＞")
             HaigoKind14.Text = Replace(HaigoKind14.Text, "<>", "＜＞")
             HaigoKind15.Text = Replace(HaigoKind15.Text, "<>", "＜＞")
+            HaigoKind16.Text = Replace(HaigoKind16.Text, "<>", "＜＞")
+            HaigoKind17.Text = Replace(HaigoKind17.Text, "<>", "＜＞")
+            HaigoKind18.Text = Replace(HaigoKind18.Text, "<>", "＜＞")
+            HaigoKind19.Text = Replace(HaigoKind19.Text, "<>", "＜＞")
+            HaigoKind20.Text = Replace(HaigoKind20.Text, "<>", "＜＞")
 
             HaigoKind1.Text = Replace(HaigoKind1.Text, "#", "＃")
             HaigoKind2.Text = Replace(HaigoKind2.Text, "#", "＃")
@@ -114,6 +124,11 @@ Partial Public Class Form13
             HaigoKind13.Text = Replace(HaigoKind13.Text, "#", "＃")
             HaigoKind14.Text = Replace(HaigoKind14.Text, "#", "＃")
             HaigoKind15.Text = Replace(HaigoKind15.Text, "#", "＃")
+            HaigoKind16.Text = Replace(HaigoKind16.Text, "#", "＃")
+            HaigoKind17.Text = Replace(HaigoKind17.Text, "#", "＃")
+            HaigoKind18.Text = Replace(HaigoKind18.Text, "#", "＃")
+            HaigoKind19.Text = Replace(HaigoKind19.Text, "#", "＃")
+            HaigoKind20.Text = Replace(HaigoKind20.Text, "#", "＃")
 
             Dim HaigoRyoString As String
             HaigoRyoString = ""
@@ -138,6 +153,11 @@ Partial Public Class Form13
             HaigoRyoString = HaigoRyoString & TextBox18.Text
             HaigoRyoString = HaigoRyoString & TextBox19.Text
             HaigoRyoString = HaigoRyoString & TextBox20.Text
+            HaigoRyoString = HaigoRyoString & TextBox27.Text
+            HaigoRyoString = HaigoRyoString & TextBox29.Text
+            HaigoRyoString = HaigoRyoString & TextBox31.Text
+            HaigoRyoString = HaigoRyoString & TextBox33.Text
+            HaigoRyoString = HaigoRyoString & TextBox35.Text
 
             HaigoRyoString = Replace(HaigoRyoString, ".", "")
             HaigoRyoString = Replace(HaigoRyoString, "．", "")
