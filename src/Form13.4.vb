@@ -138,6 +138,11 @@ Partial Public Class Form13
             St += TextBox18.Text
             St += TextBox19.Text
             St += TextBox20.Text
+            St += TextBox27.Text
+            St += TextBox29.Text
+            St += TextBox31.Text
+            St += TextBox33.Text
+            St += TextBox35.Text
 
             ' Half- and full-width periods are removed only for this test, so "12.5" is checked as
             ' "125". A text with several periods, such as "1.2.3", passes here and is caught by
@@ -222,6 +227,26 @@ Partial Public Class Form13
             End If
             If TextBox20.Text <> "" And IsNumeric(TextBox20.Text) = False Then
                 System.Windows.Forms.MessageBox.Show(TextBox20.Text & "は、数字ではありません。", "お知らせ", MessageBoxButtons.OK)
+                Exit Sub
+            End If
+            If TextBox27.Text <> "" And IsNumeric(TextBox27.Text) = False Then
+                System.Windows.Forms.MessageBox.Show(TextBox27.Text & "は、数字ではありません。", "お知らせ", MessageBoxButtons.OK)
+                Exit Sub
+            End If
+            If TextBox29.Text <> "" And IsNumeric(TextBox29.Text) = False Then
+                System.Windows.Forms.MessageBox.Show(TextBox29.Text & "は、数字ではありません。", "お知らせ", MessageBoxButtons.OK)
+                Exit Sub
+            End If
+            If TextBox31.Text <> "" And IsNumeric(TextBox31.Text) = False Then
+                System.Windows.Forms.MessageBox.Show(TextBox31.Text & "は、数字ではありません。", "お知らせ", MessageBoxButtons.OK)
+                Exit Sub
+            End If
+            If TextBox33.Text <> "" And IsNumeric(TextBox33.Text) = False Then
+                System.Windows.Forms.MessageBox.Show(TextBox33.Text & "は、数字ではありません。", "お知らせ", MessageBoxButtons.OK)
+                Exit Sub
+            End If
+            If TextBox35.Text <> "" And IsNumeric(TextBox35.Text) = False Then
+                System.Windows.Forms.MessageBox.Show(TextBox35.Text & "は、数字ではありません。", "お知らせ", MessageBoxButtons.OK)
                 Exit Sub
             End If
 
