@@ -700,10 +700,13 @@ Partial Public Class Form13
                                 ' Otherwise PictureBox1 keeps whatever image it already had.
                                 Dim fs As System.IO.FileStream = _
                                     New System.IO.FileStream(Dir + "\IngImage\" + str(0) + str(9), System.IO.FileMode.Open)
-                                'PictureBoxに画像ファイルを表示する
-                                PictureBox1.Image = System.Drawing.Image.FromStream(fs)
-                                'ファイルを閉じる
-                                fs.Close()
+                                Try
+                                    'PictureBoxに画像ファイルを表示する
+                                    PictureBox1.Image = System.Drawing.Image.FromStream(fs)
+                                Finally
+                                    'ファイルを閉じる
+                                    fs.Close()
+                                End Try
                             End If
 
                         End If
