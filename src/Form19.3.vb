@@ -282,9 +282,9 @@ Partial Public Class Form19
                 Exit Sub
             End If
             ' The comparison converts the text to a number, so the range is 1 to 100 inclusive.
-            ' For example, "0.5" and "100.1" are refused. An empty box cannot be converted and
-            ' throws, which lands in the Catch at the end of this block.
-            If TextBox20.Text > 100 Or TextBox20.Text < 1 Then
+            ' For example, "0.5" and "100.1" are refused. An empty box skips this check and is
+            ' saved later as 100.
+            If TextBox20.Text <> "" AndAlso (TextBox20.Text > 100 Or TextBox20.Text < 1) Then
                 System.Windows.Forms.MessageBox.Show("仕上り重量比は、1以上100以下の数字でなくてはなりません。", "お知らせ", MessageBoxButtons.OK)
                 Exit Sub
             End If
