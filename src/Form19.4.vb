@@ -28,11 +28,15 @@ Partial Public Class Form19
         Try
             ' FileMode.Open throws if the chosen file is gone or locked. The outer Catch shows the
             ' message and leaves every field as it was.
-            Dim MyFile As New FileStream(OpenFileDialog1.FileName, FileMode.Open)
+            Dim MyFile As New FileStream(OpenFileDialog1.FileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
 
 
             Try
-                PictureBox1.Image = Image.FromStream(MyFile)
+                Dim oldImage As Image = PictureBox1.Image
+                Using loaded As Image = Image.FromStream(MyFile)
+                    PictureBox1.Image = New Bitmap(loaded)
+                End Using
+                If oldImage IsNot Nothing Then oldImage.Dispose()
             Catch ex As Exception
                 MsgBox(ex.Message)
                 ' A file that cannot be decoded stops here, before the path, size and extension
@@ -74,6 +78,7 @@ Partial Public Class Form19
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         ' This resets every field that OpenFileDialog1_FileOk fills, plus TextBox51 to TextBox54.
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = Nothing
 
         TextBox22.Text = ""
