@@ -1245,10 +1245,12 @@ Partial Public Class Form19
                                 ' This is the same path shown in TextBox54. The image is loaded
                                 ' only when that file exists. Otherwise PictureBox1 keeps what it
                                 ' already shows, while TextBox54 still holds the path.
-                                Dim fs As New System.IO.FileStream(Dir & "\TanpinImage\" & s(0) & s(9),
+                                Using fs As New System.IO.FileStream(Dir & "\TanpinImage\" & s(0) & s(9),
         System.IO.FileMode.Open)
-                                PictureBox1.Image = System.Drawing.Image.FromStream(fs)
-                                fs.Close()
+                                    Using img As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
+                                        PictureBox1.Image = New System.Drawing.Bitmap(img)
+                                    End Using
+                                End Using
 
                             End If
 
