@@ -21,9 +21,12 @@ Partial Public Class Form3
     Private Sub OpenFileDialog1_FileOk(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog1.FileOk
         Try
 
-            Dim fs As New System.IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+            Dim fs As New System.IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open, IO.FileAccess.Read)
             Try
-                PictureBox1.Image = System.Drawing.Image.FromStream(fs)
+                Dim ms As New System.IO.MemoryStream()
+                fs.CopyTo(ms)
+                ms.Position = 0
+                PictureBox1.Image = System.Drawing.Image.FromStream(ms)
             Catch ex As Exception
                 MsgBox(ex.Message)
                 ' Exit Sub here still runs the Finally, so the stream is closed. The path and size
