@@ -49,6 +49,8 @@ Partial Public Class Form7
             TextBox60.Text = Replace(TextBox60.Text, ",", "，")
             TextBox61.Text = Replace(TextBox61.Text, ",", "，")
             TextBox62.Text = Replace(TextBox62.Text, ",", "，")
+            TextBox63.Text = Replace(TextBox63.Text, ",", "，")
+            TextBox64.Text = Replace(TextBox64.Text, ",", "，")
 
             TextBox1.Text = Replace(TextBox1.Text, "<>", "＜＞")
             TextBox2.Text = Replace(TextBox2.Text, "<>", "＜＞")
@@ -61,6 +63,8 @@ Partial Public Class Form7
             TextBox60.Text = Replace(TextBox60.Text, "<>", "＜＞")
             TextBox61.Text = Replace(TextBox61.Text, "<>", "＜＞")
             TextBox62.Text = Replace(TextBox62.Text, "<>", "＜＞")
+            TextBox63.Text = Replace(TextBox63.Text, "<>", "＜＞")
+            TextBox64.Text = Replace(TextBox64.Text, "<>", "＜＞")
 
             TextBox1.Text = Replace(TextBox1.Text, "#", "＃")
             TextBox2.Text = Replace(TextBox2.Text, "#", "＃")
@@ -1205,6 +1209,8 @@ Partial Public Class Form7
             TextBox60.Text = Replace(TextBox60.Text, "<br>", vbCrLf)
             TextBox61.Text = Replace(TextBox61.Text, "<br>", vbCrLf)
             TextBox62.Text = Replace(TextBox62.Text, "<br>", vbCrLf)
+            TextBox63.Text = Replace(TextBox63.Text, "<br>", vbCrLf)
+            TextBox64.Text = Replace(TextBox64.Text, "<br>", vbCrLf)
 
             ' The photo is saved as Dir\ItemsImage\ followed by ID2 and the extension. A file
             ' already at that path is first sent to the Recycle Bin, because CopyFile does not
