@@ -162,10 +162,10 @@ Partial Public Class Form1
                             End If
 
                             ' Value fields are rounded half away from zero to two places before a
-                            ' unit is added; 12.125 shows as 12.13. Non-numeric text makes CDbl
+                            ' unit is added; 12.125 shows as 12.13. Non-numeric text makes CDec
                             ' raise, and the Catch below shows the message without writing a page.
                             If syuturyoku2(2) <> "" Then
-                                syuturyoku2(2) = Math.Round(CDbl(syuturyoku2(2)), 2, MidpointRounding.AwayFromZero)
+                                syuturyoku2(2) = CDbl(Math.Round(CDec(syuturyoku2(2)), 2, MidpointRounding.AwayFromZero))
                                 syuturyoku2(2) = Decimal.Parse(syuturyoku2(2))
                                 syuturyoku2(2) += "円"
                             Else
@@ -179,7 +179,7 @@ Partial Public Class Form1
                                 syuturyoku2(3) = "未入力"
                             End If
                             If syuturyoku2(4) <> "" Then
-                                syuturyoku2(4) = Math.Round(CDbl(syuturyoku2(4)), 2, MidpointRounding.AwayFromZero)
+                                syuturyoku2(4) = CDbl(Math.Round(CDec(syuturyoku2(4)), 2, MidpointRounding.AwayFromZero))
                                 syuturyoku2(4) = Decimal.Parse(syuturyoku2(4))
                                 syuturyoku2(4) += "kcal"
                             Else
@@ -191,7 +191,7 @@ Partial Public Class Form1
                                 syuturyoku2(5) = "未入力"
                             End If
                             If syuturyoku2(11) <> "" Then
-                                syuturyoku2(11) = Math.Round(CDbl(syuturyoku2(11)), 2, MidpointRounding.AwayFromZero)
+                                syuturyoku2(11) = CDbl(Math.Round(CDec(syuturyoku2(11)), 2, MidpointRounding.AwayFromZero))
                                 syuturyoku2(11) = Decimal.Parse(syuturyoku2(11))
                                 syuturyoku2(11) += "ｸﾞﾗﾑ"
                             Else
@@ -203,7 +203,7 @@ Partial Public Class Form1
                                 syuturyoku2(12) = "未入力"
                             End If
                             If syuturyoku2(13) <> "" Then
-                                syuturyoku2(13) = Math.Round(CDbl(syuturyoku2(13)), 2, MidpointRounding.AwayFromZero)
+                                syuturyoku2(13) = CDbl(Math.Round(CDec(syuturyoku2(13)), 2, MidpointRounding.AwayFromZero))
                                 syuturyoku2(13) = Decimal.Parse(syuturyoku2(13))
                                 syuturyoku2(13) += "ｸﾞﾗﾑ"
                             Else
@@ -215,7 +215,7 @@ Partial Public Class Form1
                                 syuturyoku2(14) = "未入力"
                             End If
                             If syuturyoku2(15) <> "" Then
-                                syuturyoku2(15) = Math.Round(CDbl(syuturyoku2(15)), 2, MidpointRounding.AwayFromZero)
+                                syuturyoku2(15) = CDbl(Math.Round(CDec(syuturyoku2(15)), 2, MidpointRounding.AwayFromZero))
                                 syuturyoku2(15) = Decimal.Parse(syuturyoku2(15))
                                 syuturyoku2(15) += "ｸﾞﾗﾑ"
                             Else
@@ -227,7 +227,7 @@ Partial Public Class Form1
                                 syuturyoku2(16) = "未入力"
                             End If
                             If syuturyoku2(18) <> "" Then
-                                syuturyoku2(18) = Math.Round(CDbl(syuturyoku2(18)), 2, MidpointRounding.AwayFromZero)
+                                syuturyoku2(18) = CDbl(Math.Round(CDec(syuturyoku2(18)), 2, MidpointRounding.AwayFromZero))
                                 syuturyoku2(18) = Decimal.Parse(syuturyoku2(18))
                                 syuturyoku2(18) += "ｸﾞﾗﾑ"
                             Else
@@ -239,7 +239,7 @@ Partial Public Class Form1
                                 syuturyoku2(19) = "未入力"
                             End If
                             If syuturyoku2(20) <> "" Then
-                                syuturyoku2(20) = Math.Round(CDbl(syuturyoku2(20)), 2, MidpointRounding.AwayFromZero)
+                                syuturyoku2(20) = CDbl(Math.Round(CDec(syuturyoku2(20)), 2, MidpointRounding.AwayFromZero))
                                 syuturyoku2(20) = Decimal.Parse(syuturyoku2(20))
                                 syuturyoku2(20) += "ｸﾞﾗﾑ"
                             Else
@@ -251,7 +251,7 @@ Partial Public Class Form1
                                 syuturyoku2(21) = "未入力"
                             End If
                             If syuturyoku2(22) <> "" Then
-                                syuturyoku2(22) = Math.Round(CDbl(syuturyoku2(22)), 2, MidpointRounding.AwayFromZero)
+                                syuturyoku2(22) = CDbl(Math.Round(CDec(syuturyoku2(22)), 2, MidpointRounding.AwayFromZero))
                                 syuturyoku2(22) = Decimal.Parse(syuturyoku2(22))
                                 syuturyoku2(22) += "ｸﾞﾗﾑ"
                             Else
@@ -263,7 +263,7 @@ Partial Public Class Form1
                                 syuturyoku2(23) = "未入力"
                             End If
                             If syuturyoku2(24) <> "" Then
-                                syuturyoku2(24) = Math.Round(CDbl(syuturyoku2(24)), 2, MidpointRounding.AwayFromZero)
+                                syuturyoku2(24) = CDbl(Math.Round(CDec(syuturyoku2(24)), 2, MidpointRounding.AwayFromZero))
                                 syuturyoku2(24) = Decimal.Parse(syuturyoku2(24))
                                 syuturyoku2(24) += "ｸﾞﾗﾑ"
                             Else
@@ -275,7 +275,7 @@ Partial Public Class Form1
                                 syuturyoku2(25) = "未入力"
                             End If
                             If syuturyoku2(26) <> "" Then
-                                syuturyoku2(26) = Math.Round(CDbl(syuturyoku2(26)), 2, MidpointRounding.AwayFromZero)
+                                syuturyoku2(26) = CDbl(Math.Round(CDec(syuturyoku2(26)), 2, MidpointRounding.AwayFromZero))
                                 syuturyoku2(26) = Decimal.Parse(syuturyoku2(26))
                                 syuturyoku2(26) += "ｸﾞﾗﾑ"
                             Else
@@ -292,7 +292,7 @@ Partial Public Class Form1
                                 syuturyoku2(28) = "100"
                             End If
                             If syuturyoku2(29) <> "" Then
-                                syuturyoku2(29) = Math.Round(CDbl(syuturyoku2(29)), 2, MidpointRounding.AwayFromZero)
+                                syuturyoku2(29) = CDbl(Math.Round(CDec(syuturyoku2(29)), 2, MidpointRounding.AwayFromZero))
                                 syuturyoku2(29) = Decimal.Parse(syuturyoku2(29))
                                 ' Fields 29, 31 and 32 are derived prices. When empty, they read
                                 ' as not computed rather than not entered.
@@ -305,14 +305,14 @@ Partial Public Class Form1
                                 syuturyoku2(30) = "0.08"
                             End If
                             If syuturyoku2(31) <> "" Then
-                                syuturyoku2(31) = Math.Round(CDbl(syuturyoku2(31)), 2, MidpointRounding.AwayFromZero)
+                                syuturyoku2(31) = CDbl(Math.Round(CDec(syuturyoku2(31)), 2, MidpointRounding.AwayFromZero))
                                 syuturyoku2(31) = Decimal.Parse(syuturyoku2(31))
                                 syuturyoku2(31) += "円"
                             Else
                                 syuturyoku2(31) = "未計算"
                             End If
                             If syuturyoku2(32) <> "" Then
-                                syuturyoku2(32) = Math.Round(CDbl(syuturyoku2(32)), 2, MidpointRounding.AwayFromZero)
+                                syuturyoku2(32) = CDbl(Math.Round(CDec(syuturyoku2(32)), 2, MidpointRounding.AwayFromZero))
                                 syuturyoku2(32) = Decimal.Parse(syuturyoku2(32))
                                 syuturyoku2(32) += "円"
                             Else
@@ -515,7 +515,7 @@ Partial Public Class Form1
                             ' as not computable rather than not entered.
                             Dim kakaku As String = syuturyoku2(10)
                             If kakaku <> "" Then
-                                kakaku = Math.Round(CDbl(kakaku), 2, MidpointRounding.AwayFromZero)
+                                kakaku = CDbl(Math.Round(CDec(kakaku), 2, MidpointRounding.AwayFromZero))
                                 kakaku = Decimal.Parse(kakaku)
                                 kakaku += "円"
                             Else
@@ -524,7 +524,7 @@ Partial Public Class Form1
 
                             Dim kakaku2 As String = syuturyoku2(34)
                             If kakaku2 <> "" Then
-                                kakaku2 = Math.Round(CDbl(kakaku2), 2, MidpointRounding.AwayFromZero)
+                                kakaku2 = CDbl(Math.Round(CDec(kakaku2), 2, MidpointRounding.AwayFromZero))
                                 kakaku2 = Decimal.Parse(kakaku2)
                                 kakaku2 += "円"
                             Else
@@ -542,7 +542,7 @@ Partial Public Class Form1
                             ' rate they are in raw rows.
                             Dim netu As String = syuturyoku2(15)
                             If netu <> "" Then
-                                netu = Math.Round(CDbl(netu), 2, MidpointRounding.AwayFromZero)
+                                netu = CDbl(Math.Round(CDec(netu), 2, MidpointRounding.AwayFromZero))
                                 netu = Decimal.Parse(netu)
                                 netu += "kcal"
                             Else
@@ -555,7 +555,7 @@ Partial Public Class Form1
                             End If
                             Dim sibousitu As String = syuturyoku2(17)
                             If sibousitu <> "" Then
-                                sibousitu = Math.Round(CDbl(sibousitu), 2, MidpointRounding.AwayFromZero)
+                                sibousitu = CDbl(Math.Round(CDec(sibousitu), 2, MidpointRounding.AwayFromZero))
                                 sibousitu = Decimal.Parse(sibousitu)
                                 sibousitu += "ｸﾞﾗﾑ"
                             Else
@@ -568,7 +568,7 @@ Partial Public Class Form1
                             End If
                             Dim syokuimono As String = syuturyoku2(19)
                             If syokuimono <> "" Then
-                                syokuimono = Math.Round(CDbl(syokuimono), 2, MidpointRounding.AwayFromZero)
+                                syokuimono = CDbl(Math.Round(CDec(syokuimono), 2, MidpointRounding.AwayFromZero))
                                 syokuimono = Decimal.Parse(syokuimono)
                                 syokuimono += "ｸﾞﾗﾑ"
                             Else
@@ -581,7 +581,7 @@ Partial Public Class Form1
                             End If
                             Dim syokuen As String = syuturyoku2(21)
                             If syokuen <> "" Then
-                                syokuen = Math.Round(CDbl(syokuen), 2, MidpointRounding.AwayFromZero)
+                                syokuen = CDbl(Math.Round(CDec(syokuen), 2, MidpointRounding.AwayFromZero))
                                 syokuen = Decimal.Parse(syokuen)
                                 syokuen += "ｸﾞﾗﾑ"
                             Else
@@ -594,7 +594,7 @@ Partial Public Class Form1
                             End If
                             Dim tanpakusitu As String = syuturyoku2(23)
                             If tanpakusitu <> "" Then
-                                tanpakusitu = Math.Round(CDbl(tanpakusitu), 2, MidpointRounding.AwayFromZero)
+                                tanpakusitu = CDbl(Math.Round(CDec(tanpakusitu), 2, MidpointRounding.AwayFromZero))
                                 tanpakusitu = Decimal.Parse(tanpakusitu)
                                 tanpakusitu += "ｸﾞﾗﾑ"
                             Else
@@ -607,7 +607,7 @@ Partial Public Class Form1
                             End If
                             Dim tansuikabutu As String = syuturyoku2(25)
                             If tansuikabutu <> "" Then
-                                tansuikabutu = Math.Round(CDbl(tansuikabutu), 2, MidpointRounding.AwayFromZero)
+                                tansuikabutu = CDbl(Math.Round(CDec(tansuikabutu), 2, MidpointRounding.AwayFromZero))
                                 tansuikabutu = Decimal.Parse(tansuikabutu)
                                 tansuikabutu += "ｸﾞﾗﾑ"
                             Else
@@ -620,7 +620,7 @@ Partial Public Class Form1
                             End If
                             Dim yobikoumoku1 As String = syuturyoku2(27)
                             If yobikoumoku1 <> "" Then
-                                yobikoumoku1 = Math.Round(CDbl(yobikoumoku1), 2, MidpointRounding.AwayFromZero)
+                                yobikoumoku1 = CDbl(Math.Round(CDec(yobikoumoku1), 2, MidpointRounding.AwayFromZero))
                                 yobikoumoku1 = Decimal.Parse(yobikoumoku1)
                                 yobikoumoku1 += "ｸﾞﾗﾑ"
                             Else
@@ -633,7 +633,7 @@ Partial Public Class Form1
                             End If
                             Dim yobikoumoku2 As String = syuturyoku2(29)
                             If yobikoumoku2 <> "" Then
-                                yobikoumoku2 = Math.Round(CDbl(yobikoumoku2), 2, MidpointRounding.AwayFromZero)
+                                yobikoumoku2 = CDbl(Math.Round(CDec(yobikoumoku2), 2, MidpointRounding.AwayFromZero))
                                 yobikoumoku2 = Decimal.Parse(yobikoumoku2)
                                 yobikoumoku2 += "ｸﾞﾗﾑ"
                             Else
@@ -646,7 +646,7 @@ Partial Public Class Form1
                             End If
                             Dim yobikoumoku3 As String = syuturyoku2(31)
                             If yobikoumoku3 <> "" Then
-                                yobikoumoku3 = Math.Round(CDbl(yobikoumoku3), 2, MidpointRounding.AwayFromZero)
+                                yobikoumoku3 = CDbl(Math.Round(CDec(yobikoumoku3), 2, MidpointRounding.AwayFromZero))
                                 yobikoumoku3 = Decimal.Parse(yobikoumoku3)
                                 yobikoumoku3 += "ｸﾞﾗﾑ"
                             Else

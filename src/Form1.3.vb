@@ -270,140 +270,140 @@ Partial Public Class Form1
                         ' 0.13. Empty fields show 未入力.
                         If TTT(3) <> "" Then
                             Dim aaa As Decimal = TTT(3)
-                            TTT(3) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(3) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(3) = "<small>未入力</small>"
                         End If
 
                         If TTT(4) <> "" Then
                             Dim aaa As Decimal = TTT(4)
-                            TTT(4) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(4) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(4) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(5) <> "" Then
                             Dim aaa As Decimal = TTT(5)
-                            TTT(5) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(5) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(5) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(6) <> "" Then
                             Dim aaa As Decimal = TTT(6)
-                            TTT(6) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(6) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(6) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(7) <> "" Then
                             Dim aaa As Decimal = TTT(7)
-                            TTT(7) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(7) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(7) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(8) <> "" Then
                             Dim aaa As Decimal = TTT(8)
-                            TTT(8) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(8) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(8) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(9) <> "" Then
                             Dim aaa As Decimal = TTT(9)
-                            TTT(9) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(9) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(9) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(10) <> "" Then
                             Dim aaa As Decimal = TTT(10)
-                            TTT(10) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(10) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(10) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(11) <> "" Then
                             Dim aaa As Decimal = TTT(11)
-                            TTT(11) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(11) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(11) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(12) <> "" Then
                             Dim aaa As Decimal = TTT(12)
-                            TTT(12) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(12) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(12) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(14) <> "" Then
                             Dim aaa As Decimal = TTT(14)
-                            TTT(14) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(14) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(14) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(15) <> "" Then
                             Dim aaa As Decimal = TTT(15)
-                            TTT(15) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(15) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(15) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(16) <> "" Then
                             Dim aaa As Decimal = TTT(16)
-                            TTT(16) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(16) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(16) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(17) <> "" Then
                             Dim aaa As Decimal = TTT(17)
-                            TTT(17) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(17) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(17) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(18) <> "" Then
                             Dim aaa As Decimal = TTT(18)
-                            TTT(18) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(18) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(18) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(19) <> "" Then
                             Dim aaa As Decimal = TTT(19)
-                            TTT(19) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(19) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(19) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(20) <> "" Then
                             Dim aaa As Decimal = TTT(20)
-                            TTT(20) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(20) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(20) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(21) <> "" Then
                             Dim aaa As Decimal = TTT(21)
-                            TTT(21) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(21) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(21) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(22) <> "" Then
                             Dim aaa As Decimal = TTT(22)
-                            TTT(22) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(22) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(22) = "<SMALL>未入力</SMALL>"
                         End If
 
                         If TTT(23) <> "" Then
                             Dim aaa As Decimal = TTT(23)
-                            TTT(23) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(23) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(23) = "<SMALL>未入力</SMALL>"
                         End If
@@ -419,7 +419,7 @@ Partial Public Class Form1
                         ' TTT(25), TTT(27) and TTT(28) show 計算不可 rather than 未入力 when empty.
                         If TTT(25) <> "" Then
                             Dim aaa As Decimal = TTT(25)
-                            TTT(25) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(25) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(25) = "<small>計算不可</small>"
                         End If
@@ -437,14 +437,14 @@ Partial Public Class Form1
 
                         If TTT(27) <> "" Then
                             Dim aaa As Decimal = TTT(27)
-                            TTT(27) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(27) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(27) = "<small>計算不可</small>"
                         End If
 
                         If TTT(28) <> "" Then
                             Dim aaa As Decimal = TTT(28)
-                            TTT(28) = Math.Round(CDbl(aaa), 2, MidpointRounding.AwayFromZero)
+                            TTT(28) = CDbl(Math.Round(aaa, 2, MidpointRounding.AwayFromZero))
                         Else
                             TTT(28) = "<small>計算不可</small>"
                         End If

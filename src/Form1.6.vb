@@ -168,73 +168,73 @@ Partial Public Class Form1
                             i(3) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim q1 As Decimal = CDec(i(3))
-                            ' Goes through Decimal then Double and rounds half away from zero to
-                            ' two places, e.g. 0.125 shows as 0.13. A non-numeric field makes CDec
+                            ' Rounds the Decimal half away from zero to two places and shows it as
+                            ' a Double, e.g. 0.125 shows as 0.13. A non-numeric field makes CDec
                             ' throw.
-                            i(3) = Math.Round(CDbl(q1), 2, MidpointRounding.AwayFromZero)
+                            i(3) = CDbl(Math.Round(q1, 2, MidpointRounding.AwayFromZero))
                         End If
                         If i(4) = "" Then i(4) = "<SMALL>計算不可</SMALL>"
                         If i(5) = "" Then
                             i(5) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim q1 As Decimal = CDec(i(5))
-                            i(5) = Math.Round(CDbl(q1), 2, MidpointRounding.AwayFromZero)
+                            i(5) = CDbl(Math.Round(q1, 2, MidpointRounding.AwayFromZero))
                         End If
                         If i(6) = "" Then i(6) = "<SMALL>計算不可</SMALL>"
                         If i(7) = "" Then
                             i(7) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim q1 As Decimal = CDec(i(7))
-                            i(7) = Math.Round(CDbl(q1), 2, MidpointRounding.AwayFromZero)
+                            i(7) = CDbl(Math.Round(q1, 2, MidpointRounding.AwayFromZero))
                         End If
                         If i(8) = "" Then i(8) = "<SMALL>計算不可</SMALL>"
                         If i(9) = "" Then
                             i(9) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim q1 As Decimal = CDec(i(9))
-                            i(9) = Math.Round(CDbl(q1), 2, MidpointRounding.AwayFromZero)
+                            i(9) = CDbl(Math.Round(q1, 2, MidpointRounding.AwayFromZero))
                         End If
                         If i(10) = "" Then i(10) = "<SMALL>計算不可</SMALL>"
                         If i(11) = "" Then
                             i(11) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim q1 As Decimal = CDec(i(11))
-                            i(11) = Math.Round(CDbl(q1), 2, MidpointRounding.AwayFromZero)
+                            i(11) = CDbl(Math.Round(q1, 2, MidpointRounding.AwayFromZero))
                         End If
                         If i(12) = "" Then i(12) = "<SMALL>計算不可</SMALL>"
                         If i(14) = "" Then
                             i(14) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim q1 As Decimal = CDec(i(14))
-                            i(14) = Math.Round(CDbl(q1), 2, MidpointRounding.AwayFromZero)
+                            i(14) = CDbl(Math.Round(q1, 2, MidpointRounding.AwayFromZero))
                         End If
                         If i(15) = "" Then i(15) = "<SMALL>計算不可</SMALL>"
                         If i(16) = "" Then
                             i(16) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim q1 As Decimal = CDec(i(16))
-                            i(16) = Math.Round(CDbl(q1), 2, MidpointRounding.AwayFromZero)
+                            i(16) = CDbl(Math.Round(q1, 2, MidpointRounding.AwayFromZero))
                         End If
                         If i(17) = "" Then i(17) = "<SMALL>計算不可</SMALL>"
                         If i(18) = "" Then
                             i(18) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim q1 As Decimal = CDec(i(18))
-                            i(18) = Math.Round(CDbl(q1), 2, MidpointRounding.AwayFromZero)
+                            i(18) = CDbl(Math.Round(q1, 2, MidpointRounding.AwayFromZero))
                         End If
                         If i(19) = "" Then i(19) = "<SMALL>計算不可</SMALL>"
                         If i(20) = "" Then
                             i(20) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim q1 As Decimal = CDec(i(20))
-                            i(20) = Math.Round(CDbl(q1), 2, MidpointRounding.AwayFromZero)
+                            i(20) = CDbl(Math.Round(q1, 2, MidpointRounding.AwayFromZero))
                         End If
                         If i(21) = "" Then i(21) = "<SMALL>計算不可</SMALL>"
                         If i(22) = "" Then
                             i(22) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim q1 As Decimal = CDec(i(22))
-                            i(22) = Math.Round(CDbl(q1), 2, MidpointRounding.AwayFromZero)
+                            i(22) = CDbl(Math.Round(q1, 2, MidpointRounding.AwayFromZero))
                         End If
                         If i(23) = "" Then i(23) = "<SMALL>計算不可</SMALL>"
                         If i(24) <> "" Then
@@ -247,7 +247,7 @@ Partial Public Class Form1
                             i(25) = "<SMALL>計算不可</SMALL>"
                         Else
                             Dim q1 As Decimal = CDec(i(25))
-                            i(25) = Math.Round(CDbl(q1), 2, MidpointRounding.AwayFromZero)
+                            i(25) = CDbl(Math.Round(q1, 2, MidpointRounding.AwayFromZero))
                         End If
                         Dim 税抜き1b As String = ""
                         Dim 税込み1b As String = ""

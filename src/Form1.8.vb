@@ -21,7 +21,7 @@ Partial Public Class Form1
         For i As Integer = Kara To Made
             Hyou &= "<TR><TD>" & Koumoku(i) & "</TD>"
             For Each j As Integer In {2 * i, 2 * i + 1}
-                Hyou &= "<TD>" & If(p(j) = "", "計算不可", Math.Round(CDbl(p(j)), 2, MidpointRounding.AwayFromZero) & If(i < 2, "円", If(i = 2, "kcal", "ｸﾞﾗﾑ"))) & "</TD>"
+                Hyou &= "<TD>" & If(p(j) = "", "計算不可", CDbl(Math.Round(CDec(p(j)), 2, MidpointRounding.AwayFromZero)) & If(i < 2, "円", If(i = 2, "kcal", "ｸﾞﾗﾑ"))) & "</TD>"
             Next
             Hyou &= "</TR>"
         Next
