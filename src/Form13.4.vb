@@ -116,6 +116,9 @@ Partial Public Class Form13
             HaigoKind13.Text = Replace(HaigoKind13.Text, "#", "＃")
             HaigoKind14.Text = Replace(HaigoKind14.Text, "#", "＃")
             HaigoKind15.Text = Replace(HaigoKind15.Text, "#", "＃")
+            For Each hk As Control In New Control() {HaigoKind16, HaigoKind17, HaigoKind18, HaigoKind19, HaigoKind20}
+                hk.Text = Replace(Replace(Replace(hk.Text, ",", "，"), "<>", "＜＞"), "#", "＃")
+            Next
 
             ' The amount fields and the ratio field are joined so one pass can reject any
             ' character other than a digit or period. Minus signs, plus signs, spaces and
