@@ -401,9 +401,12 @@ Partial Public Class Form13
     ''' </summary>
     Private Sub OpenFileDialog1_FileOk(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialog1.FileOk
         Try
-            Dim MyFile As New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open)
+            Dim MyFile As New IO.FileStream(OpenFileDialog1.FileName, IO.FileMode.Open, IO.FileAccess.Read)
             Try
-                PictureBox1.Image = Image.FromStream(MyFile)
+                Dim ms As New IO.MemoryStream()
+                MyFile.CopyTo(ms)
+                ms.Position = 0
+                PictureBox1.Image = Image.FromStream(ms)
             Catch ex As Exception
                 MsgBox(ex.Message)
                 Exit Sub

@@ -699,10 +699,13 @@ Partial Public Class Form13
                                 ' The photo loads only when field 9 is set and the file exists.
                                 ' Otherwise PictureBox1 keeps whatever image it already had.
                                 Dim fs As System.IO.FileStream = _
-                                    New System.IO.FileStream(Dir + "\IngImage\" + str(0) + str(9), System.IO.FileMode.Open)
+                                    New System.IO.FileStream(Dir + "\IngImage\" + str(0) + str(9), System.IO.FileMode.Open, System.IO.FileAccess.Read)
                                 Try
+                                    Dim ms As New System.IO.MemoryStream()
+                                    fs.CopyTo(ms)
+                                    ms.Position = 0
                                     'PictureBoxに画像ファイルを表示する
-                                    PictureBox1.Image = System.Drawing.Image.FromStream(fs)
+                                    PictureBox1.Image = System.Drawing.Image.FromStream(ms)
                                 Finally
                                     'ファイルを閉じる
                                     fs.Close()

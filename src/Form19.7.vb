@@ -1246,7 +1246,7 @@ Partial Public Class Form19
                                 ' only when that file exists. Otherwise PictureBox1 keeps what it
                                 ' already shows, while TextBox54 still holds the path.
                                 Using fs As New System.IO.FileStream(Dir & "\TanpinImage\" & s(0) & s(9),
-        System.IO.FileMode.Open)
+        System.IO.FileMode.Open, System.IO.FileAccess.Read)
                                     Using img As System.Drawing.Image = System.Drawing.Image.FromStream(fs)
                                         PictureBox1.Image = New System.Drawing.Bitmap(img)
                                     End Using

@@ -39,12 +39,7 @@ Public Class Form2
     End Sub
 
     Private Sub Gazou_Hyouji(ByVal Path As String)
-        Dim fs As New IO.FileStream(Path, IO.FileMode.Open, IO.FileAccess.Read)
-        Try
-            PictureBox1.Image = System.Drawing.Image.FromStream(fs)
-        Finally
-            fs.Close()
-        End Try
+        PictureBox1.Image = System.Drawing.Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Path)))
     End Sub
 
     '登録・修正

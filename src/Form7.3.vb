@@ -334,9 +334,7 @@ Partial Public Class Form7
     ''' 画像ファイルを読みます。ファイルは開いたままにしません (差し替え・削除ができるように)。
     ''' </summary>
     Private Function Gazou(ByVal Pasu As String) As Image
-        Using fs As New IO.FileStream(Pasu, IO.FileMode.Open)
-            Return Image.FromStream(fs)
-        End Using
+        Return Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(Pasu)))
     End Function
 
     ''' <summary>
