@@ -171,6 +171,12 @@ Public Class GenzairyoTests
         Gamen.Form1.ComboBox4.SelectedIndex = 0
         Osu(Gamen.Form1.原材料一覧ToolStripMenuItem)
         Assert.Contains("<TD>1</TD><TD>トマト</TD><TD>野菜類</TD><TD>80%</TD><TD>200/1000<small> (税抜き)</small><br>220/1000<small> (税込み)</small></TD><TD>250/1000<small> (税抜き)</small><br>275/1000<small> (税込み)</small></TD><TD>10%</TD>", Yomu(Module1.File5))
+        ' 1.005 は十進数のまま四捨五入されて 1.01 (ページも一覧も)
+        Osu(Gamen.Form1.原材料の登録ToolStripMenuItem)
+        Ireru("塩", "シオ", "調味料及び香辛料類", "1.005", "100", "8%")
+        Assert.Contains("1.01円<small>(税抜き)</small>/1000ｸﾞﾗﾑ", Yomu(Module1.File3))
+        Osu(Gamen.Form1.原材料一覧ToolStripMenuItem)
+        Assert.Contains("<TD>塩</TD><TD>調味料及び香辛料類</TD><TD>100%</TD><TD>1.01/1000<small> (税抜き)</small>", Yomu(Module1.File5))
     End Sub
 
     ''' <summary>

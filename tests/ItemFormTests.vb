@@ -115,8 +115,11 @@ Public Class ItemFormTests
         Zairyo(Menu1)
         Gazou(Module1.Dir & "/ItemsImage/1.png", 80, 60)
         Dim f = Hiraku("1,トマトカレー定食", Gamen.Form1.商品の修正削除ToolStripMenuItem)
-        ' 新たに登録: 読み込んだ写真が新しいメニューにも付く
+        ' 新たに登録: 読み込んだ写真が新しいメニューにも付く。メモのコンマは全角に、改行は保存後も改行のまま
+        f.TextBox63.Text = "1行目" & vbCrLf & "2,行目"
         Osu(f.Button38)
+        Assert.Equal("名称<><><><>製造者<>1行目<br>2，行目<><>", Split(Split(Yomu(Module1.File2), vbNewLine)(1), ",")(20))
+        Assert.Equal("1行目" & vbCrLf & "2，行目", f.TextBox63.Text)
         Assert.Equal({"2", "80", "60", ".png"}, Split(Split(Yomu(Module1.File2), vbNewLine)(1), ",").Where(Function(x, i) i = 0 Or (i >= 7 And i <= 9)).ToArray())
         Assert.True(IO.File.Exists(Module1.Dir & "/ItemsImage/2.png"))
         ' 画像ファイルの選択 (OpenFileDialog1 で選んだとき) で差し替え

@@ -64,7 +64,12 @@ Public Class JikaGenTests
         ' 登録
         f.TextBox1.Text = "Puree" : f.TextBox2.Text = "ピューレ" : f.ComboBox29.SelectedIndex = 5
         f.ComboBox1.SelectedItem = "1,Tomato" : f.TextBox5.Text = "300"
-        f.ComboBox20.SelectedItem = "2,Salt" : f.TextBox34.Text = "10"
+        f.ComboBox20.SelectedItem = "2,Salt" : f.TextBox34.Text = "1,0"
+        Osu(f.Button1)
+        ' 行16～20の配合量も数字だけ: コンマは断られ、何も書かれない
+        Assert.Equal("配合量などには0以上の数字以外は入力できません。", Saigo())
+        Assert.DoesNotContain("Puree", Yomu(Module1.File6))
+        f.TextBox34.Text = "10"
         Osu(f.Button1)
         Assert.Equal("登録しました。", Saigo())
         Dim s = Split(Yomu(Module1.File6).Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)(2), ",")
@@ -130,6 +135,15 @@ Public Class JikaGenTests
         Assert.Equal("修正しました。", Saigo())
         Assert.Contains("JG-12,Vinaigrette,ヨミJG-12,,,2#Salt#5######,,,,,50,", Yomu(Module1.File6))
         Assert.Equal("JG-12,Vinaigrette(自家製)", Gamen.Form1.ListBox2.SelectedItem)
+        ' 行16～20: 配合量は修正でも新たに登録でも数字だけ。新たに登録でも配合種別のコンマは全角に
+        f.ComboBox16.SelectedItem = "1,Tomato" : f.TextBox27.Text = "1,0"
+        Osu(f.Button1)
+        Assert.Equal("配合量(%)などには0以上の数字以外は入力できません。", Saigo())
+        Osu(f.Button38)
+        Assert.Equal("配合量などには0以上の数字以外は入力できません。", Saigo())
+        f.TextBox27.Text = "10" : f.HaigoKind16.Text = "刻む,炒める"
+        Osu(f.Button38)
+        Assert.Contains(",Vinaigrette,ヨミJG-12,,,2#Salt#5######<>1#Tomato#10#刻む，炒める#####,", Yomu(Module1.File6))
         f.Close()
     End Sub
 
@@ -227,10 +241,14 @@ Public Class JikaGenTests
     <Fact>
     Public Sub HomemadeListWritesTheChosenRange()
         Junbi2()
+        ' 1.005 は十進数のまま四捨五入されて 1.01
+        Kaku(Module1.File6, Jika("JG-1", "Sauce", "1#Tomato#300#<>2#Salt#10#", "12.5"), Jika("JG-12", "Dressing", "2#Salt#5#"), Jika("JG-13", "Paste", "1#Tomato#1#", "1.005"))
+        Module1.Genzairyo_Load()
         Gamen.Form1.ComboBox4.SelectedItem = "1-100"
         Osu(Gamen.Form1.自家製原材料一覧ToolStripMenuItem)
         Assert.Contains("<TD>JG-1</TD><TD>Sauce</TD><TD>調味料及び香辛料類</TD><TD>100%</TD><TD>12.5/1000 (税抜き)<br><SMALL>計算不可</SMALL>/1000 (税込み)</TD>", Yomu(Module1.File10))
         Assert.Contains("<TD>JG-12</TD><TD>Dressing</TD>", Yomu(Module1.File10))
+        Assert.Contains("<TD>JG-13</TD><TD>Paste</TD><TD>調味料及び香辛料類</TD><TD>100%</TD><TD>1.01/1000 (税抜き)", Yomu(Module1.File10))
         Gamen.Form1.ComboBox4.SelectedItem = "101-200"
         Osu(Gamen.Form1.自家製原材料一覧ToolStripMenuItem)
         Assert.Contains("指定した範囲内にデータがありませんでした。", Yomu(Module1.File10))

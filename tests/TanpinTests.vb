@@ -105,9 +105,12 @@ Public Class TanpinTests
         Assert.Equal("JG-1,Sauce(自家製)", f.ComboBox16.Text)
         f.TextBox2.Text = "カレー"
         f.TextBox26.Text = "100"
+        ' 仕上り重量比が空なら 100 として保存
+        f.TextBox20.Text = ""
         Osu(f.Button1)
         Assert.Contains(",1#Tomato#200######<>JG-1#Sauce#100######,", Yomu(Module1.File7))
         Assert.Equal("修正しました。", Saigo())
+        Assert.Equal("100", Split(Yomu(Module1.File7), ",")(33))
         Gamen.Form21.Close()
         f.Close()
     End Sub
