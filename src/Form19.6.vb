@@ -136,7 +136,7 @@ Partial Public Class Form19
     ''' <summary>
     ''' This fires only for clicks on the form's own background, not on its child controls.
     ''' </summary>
-    Private Sub Form13_Click(sender As Object, e As EventArgs) Handles Me.Click
+    Private Sub Form19_Click(sender As Object, e As EventArgs) Handles Me.Click
         ' Collapsing before hiding means the next time a tree is shown, it starts with no branches
         ' open. Hiding a tree that is already hidden does no harm, so all twenty are reset every
         ' time.

@@ -1093,23 +1093,21 @@ Partial Public Class Form7
 
         Try
 
-            ' This local File hides the File checked at the start of the second block, but only
-            ' within this Try.
-            Dim Pic As String
-            Dim File As String
+            Dim PhotoWidth As String
+            Dim PhotoHeight As String
             Dim Ext As String
-            Pic = ""
-            File = ""
+            PhotoWidth = ""
+            PhotoHeight = ""
             Ext = ""
             ' The photo from TextBox25 takes precedence over TextBox54. With neither set, the
             ' three photo fields are written empty.
             If TextBox25.Text <> "" Then
-                Pic = TextBox22.Text
-                File = TextBox23.Text
+                PhotoWidth = TextBox22.Text
+                PhotoHeight = TextBox23.Text
                 Ext = TextBox24.Text
             ElseIf TextBox54.Text <> "" Then
-                Pic = TextBox51.Text
-                File = TextBox52.Text
+                PhotoWidth = TextBox51.Text
+                PhotoHeight = TextBox52.Text
                 Ext = TextBox53.Text
             End If
 
@@ -1189,11 +1187,11 @@ Partial Public Class Form7
             ' The record is one comma-separated line of 28 fields, and the order matters to
             ' whatever reads File2. Field 0 is ID2, and the next-ID scan above reads it as an
             ' Integer, so ID2 must stay first. Then come the name, TextBox2, TextBox3, TextBox4,
-            ' Haigo, the per-item amount, Pic, File, Ext, the total, the price, PERORG, the
-            ' category, TextBox55, TextBox56, the piece count, the yield ratio, uriager, tax2 and
-            ' memo. Six empty fields and the closing text field follow.
+            ' Haigo, the per-item amount, PhotoWidth, PhotoHeight, Ext, the total, the price,
+            ' PERORG, the category, TextBox55, TextBox56, the piece count, the yield ratio, uriager,
+            ' tax2 and memo. Six empty fields and the closing text field follow.
             PrintLine(2, ID2 & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox3.Text & "," & TextBox4.Text _
-                      & "," & Haigo & "," & HaigoGoukeiPerItem & "," & Pic & "," & File & "," & Ext _
+                      & "," & Haigo & "," & HaigoGoukeiPerItem & "," & PhotoWidth & "," & PhotoHeight & "," & Ext _
                       & "," & HaigoGoukei & "," & TextBox26.Text & "," & PERORG & "," & ComboBox29.Text _
                       & "," & TextBox55.Text & "," & TextBox56.Text & "," & TextBox20.Text & "," & TextBox27.Text & "," & uriager & "," & tax2 & "," & memo & "," & "," & "," & "," & "," & "," & ",削除厳禁")
 

@@ -1303,20 +1303,20 @@ Partial Public Class Form7
 
                 ' Field 0 is the item id; TextBox21 holds the id of the item being edited.
                 If Split1(0) = TextBox21.Text Then
-                    Dim NewPhotoPath, NewPhotoOldName, NewPhotoExt As String
+                    Dim NewPhotoWidth, NewPhotoHeight, NewPhotoExt As String
 
-                    ' A non-empty TextBox25 means a new photo was picked, and its path, name and
+                    ' A non-empty TextBox25 means a new photo was picked, and its width, height and
                     ' extension come from TextBox22 to TextBox24. Otherwise fields 7 to 9 of the
                     ' stored record are kept.
                     If TextBox25.Text <> "" Then
 
-                        NewPhotoPath = TextBox22.Text
-                        NewPhotoOldName = TextBox23.Text
+                        NewPhotoWidth = TextBox22.Text
+                        NewPhotoHeight = TextBox23.Text
                         NewPhotoExt = TextBox24.Text
 
                     Else
-                        NewPhotoPath = Split1(7)
-                        NewPhotoOldName = Split1(8)
+                        NewPhotoWidth = Split1(7)
+                        NewPhotoHeight = Split1(8)
                         NewPhotoExt = Split1(9)
                     End If
 
@@ -1328,8 +1328,8 @@ Partial Public Class Form7
                         If My.Computer.FileSystem.FileExists(Dir & "\ItemsImage\" & Split1(0) & Split1(9)) = True Then
 
                             My.Computer.FileSystem.DeleteFile(Dir & "\ItemsImage\" & Split1(0) & Split1(9), FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin, FileIO.UICancelOption.DoNothing)
-                            NewPhotoPath = ""
-                            NewPhotoOldName = ""
+                            NewPhotoWidth = ""
+                            NewPhotoHeight = ""
                             NewPhotoExt = ""
 
                         End If
@@ -1435,7 +1435,7 @@ Partial Public Class Form7
                     ' marker, 13 category, 14 and 15 multi-line texts, 16 portion count, 17 yield
                     ' ratio, 18 converted price, 19 tax rate, 20 option texts, 21 to 26 empty, and
                     ' 27 the fixed end marker. The other branch must produce the same field count.
-                    GGG &= Split1(0) & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox3.Text & "," & TextBox4.Text & "," & Haigo & "," & CType(HaigoGoukeiPerItem, String) & "," & NewPhotoPath & "," & NewPhotoOldName & "," & NewPhotoExt & "," & CType(HaigoGoukei, String) & "," & TextBox26.Text & "," & PERORG & "," & ComboBox29.Text & "," & TextBox55.Text & "," & TextBox56.Text & "," & TextBox20.Text & "," & TextBox27.Text & "," & SalesPriceWithoutTaxText & "," & ConsumptionTax & "," & OptionData & "," & "," & "," & "," & "," & "," & "," & "削除厳禁" & vbNewLine
+                    GGG &= Split1(0) & "," & TextBox1.Text & "," & TextBox2.Text & "," & TextBox3.Text & "," & TextBox4.Text & "," & Haigo & "," & CType(HaigoGoukeiPerItem, String) & "," & NewPhotoWidth & "," & NewPhotoHeight & "," & NewPhotoExt & "," & CType(HaigoGoukei, String) & "," & TextBox26.Text & "," & PERORG & "," & ComboBox29.Text & "," & TextBox55.Text & "," & TextBox56.Text & "," & TextBox20.Text & "," & TextBox27.Text & "," & SalesPriceWithoutTaxText & "," & ConsumptionTax & "," & OptionData & "," & "," & "," & "," & "," & "," & "," & "削除厳禁" & vbNewLine
 
                 Else
                     ' Lines for other items are copied field by field from 0 to 26 and get a fresh
