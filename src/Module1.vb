@@ -175,7 +175,7 @@ Public Module Module1
 
     ''' <summary>
     ''' 削除された原材料・自家製原材料を配合に使っている単品料理を Form24 に「ID,名前(単品)▼」で並べて
-    ''' 表示します。配合の材料は、ID と名前の両方が合う行があるときだけあるとみなします (Form1.2.vb と同じ)。
+    ''' 表示します。配合の材料は、ID と名前の両方が合う行があるときだけあるとみなします (Form1.IngredientPage.vb と同じ)。
     ''' </summary>
     Public Sub Tanpin_Load_Include_Deled_Check()
         Try

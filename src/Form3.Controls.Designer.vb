@@ -73,4 +73,51 @@ Partial Class Form3
     Friend WithEvents ListBox1 As ListBox
     Friend WithEvents HaigoKind20 As TextBox
     Friend WithEvents HaigoKind19 As TextBox
+    Friend WithEvents HaigoKind18 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind17 As System.Windows.Forms.TextBox
+    Friend WithEvents HaigoKind16 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox19_5 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox19_4 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox19_3 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox19_2 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox19_1 As System.Windows.Forms.TextBox
+    Friend WithEvents ComboBox15_5 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox15_4 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox15_3 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox15_2 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox15_1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+    Friend WithEvents Button7 As System.Windows.Forms.Button
+    Friend WithEvents Button8 As System.Windows.Forms.Button
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+    Friend WithEvents Button10 As System.Windows.Forms.Button
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents Button16 As System.Windows.Forms.Button
+    Friend WithEvents Button17 As System.Windows.Forms.Button
+    Friend WithEvents Button18 As System.Windows.Forms.Button
+    Friend WithEvents Button19 As System.Windows.Forms.Button
+    Friend WithEvents Button20 As System.Windows.Forms.Button
+    Friend WithEvents Button21 As System.Windows.Forms.Button
+    Friend WithEvents Button22 As System.Windows.Forms.Button
+    Friend WithEvents Button23 As System.Windows.Forms.Button
+    Friend WithEvents Button24 As System.Windows.Forms.Button
+    Friend WithEvents Button25 As System.Windows.Forms.Button
+    Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView2 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView3 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView4 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView5 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView6 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView7 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView8 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView9 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView10 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView11 As System.Windows.Forms.TreeView
+    Friend WithEvents TreeView12 As System.Windows.Forms.TreeView
 End Class

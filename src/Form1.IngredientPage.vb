@@ -44,7 +44,7 @@ Partial Public Class Form1
             Dim syuturyoku As String()
 
             ' 単品料理のページも下の自家製原材料の分岐で作ります (ListBox7_SelectedIndexChanged、
-            ' Form1.8.vb が sender に ListBox7 を渡します)。File7 の 0～34 列は File6 と同じ並びです。
+            ' Form1.DishPage.vb が sender に ListBox7 を渡します)。File7 の 0～34 列は File6 と同じ並びです。
             Dim Tanpin As Boolean = sender Is ListBox7
             Dim Ichiran As ListBox = If(Tanpin, ListBox7, ListBox2)
 

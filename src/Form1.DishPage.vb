@@ -3,7 +3,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' 単品料理のページ (File9) を、単品料理ページで選ばれている表示で作って表示します。File7 の行は
     ''' 0～34 列が File6 と同じ並びなので、ListBox2_SelectedIndexChanged の自家製原材料の分岐が
-    ''' sender = ListBox7 のとき単品料理のページとして作ります (Form1.2.vb)。
+    ''' sender = ListBox7 のとき単品料理のページとして作ります (Form1.IngredientPage.vb)。
     ''' </summary>
     Private Sub ListBox7_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox7.SelectedIndexChanged
         ListBox2_SelectedIndexChanged(ListBox7, e)
