@@ -628,8 +628,8 @@ Partial Public Class Form1
 
             KKDATA = KKDATA & "\ヘルプ\使用マニュアル.htm"
             ' As for the installation page, this collapses the double backslash produced when the
-            ' current directory is a drive root.
-            KKDATA = Replace(KKDATA, "\\", "\")
+            ' current directory is a drive root, and leaves a network share's leading "\\".
+            KKDATA = Strings.Left(KKDATA, 2) & Replace(Mid(KKDATA, 3), "\\", "\")
 
             ToolStripProgressBar1.PerformStep()
             ToolStripProgressBar1.PerformStep()
